@@ -1,0 +1,19 @@
+Imports System.IO
+Imports System.Runtime.Serialization.Formatters.Binary
+
+Public Class BeamColumnDoubleCleatFileExporter
+    ' Save method   : Saves the object 'obj' to file 'fname'
+    ' fname         : file name
+    ' obj           : the object to be serialized
+
+    Private BFormatter As BinaryFormatter
+    Private fstream As FileStream
+
+    Public Sub Save(ByVal fname As String, ByVal obj As Object)
+        BFormatter = New BinaryFormatter
+        fstream = New FileStream(fname, FileMode.Create)
+        BFormatter.Serialize(fstream, obj)
+        fstream.Close()
+
+    End Sub
+End Class

@@ -1,0 +1,20 @@
+Imports System.IO
+Imports System.Runtime.Serialization.Formatters.Binary
+
+Public Class BeamColumnPlateFileLoader
+    ' Open method   : Opens the file and returns a m
+    ' fname         : file name
+    ' m             : the m object to be sent to this method to
+    '               be filled with the information from the file
+
+    Private BFormatter As BinaryFormatter
+    Private fstream As FileStream
+
+    Public Sub Open(ByVal fname As String, ByRef m As BeamColumnPlateConnection)
+        BFormatter = New BinaryFormatter
+        fstream = New FileStream(fname, FileMode.Open)
+        m = CType(BFormatter.Deserialize(fstream), BeamColumnPlateConnection)
+        fstream.Close()
+    End Sub
+
+End Class

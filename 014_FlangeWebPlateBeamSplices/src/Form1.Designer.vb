@@ -1,0 +1,1413 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.FailureLabel = New System.Windows.Forms.Label
+        Me.FailCombosLabel = New System.Windows.Forms.Label
+        Me.FailComboBox = New System.Windows.Forms.ComboBox
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.SelectedLoadCaseLabel = New System.Windows.Forms.Label
+        Me.Button4 = New System.Windows.Forms.Button
+        Me.Label19 = New System.Windows.Forms.Label
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Label51 = New System.Windows.Forms.Label
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.Label52 = New System.Windows.Forms.Label
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label50 = New System.Windows.Forms.Label
+        Me.Label27 = New System.Windows.Forms.Label
+        Me.Label49 = New System.Windows.Forms.Label
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.Label48 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label47 = New System.Windows.Forms.Label
+        Me.TextBox20 = New System.Windows.Forms.TextBox
+        Me.Label46 = New System.Windows.Forms.Label
+        Me.TextBox19 = New System.Windows.Forms.TextBox
+        Me.Label45 = New System.Windows.Forms.Label
+        Me.TextBox18 = New System.Windows.Forms.TextBox
+        Me.Label26 = New System.Windows.Forms.Label
+        Me.TextBox17 = New System.Windows.Forms.TextBox
+        Me.TextBox16 = New System.Windows.Forms.TextBox
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.TextBox15 = New System.Windows.Forms.TextBox
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.TextBox14 = New System.Windows.Forms.TextBox
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.TextBox13 = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.TextBox12 = New System.Windows.Forms.TextBox
+        Me.Label44 = New System.Windows.Forms.Label
+        Me.Label20 = New System.Windows.Forms.Label
+        Me.TextBox4 = New System.Windows.Forms.TextBox
+        Me.TextBox8 = New System.Windows.Forms.TextBox
+        Me.TextBox3 = New System.Windows.Forms.TextBox
+        Me.TextBox7 = New System.Windows.Forms.TextBox
+        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.TextBox9 = New System.Windows.Forms.TextBox
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.TextBox10 = New System.Windows.Forms.TextBox
+        Me.TextBox6 = New System.Windows.Forms.TextBox
+        Me.Label24 = New System.Windows.Forms.Label
+        Me.TextBox5 = New System.Windows.Forms.TextBox
+        Me.TextBox11 = New System.Windows.Forms.TextBox
+        Me.Label28 = New System.Windows.Forms.Label
+        Me.TabPage9 = New System.Windows.Forms.TabPage
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.gapTextBox = New System.Windows.Forms.TextBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.bplate_flangeTextBox = New System.Windows.Forms.TextBox
+        Me.aplate_flangeTextBox = New System.Windows.Forms.TextBox
+        Me.tplate_flangeTextBox = New System.Windows.Forms.TextBox
+        Me.tplate_webTextBox = New System.Windows.Forms.TextBox
+        Me.bplate_webTextBox = New System.Windows.Forms.TextBox
+        Me.aplate_webTextBox = New System.Windows.Forms.TextBox
+        Me.PictureBox4 = New System.Windows.Forms.PictureBox
+        Me.TabPage2 = New System.Windows.Forms.TabPage
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.MemberControl1 = New UILibrary.MemberControl
+        Me.TabPage4 = New System.Windows.Forms.TabPage
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.PlateBolts1 = New UILibrary.PlateBolts
+        Me.TabPage3 = New System.Windows.Forms.TabPage
+        Me.BoltsControl1 = New UILibrary.BoltsControl
+        Me.TabPage7 = New System.Windows.Forms.TabPage
+        Me.PictureBox3 = New System.Windows.Forms.PictureBox
+        Me.PlateBolts2 = New UILibrary.PlateBolts
+        Me.TabPage8 = New System.Windows.Forms.TabPage
+        Me.BoltsControl2 = New UILibrary.BoltsControl
+        Me.TabPage5 = New System.Windows.Forms.TabPage
+        Me.LeftWeldsCheckBox = New System.Windows.Forms.CheckBox
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox
+        Me.Label23 = New System.Windows.Forms.Label
+        Me.Label22 = New System.Windows.Forms.Label
+        Me.aflTextBox = New System.Windows.Forms.TextBox
+        Me.awTextBox = New System.Windows.Forms.TextBox
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog
+        Me.SaveFileDialog = New System.Windows.Forms.SaveFileDialog
+        Me.SaveDXFFile = New System.Windows.Forms.SaveFileDialog
+        Me.TabControl2 = New System.Windows.Forms.TabControl
+        Me.TabPage6 = New System.Windows.Forms.TabPage
+        Me.InputErrors1 = New UILibrary.InputErrors
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.Button5 = New System.Windows.Forms.Button
+        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
+        Me.MainMenu1 = New System.Windows.Forms.MenuStrip
+        Me.MenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem4 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem5 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem6 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator
+        Me.MenuItem9 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem10 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem11 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem14 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem15 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem16 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem8 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem18 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem17 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator
+        Me.MenuItem13 = New System.Windows.Forms.ToolStripMenuItem
+        Me.toolbar1 = New System.Windows.Forms.ToolStrip
+        Me.OpenFile = New System.Windows.Forms.ToolStripButton
+        Me.SaveFile = New System.Windows.Forms.ToolStripButton
+        Me._DXF = New System.Windows.Forms.ToolStripButton
+        Me.ShowResults = New System.Windows.Forms.ToolStripButton
+        Me.Label1 = New System.Windows.Forms.ToolStripLabel
+        Me.ProjectTextBox = New System.Windows.Forms.ToolStripTextBox
+        Me.Label2 = New System.Windows.Forms.ToolStripLabel
+        Me.ConnectionTextBox = New System.Windows.Forms.ToolStripTextBox
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
+        Me.LoadCasesGrid1 = New UILibrary.LoadCasesGrid
+        Me.GroupBox1.SuspendLayout()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox4.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.TabPage9.SuspendLayout()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabPage2.SuspendLayout()
+        Me.TabPage4.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabPage3.SuspendLayout()
+        Me.TabPage7.SuspendLayout()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabPage8.SuspendLayout()
+        Me.TabPage5.SuspendLayout()
+        Me.GroupBox5.SuspendLayout()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.TabControl2.SuspendLayout()
+        Me.TabPage6.SuspendLayout()
+        Me.MainMenu1.SuspendLayout()
+        Me.toolbar1.SuspendLayout()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "")
+        Me.ImageList1.Images.SetKeyName(1, "")
+        Me.ImageList1.Images.SetKeyName(2, "")
+        Me.ImageList1.Images.SetKeyName(3, "")
+        Me.ImageList1.Images.SetKeyName(4, "")
+        Me.ImageList1.Images.SetKeyName(5, "")
+        Me.ImageList1.Images.SetKeyName(6, "")
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.TabControl1)
+        Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GroupBox1.Location = New System.Drawing.Point(0, 0)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(369, 635)
+        Me.GroupBox1.TabIndex = 9
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Connection's properties"
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Appearance = System.Windows.Forms.TabAppearance.FlatButtons
+        Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Controls.Add(Me.TabPage9)
+        Me.TabControl1.Controls.Add(Me.TabPage2)
+        Me.TabControl1.Controls.Add(Me.TabPage4)
+        Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabControl1.Controls.Add(Me.TabPage7)
+        Me.TabControl1.Controls.Add(Me.TabPage8)
+        Me.TabControl1.Controls.Add(Me.TabPage5)
+        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.TabControl1.HotTrack = True
+        Me.TabControl1.ImeMode = System.Windows.Forms.ImeMode.[On]
+        Me.TabControl1.Location = New System.Drawing.Point(3, 16)
+        Me.TabControl1.Multiline = True
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(356, 616)
+        Me.TabControl1.TabIndex = 0
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Controls.Add(Me.FailureLabel)
+        Me.TabPage1.Controls.Add(Me.FailCombosLabel)
+        Me.TabPage1.Controls.Add(Me.FailComboBox)
+        Me.TabPage1.Controls.Add(Me.GroupBox3)
+        Me.TabPage1.Controls.Add(Me.GroupBox4)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "Results"
+        '
+        'FailureLabel
+        '
+        Me.FailureLabel.ForeColor = System.Drawing.Color.Green
+        Me.FailureLabel.Location = New System.Drawing.Point(215, 12)
+        Me.FailureLabel.Name = "FailureLabel"
+        Me.FailureLabel.Size = New System.Drawing.Size(123, 67)
+        Me.FailureLabel.TabIndex = 48
+        Me.FailureLabel.Text = "Δεν αστοχεί κανένας συνδυασμός"
+        Me.FailureLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'FailCombosLabel
+        '
+        Me.FailCombosLabel.Location = New System.Drawing.Point(215, 17)
+        Me.FailCombosLabel.Name = "FailCombosLabel"
+        Me.FailCombosLabel.Size = New System.Drawing.Size(121, 29)
+        Me.FailCombosLabel.TabIndex = 50
+        Me.FailCombosLabel.Text = "Συνδυασμοί που αστοχούν:"
+        '
+        'FailComboBox
+        '
+        Me.FailComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.FailComboBox.ForeColor = System.Drawing.Color.Red
+        Me.FailComboBox.FormattingEnabled = True
+        Me.FailComboBox.Location = New System.Drawing.Point(215, 52)
+        Me.FailComboBox.Name = "FailComboBox"
+        Me.FailComboBox.Size = New System.Drawing.Size(121, 21)
+        Me.FailComboBox.TabIndex = 49
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.SelectedLoadCaseLabel)
+        Me.GroupBox3.Controls.Add(Me.Button4)
+        Me.GroupBox3.Controls.Add(Me.Label19)
+        Me.GroupBox3.Controls.Add(Me.Button3)
+        Me.GroupBox3.Location = New System.Drawing.Point(10, 9)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(184, 64)
+        Me.GroupBox3.TabIndex = 42
+        Me.GroupBox3.TabStop = False
+        '
+        'SelectedLoadCaseLabel
+        '
+        Me.SelectedLoadCaseLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.SelectedLoadCaseLabel.Location = New System.Drawing.Point(34, 42)
+        Me.SelectedLoadCaseLabel.Name = "SelectedLoadCaseLabel"
+        Me.SelectedLoadCaseLabel.Size = New System.Drawing.Size(121, 17)
+        Me.SelectedLoadCaseLabel.TabIndex = 42
+        Me.SelectedLoadCaseLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Button4
+        '
+        Me.Button4.Location = New System.Drawing.Point(4, 24)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(24, 23)
+        Me.Button4.TabIndex = 40
+        Me.Button4.Text = "Λ"
+        '
+        'Label19
+        '
+        Me.Label19.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label19.Location = New System.Drawing.Point(31, 20)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Size = New System.Drawing.Size(121, 17)
+        Me.Label19.TabIndex = 41
+        Me.Label19.Text = "Συνδυασμός φόρτισης"
+        Me.Label19.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(156, 24)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(24, 23)
+        Me.Button3.TabIndex = 39
+        Me.Button3.Text = "V"
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.Controls.Add(Me.Panel1)
+        Me.GroupBox4.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.GroupBox4.Location = New System.Drawing.Point(0, 75)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(348, 488)
+        Me.GroupBox4.TabIndex = 14
+        Me.GroupBox4.TabStop = False
+        '
+        'Panel1
+        '
+        Me.Panel1.AutoScroll = True
+        Me.Panel1.Controls.Add(Me.Label51)
+        Me.Panel1.Controls.Add(Me.Label18)
+        Me.Panel1.Controls.Add(Me.Label52)
+        Me.Panel1.Controls.Add(Me.Label7)
+        Me.Panel1.Controls.Add(Me.Label50)
+        Me.Panel1.Controls.Add(Me.Label27)
+        Me.Panel1.Controls.Add(Me.Label49)
+        Me.Panel1.Controls.Add(Me.Label15)
+        Me.Panel1.Controls.Add(Me.Label48)
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.Label47)
+        Me.Panel1.Controls.Add(Me.TextBox20)
+        Me.Panel1.Controls.Add(Me.Label46)
+        Me.Panel1.Controls.Add(Me.TextBox19)
+        Me.Panel1.Controls.Add(Me.Label45)
+        Me.Panel1.Controls.Add(Me.TextBox18)
+        Me.Panel1.Controls.Add(Me.Label26)
+        Me.Panel1.Controls.Add(Me.TextBox17)
+        Me.Panel1.Controls.Add(Me.TextBox16)
+        Me.Panel1.Controls.Add(Me.Label14)
+        Me.Panel1.Controls.Add(Me.TextBox15)
+        Me.Panel1.Controls.Add(Me.Label12)
+        Me.Panel1.Controls.Add(Me.TextBox14)
+        Me.Panel1.Controls.Add(Me.Label8)
+        Me.Panel1.Controls.Add(Me.TextBox13)
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.TextBox12)
+        Me.Panel1.Controls.Add(Me.Label44)
+        Me.Panel1.Controls.Add(Me.Label20)
+        Me.Panel1.Controls.Add(Me.TextBox4)
+        Me.Panel1.Controls.Add(Me.TextBox8)
+        Me.Panel1.Controls.Add(Me.TextBox3)
+        Me.Panel1.Controls.Add(Me.TextBox7)
+        Me.Panel1.Controls.Add(Me.TextBox2)
+        Me.Panel1.Controls.Add(Me.TextBox1)
+        Me.Panel1.Controls.Add(Me.Label10)
+        Me.Panel1.Controls.Add(Me.Label5)
+        Me.Panel1.Controls.Add(Me.TextBox9)
+        Me.Panel1.Controls.Add(Me.Label16)
+        Me.Panel1.Controls.Add(Me.TextBox10)
+        Me.Panel1.Controls.Add(Me.TextBox6)
+        Me.Panel1.Controls.Add(Me.Label24)
+        Me.Panel1.Controls.Add(Me.TextBox5)
+        Me.Panel1.Controls.Add(Me.TextBox11)
+        Me.Panel1.Controls.Add(Me.Label28)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(3, 16)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(342, 469)
+        Me.Panel1.TabIndex = 15
+        '
+        'Label51
+        '
+        Me.Label51.Location = New System.Drawing.Point(203, 410)
+        Me.Label51.Name = "Label51"
+        Me.Label51.Size = New System.Drawing.Size(48, 23)
+        Me.Label51.TabIndex = 77
+        Me.Label51.Text = "kN / cm"
+        '
+        'Label18
+        '
+        Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label18.Location = New System.Drawing.Point(3, 10)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(88, 23)
+        Me.Label18.TabIndex = 69
+        Me.Label18.Text = "Capacities"
+        Me.Label18.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label52
+        '
+        Me.Label52.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label52.Location = New System.Drawing.Point(251, 402)
+        Me.Label52.Name = "Label52"
+        Me.Label52.Size = New System.Drawing.Size(8, 8)
+        Me.Label52.TabIndex = 78
+        Me.Label52.Text = "2"
+        '
+        'Label7
+        '
+        Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label7.Location = New System.Drawing.Point(251, 370)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(8, 8)
+        Me.Label7.TabIndex = 36
+        Me.Label7.Text = "2"
+        '
+        'Label50
+        '
+        Me.Label50.Location = New System.Drawing.Point(211, 338)
+        Me.Label50.Name = "Label50"
+        Me.Label50.Size = New System.Drawing.Size(24, 16)
+        Me.Label50.TabIndex = 76
+        Me.Label50.Text = "kN"
+        '
+        'Label27
+        '
+        Me.Label27.Location = New System.Drawing.Point(203, 378)
+        Me.Label27.Name = "Label27"
+        Me.Label27.Size = New System.Drawing.Size(48, 23)
+        Me.Label27.TabIndex = 26
+        Me.Label27.Text = "kN / cm"
+        '
+        'Label49
+        '
+        Me.Label49.Location = New System.Drawing.Point(211, 298)
+        Me.Label49.Name = "Label49"
+        Me.Label49.Size = New System.Drawing.Size(24, 16)
+        Me.Label49.TabIndex = 75
+        Me.Label49.Text = "kN"
+        '
+        'Label15
+        '
+        Me.Label15.Location = New System.Drawing.Point(211, 98)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(24, 16)
+        Me.Label15.TabIndex = 20
+        Me.Label15.Text = "kN"
+        '
+        'Label48
+        '
+        Me.Label48.Location = New System.Drawing.Point(211, 258)
+        Me.Label48.Name = "Label48"
+        Me.Label48.Size = New System.Drawing.Size(24, 16)
+        Me.Label48.TabIndex = 74
+        Me.Label48.Text = "kN"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(211, 58)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(32, 16)
+        Me.Label3.TabIndex = 41
+        Me.Label3.Text = "kNm"
+        '
+        'Label47
+        '
+        Me.Label47.Location = New System.Drawing.Point(211, 218)
+        Me.Label47.Name = "Label47"
+        Me.Label47.Size = New System.Drawing.Size(24, 16)
+        Me.Label47.TabIndex = 73
+        Me.Label47.Text = "kN"
+        '
+        'TextBox20
+        '
+        Me.TextBox20.BackColor = System.Drawing.Color.White
+        Me.TextBox20.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox20.Location = New System.Drawing.Point(267, 410)
+        Me.TextBox20.Name = "TextBox20"
+        Me.TextBox20.ReadOnly = True
+        Me.TextBox20.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox20.TabIndex = 64
+        Me.TextBox20.TabStop = False
+        '
+        'Label46
+        '
+        Me.Label46.Location = New System.Drawing.Point(211, 178)
+        Me.Label46.Name = "Label46"
+        Me.Label46.Size = New System.Drawing.Size(24, 16)
+        Me.Label46.TabIndex = 72
+        Me.Label46.Text = "kN"
+        '
+        'TextBox19
+        '
+        Me.TextBox19.BackColor = System.Drawing.Color.White
+        Me.TextBox19.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox19.Location = New System.Drawing.Point(147, 410)
+        Me.TextBox19.Name = "TextBox19"
+        Me.TextBox19.ReadOnly = True
+        Me.TextBox19.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox19.TabIndex = 61
+        Me.TextBox19.TabStop = False
+        '
+        'Label45
+        '
+        Me.Label45.Location = New System.Drawing.Point(211, 138)
+        Me.Label45.Name = "Label45"
+        Me.Label45.Size = New System.Drawing.Size(24, 16)
+        Me.Label45.TabIndex = 71
+        Me.Label45.Text = "kN"
+        '
+        'TextBox18
+        '
+        Me.TextBox18.BackColor = System.Drawing.Color.White
+        Me.TextBox18.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox18.Location = New System.Drawing.Point(267, 370)
+        Me.TextBox18.Name = "TextBox18"
+        Me.TextBox18.ReadOnly = True
+        Me.TextBox18.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox18.TabIndex = 58
+        Me.TextBox18.TabStop = False
+        '
+        'Label26
+        '
+        Me.Label26.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label26.Location = New System.Drawing.Point(131, 10)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Size = New System.Drawing.Size(88, 23)
+        Me.Label26.TabIndex = 70
+        Me.Label26.Text = "Capacities"
+        Me.Label26.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'TextBox17
+        '
+        Me.TextBox17.BackColor = System.Drawing.Color.White
+        Me.TextBox17.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox17.Location = New System.Drawing.Point(147, 370)
+        Me.TextBox17.Name = "TextBox17"
+        Me.TextBox17.ReadOnly = True
+        Me.TextBox17.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox17.TabIndex = 55
+        Me.TextBox17.TabStop = False
+        '
+        'TextBox16
+        '
+        Me.TextBox16.BackColor = System.Drawing.Color.White
+        Me.TextBox16.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox16.Location = New System.Drawing.Point(267, 330)
+        Me.TextBox16.Name = "TextBox16"
+        Me.TextBox16.ReadOnly = True
+        Me.TextBox16.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox16.TabIndex = 52
+        Me.TextBox16.TabStop = False
+        '
+        'Label14
+        '
+        Me.Label14.Location = New System.Drawing.Point(3, 410)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(144, 24)
+        Me.Label14.TabIndex = 68
+        Me.Label14.Text = "Joint stiffness"
+        '
+        'TextBox15
+        '
+        Me.TextBox15.BackColor = System.Drawing.Color.White
+        Me.TextBox15.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox15.Location = New System.Drawing.Point(147, 330)
+        Me.TextBox15.Name = "TextBox15"
+        Me.TextBox15.ReadOnly = True
+        Me.TextBox15.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox15.TabIndex = 49
+        Me.TextBox15.TabStop = False
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(3, 370)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(144, 24)
+        Me.Label12.TabIndex = 67
+        Me.Label12.Text = "Joint stiffness"
+        '
+        'TextBox14
+        '
+        Me.TextBox14.BackColor = System.Drawing.Color.White
+        Me.TextBox14.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox14.Location = New System.Drawing.Point(267, 290)
+        Me.TextBox14.Name = "TextBox14"
+        Me.TextBox14.ReadOnly = True
+        Me.TextBox14.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox14.TabIndex = 46
+        Me.TextBox14.TabStop = False
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(3, 330)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(144, 32)
+        Me.Label8.TabIndex = 66
+        Me.Label8.Text = "Joint stiffness"
+        '
+        'TextBox13
+        '
+        Me.TextBox13.BackColor = System.Drawing.Color.White
+        Me.TextBox13.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox13.Location = New System.Drawing.Point(147, 290)
+        Me.TextBox13.Name = "TextBox13"
+        Me.TextBox13.ReadOnly = True
+        Me.TextBox13.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox13.TabIndex = 43
+        Me.TextBox13.TabStop = False
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(3, 290)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(144, 32)
+        Me.Label4.TabIndex = 65
+        Me.Label4.Text = "Joint stiffness"
+        '
+        'TextBox12
+        '
+        Me.TextBox12.BackColor = System.Drawing.Color.White
+        Me.TextBox12.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox12.Location = New System.Drawing.Point(267, 250)
+        Me.TextBox12.Name = "TextBox12"
+        Me.TextBox12.ReadOnly = True
+        Me.TextBox12.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox12.TabIndex = 40
+        Me.TextBox12.TabStop = False
+        '
+        'Label44
+        '
+        Me.Label44.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Label44.Location = New System.Drawing.Point(227, 10)
+        Me.Label44.Name = "Label44"
+        Me.Label44.Size = New System.Drawing.Size(88, 23)
+        Me.Label44.TabIndex = 35
+        Me.Label44.Text = "Capacities"
+        Me.Label44.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label20
+        '
+        Me.Label20.Location = New System.Drawing.Point(3, 130)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(144, 40)
+        Me.Label20.TabIndex = 12
+        Me.Label20.Text = "Axial force - Moment "
+        '
+        'TextBox4
+        '
+        Me.TextBox4.BackColor = System.Drawing.Color.White
+        Me.TextBox4.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox4.Location = New System.Drawing.Point(267, 90)
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.ReadOnly = True
+        Me.TextBox4.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox4.TabIndex = 10
+        Me.TextBox4.TabStop = False
+        '
+        'TextBox8
+        '
+        Me.TextBox8.BackColor = System.Drawing.Color.White
+        Me.TextBox8.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox8.Location = New System.Drawing.Point(147, 130)
+        Me.TextBox8.Name = "TextBox8"
+        Me.TextBox8.ReadOnly = True
+        Me.TextBox8.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox8.TabIndex = 13
+        Me.TextBox8.TabStop = False
+        '
+        'TextBox3
+        '
+        Me.TextBox3.BackColor = System.Drawing.Color.White
+        Me.TextBox3.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox3.Location = New System.Drawing.Point(147, 90)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.ReadOnly = True
+        Me.TextBox3.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox3.TabIndex = 7
+        Me.TextBox3.TabStop = False
+        '
+        'TextBox7
+        '
+        Me.TextBox7.BackColor = System.Drawing.Color.White
+        Me.TextBox7.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox7.Location = New System.Drawing.Point(267, 130)
+        Me.TextBox7.Name = "TextBox7"
+        Me.TextBox7.ReadOnly = True
+        Me.TextBox7.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox7.TabIndex = 16
+        Me.TextBox7.TabStop = False
+        '
+        'TextBox2
+        '
+        Me.TextBox2.BackColor = System.Drawing.Color.White
+        Me.TextBox2.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox2.Location = New System.Drawing.Point(267, 50)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.ReadOnly = True
+        Me.TextBox2.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox2.TabIndex = 4
+        Me.TextBox2.TabStop = False
+        '
+        'TextBox1
+        '
+        Me.TextBox1.BackColor = System.Drawing.Color.White
+        Me.TextBox1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox1.Location = New System.Drawing.Point(147, 50)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.ReadOnly = True
+        Me.TextBox1.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox1.TabIndex = 1
+        Me.TextBox1.TabStop = False
+        '
+        'Label10
+        '
+        Me.Label10.Location = New System.Drawing.Point(3, 90)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(144, 24)
+        Me.Label10.TabIndex = 6
+        Me.Label10.Text = "Axial strength"
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(3, 50)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(144, 23)
+        Me.Label5.TabIndex = 0
+        Me.Label5.Text = "Moment strength"
+        '
+        'TextBox9
+        '
+        Me.TextBox9.BackColor = System.Drawing.Color.White
+        Me.TextBox9.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox9.Location = New System.Drawing.Point(147, 250)
+        Me.TextBox9.Name = "TextBox9"
+        Me.TextBox9.ReadOnly = True
+        Me.TextBox9.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox9.TabIndex = 34
+        Me.TextBox9.TabStop = False
+        '
+        'Label16
+        '
+        Me.Label16.Location = New System.Drawing.Point(3, 170)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(144, 32)
+        Me.Label16.TabIndex = 18
+        Me.Label16.Text = "Shear Capacity"
+        '
+        'TextBox10
+        '
+        Me.TextBox10.BackColor = System.Drawing.Color.White
+        Me.TextBox10.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox10.Location = New System.Drawing.Point(267, 210)
+        Me.TextBox10.Name = "TextBox10"
+        Me.TextBox10.ReadOnly = True
+        Me.TextBox10.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox10.TabIndex = 31
+        Me.TextBox10.TabStop = False
+        '
+        'TextBox6
+        '
+        Me.TextBox6.BackColor = System.Drawing.Color.White
+        Me.TextBox6.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox6.Location = New System.Drawing.Point(147, 170)
+        Me.TextBox6.Name = "TextBox6"
+        Me.TextBox6.ReadOnly = True
+        Me.TextBox6.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox6.TabIndex = 19
+        Me.TextBox6.TabStop = False
+        '
+        'Label24
+        '
+        Me.Label24.Location = New System.Drawing.Point(3, 250)
+        Me.Label24.Name = "Label24"
+        Me.Label24.Size = New System.Drawing.Size(144, 32)
+        Me.Label24.TabIndex = 30
+        Me.Label24.Text = "Joint stiffness"
+        '
+        'TextBox5
+        '
+        Me.TextBox5.BackColor = System.Drawing.Color.White
+        Me.TextBox5.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox5.Location = New System.Drawing.Point(267, 170)
+        Me.TextBox5.Name = "TextBox5"
+        Me.TextBox5.ReadOnly = True
+        Me.TextBox5.Size = New System.Drawing.Size(48, 20)
+        Me.TextBox5.TabIndex = 22
+        Me.TextBox5.TabStop = False
+        '
+        'TextBox11
+        '
+        Me.TextBox11.BackColor = System.Drawing.Color.White
+        Me.TextBox11.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.TextBox11.Location = New System.Drawing.Point(147, 210)
+        Me.TextBox11.Name = "TextBox11"
+        Me.TextBox11.ReadOnly = True
+        Me.TextBox11.Size = New System.Drawing.Size(56, 20)
+        Me.TextBox11.TabIndex = 28
+        Me.TextBox11.TabStop = False
+        '
+        'Label28
+        '
+        Me.Label28.Location = New System.Drawing.Point(3, 210)
+        Me.Label28.Name = "Label28"
+        Me.Label28.Size = New System.Drawing.Size(144, 32)
+        Me.Label28.TabIndex = 24
+        Me.Label28.Text = "Weld strength"
+        '
+        'TabPage9
+        '
+        Me.TabPage9.Controls.Add(Me.Label11)
+        Me.TabPage9.Controls.Add(Me.gapTextBox)
+        Me.TabPage9.Controls.Add(Me.Label9)
+        Me.TabPage9.Controls.Add(Me.bplate_flangeTextBox)
+        Me.TabPage9.Controls.Add(Me.aplate_flangeTextBox)
+        Me.TabPage9.Controls.Add(Me.tplate_flangeTextBox)
+        Me.TabPage9.Controls.Add(Me.tplate_webTextBox)
+        Me.TabPage9.Controls.Add(Me.bplate_webTextBox)
+        Me.TabPage9.Controls.Add(Me.aplate_webTextBox)
+        Me.TabPage9.Controls.Add(Me.PictureBox4)
+        Me.TabPage9.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage9.Name = "TabPage9"
+        Me.TabPage9.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage9.TabIndex = 7
+        Me.TabPage9.Text = "General"
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(292, 432)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(32, 23)
+        Me.Label11.TabIndex = 9
+        Me.Label11.Text = "mm"
+        '
+        'gapTextBox
+        '
+        Me.gapTextBox.Location = New System.Drawing.Point(222, 429)
+        Me.gapTextBox.Name = "gapTextBox"
+        Me.gapTextBox.Size = New System.Drawing.Size(64, 20)
+        Me.gapTextBox.TabIndex = 8
+        '
+        'Label9
+        '
+        Me.Label9.Location = New System.Drawing.Point(8, 424)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(208, 23)
+        Me.Label9.TabIndex = 7
+        Me.Label9.Text = "Gap between connected member"
+        Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'bplate_flangeTextBox
+        '
+        Me.bplate_flangeTextBox.Location = New System.Drawing.Point(0, 118)
+        Me.bplate_flangeTextBox.Name = "bplate_flangeTextBox"
+        Me.bplate_flangeTextBox.Size = New System.Drawing.Size(28, 20)
+        Me.bplate_flangeTextBox.TabIndex = 6
+        '
+        'aplate_flangeTextBox
+        '
+        Me.aplate_flangeTextBox.Location = New System.Drawing.Point(110, 101)
+        Me.aplate_flangeTextBox.Name = "aplate_flangeTextBox"
+        Me.aplate_flangeTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.aplate_flangeTextBox.TabIndex = 5
+        '
+        'tplate_flangeTextBox
+        '
+        Me.tplate_flangeTextBox.Location = New System.Drawing.Point(309, 136)
+        Me.tplate_flangeTextBox.Name = "tplate_flangeTextBox"
+        Me.tplate_flangeTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.tplate_flangeTextBox.TabIndex = 4
+        '
+        'tplate_webTextBox
+        '
+        Me.tplate_webTextBox.Location = New System.Drawing.Point(11, 304)
+        Me.tplate_webTextBox.Name = "tplate_webTextBox"
+        Me.tplate_webTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.tplate_webTextBox.TabIndex = 3
+        '
+        'bplate_webTextBox
+        '
+        Me.bplate_webTextBox.Location = New System.Drawing.Point(280, 212)
+        Me.bplate_webTextBox.Name = "bplate_webTextBox"
+        Me.bplate_webTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.bplate_webTextBox.TabIndex = 2
+        '
+        'aplate_webTextBox
+        '
+        Me.aplate_webTextBox.Location = New System.Drawing.Point(152, 170)
+        Me.aplate_webTextBox.Name = "aplate_webTextBox"
+        Me.aplate_webTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.aplate_webTextBox.TabIndex = 1
+        '
+        'PictureBox4
+        '
+        Me.PictureBox4.BackColor = System.Drawing.Color.White
+        Me.PictureBox4.Image = CType(resources.GetObject("PictureBox4.Image"), System.Drawing.Image)
+        Me.PictureBox4.Location = New System.Drawing.Point(5, 64)
+        Me.PictureBox4.Name = "PictureBox4"
+        Me.PictureBox4.Size = New System.Drawing.Size(342, 320)
+        Me.PictureBox4.TabIndex = 0
+        Me.PictureBox4.TabStop = False
+        '
+        'TabPage2
+        '
+        Me.TabPage2.Controls.Add(Me.Label6)
+        Me.TabPage2.Controls.Add(Me.MemberControl1)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage2.TabIndex = 1
+        Me.TabPage2.Text = "Beam"
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(90, 85)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(54, 66)
+        Me.Label6.TabIndex = 6
+        '
+        'MemberControl1
+        '
+        Me.MemberControl1.Location = New System.Drawing.Point(24, 24)
+        Me.MemberControl1.Name = "MemberControl1"
+        Me.MemberControl1.Size = New System.Drawing.Size(296, 146)
+        Me.MemberControl1.TabIndex = 0
+        '
+        'TabPage4
+        '
+        Me.TabPage4.Controls.Add(Me.PictureBox1)
+        Me.TabPage4.Controls.Add(Me.PlateBolts1)
+        Me.TabPage4.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage4.Name = "TabPage4"
+        Me.TabPage4.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage4.TabIndex = 3
+        Me.TabPage4.Text = "End plate"
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
+        Me.PictureBox1.Location = New System.Drawing.Point(48, 16)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(256, 216)
+        Me.PictureBox1.TabIndex = 1
+        Me.PictureBox1.TabStop = False
+        '
+        'PlateBolts1
+        '
+        Me.PlateBolts1.Location = New System.Drawing.Point(0, 232)
+        Me.PlateBolts1.Name = "PlateBolts1"
+        Me.PlateBolts1.Size = New System.Drawing.Size(348, 400)
+        Me.PlateBolts1.TabIndex = 0
+        '
+        'TabPage3
+        '
+        Me.TabPage3.Controls.Add(Me.BoltsControl1)
+        Me.TabPage3.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage3.TabIndex = 2
+        Me.TabPage3.Text = "Bolts"
+        '
+        'BoltsControl1
+        '
+        Me.BoltsControl1.Location = New System.Drawing.Point(32, 24)
+        Me.BoltsControl1.Name = "BoltsControl1"
+        Me.BoltsControl1.Size = New System.Drawing.Size(280, 184)
+        Me.BoltsControl1.TabIndex = 0
+        '
+        'TabPage7
+        '
+        Me.TabPage7.Controls.Add(Me.PictureBox3)
+        Me.TabPage7.Controls.Add(Me.PlateBolts2)
+        Me.TabPage7.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage7.Name = "TabPage7"
+        Me.TabPage7.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage7.TabIndex = 5
+        Me.TabPage7.Text = "TabPage7"
+        '
+        'PictureBox3
+        '
+        Me.PictureBox3.Image = CType(resources.GetObject("PictureBox3.Image"), System.Drawing.Image)
+        Me.PictureBox3.Location = New System.Drawing.Point(40, 8)
+        Me.PictureBox3.Name = "PictureBox3"
+        Me.PictureBox3.Size = New System.Drawing.Size(264, 248)
+        Me.PictureBox3.TabIndex = 1
+        Me.PictureBox3.TabStop = False
+        '
+        'PlateBolts2
+        '
+        Me.PlateBolts2.Location = New System.Drawing.Point(0, 256)
+        Me.PlateBolts2.Name = "PlateBolts2"
+        Me.PlateBolts2.Size = New System.Drawing.Size(348, 400)
+        Me.PlateBolts2.TabIndex = 0
+        '
+        'TabPage8
+        '
+        Me.TabPage8.Controls.Add(Me.BoltsControl2)
+        Me.TabPage8.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage8.Name = "TabPage8"
+        Me.TabPage8.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage8.TabIndex = 6
+        Me.TabPage8.Text = "TabPage8"
+        '
+        'BoltsControl2
+        '
+        Me.BoltsControl2.Location = New System.Drawing.Point(32, 16)
+        Me.BoltsControl2.Name = "BoltsControl2"
+        Me.BoltsControl2.Size = New System.Drawing.Size(280, 184)
+        Me.BoltsControl2.TabIndex = 0
+        '
+        'TabPage5
+        '
+        Me.TabPage5.Controls.Add(Me.LeftWeldsCheckBox)
+        Me.TabPage5.Controls.Add(Me.GroupBox5)
+        Me.TabPage5.Location = New System.Drawing.Point(4, 49)
+        Me.TabPage5.Name = "TabPage5"
+        Me.TabPage5.Size = New System.Drawing.Size(348, 563)
+        Me.TabPage5.TabIndex = 4
+        Me.TabPage5.Text = "Welds"
+        '
+        'LeftWeldsCheckBox
+        '
+        Me.LeftWeldsCheckBox.Location = New System.Drawing.Point(24, 32)
+        Me.LeftWeldsCheckBox.Name = "LeftWeldsCheckBox"
+        Me.LeftWeldsCheckBox.Size = New System.Drawing.Size(304, 40)
+        Me.LeftWeldsCheckBox.TabIndex = 5
+        Me.LeftWeldsCheckBox.Text = "Steel plates welded to left beam"
+        '
+        'GroupBox5
+        '
+        Me.GroupBox5.Controls.Add(Me.Label23)
+        Me.GroupBox5.Controls.Add(Me.Label22)
+        Me.GroupBox5.Controls.Add(Me.aflTextBox)
+        Me.GroupBox5.Controls.Add(Me.awTextBox)
+        Me.GroupBox5.Controls.Add(Me.PictureBox2)
+        Me.GroupBox5.Location = New System.Drawing.Point(24, 88)
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Size = New System.Drawing.Size(304, 320)
+        Me.GroupBox5.TabIndex = 15
+        Me.GroupBox5.TabStop = False
+        Me.GroupBox5.Visible = False
+        '
+        'Label23
+        '
+        Me.Label23.BackColor = System.Drawing.Color.White
+        Me.Label23.Location = New System.Drawing.Point(144, 27)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(24, 23)
+        Me.Label23.TabIndex = 4
+        Me.Label23.Text = "mm"
+        '
+        'Label22
+        '
+        Me.Label22.BackColor = System.Drawing.Color.White
+        Me.Label22.Location = New System.Drawing.Point(210, 265)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Size = New System.Drawing.Size(24, 23)
+        Me.Label22.TabIndex = 3
+        Me.Label22.Text = "mm"
+        '
+        'aflTextBox
+        '
+        Me.aflTextBox.Location = New System.Drawing.Point(112, 35)
+        Me.aflTextBox.Name = "aflTextBox"
+        Me.aflTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.aflTextBox.TabIndex = 2
+        '
+        'awTextBox
+        '
+        Me.awTextBox.Location = New System.Drawing.Point(178, 265)
+        Me.awTextBox.Name = "awTextBox"
+        Me.awTextBox.Size = New System.Drawing.Size(32, 20)
+        Me.awTextBox.TabIndex = 1
+        '
+        'PictureBox2
+        '
+        Me.PictureBox2.BackColor = System.Drawing.Color.White
+        Me.PictureBox2.Image = CType(resources.GetObject("PictureBox2.Image"), System.Drawing.Image)
+        Me.PictureBox2.Location = New System.Drawing.Point(24, 16)
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Size = New System.Drawing.Size(264, 288)
+        Me.PictureBox2.TabIndex = 0
+        Me.PictureBox2.TabStop = False
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Button2)
+        Me.GroupBox2.Controls.Add(Me.Button1)
+        Me.GroupBox2.Location = New System.Drawing.Point(473, 6)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(112, 160)
+        Me.GroupBox2.TabIndex = 13
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "Actions"
+        '
+        'Button2
+        '
+        Me.Button2.Enabled = False
+        Me.Button2.Location = New System.Drawing.Point(8, 104)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(96, 32)
+        Me.Button2.TabIndex = 1
+        Me.Button2.Text = "Predesign"
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(8, 40)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(96, 32)
+        Me.Button1.TabIndex = 0
+        Me.Button1.Text = "Calculate"
+        '
+        'SaveDXFFile
+        '
+        Me.SaveDXFFile.Filter = "*.dxf|*.dxf"
+        '
+        'TabControl2
+        '
+        Me.TabControl2.Alignment = System.Windows.Forms.TabAlignment.Left
+        Me.TabControl2.Appearance = System.Windows.Forms.TabAppearance.Buttons
+        Me.TabControl2.Controls.Add(Me.TabPage6)
+        Me.TabControl2.ItemSize = New System.Drawing.Size(19, 19)
+        Me.TabControl2.Location = New System.Drawing.Point(675, 6)
+        Me.TabControl2.Multiline = True
+        Me.TabControl2.Name = "TabControl2"
+        Me.TabControl2.SelectedIndex = 0
+        Me.TabControl2.Size = New System.Drawing.Size(23, 160)
+        Me.TabControl2.TabIndex = 14
+        '
+        'TabPage6
+        '
+        Me.TabPage6.Controls.Add(Me.InputErrors1)
+        Me.TabPage6.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.TabPage6.Location = New System.Drawing.Point(74, 4)
+        Me.TabPage6.Name = "TabPage6"
+        Me.TabPage6.Size = New System.Drawing.Size(0, 152)
+        Me.TabPage6.TabIndex = 0
+        Me.TabPage6.Text = "Input Errors"
+        '
+        'InputErrors1
+        '
+        Me.InputErrors1.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.InputErrors1.Location = New System.Drawing.Point(-130, 4)
+        Me.InputErrors1.Name = "InputErrors1"
+        Me.InputErrors1.Size = New System.Drawing.Size(277, 144)
+        Me.InputErrors1.TabIndex = 11
+        '
+        'Button5
+        '
+        Me.Button5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
+        Me.Button5.Location = New System.Drawing.Point(632, 8)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(96, 23)
+        Me.Button5.TabIndex = 16
+        Me.Button5.Text = "Button5"
+        Me.Button5.Visible = False
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem1, Me.MenuItem10, Me.MenuItem14, Me.MenuItem8})
+        Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
+        Me.MainMenu1.Name = "MainMenu1"
+        Me.MainMenu1.Size = New System.Drawing.Size(1075, 24)
+        Me.MainMenu1.TabIndex = 18
+        Me.MainMenu1.Text = "MenuStrip1"
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.ToolStripMenuItem1, Me.MenuItem9})
+        Me.MenuItem1.Name = "MenuItem1"
+        Me.MenuItem1.Size = New System.Drawing.Size(37, 20)
+        Me.MenuItem1.Text = "File"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Name = "MenuItem3"
+        Me.MenuItem3.Size = New System.Drawing.Size(143, 22)
+        Me.MenuItem3.Text = "Open"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Name = "MenuItem4"
+        Me.MenuItem4.Size = New System.Drawing.Size(143, 22)
+        Me.MenuItem4.Text = "Save As"
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Name = "MenuItem5"
+        Me.MenuItem5.Size = New System.Drawing.Size(143, 22)
+        Me.MenuItem5.Text = "Save"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Name = "MenuItem6"
+        Me.MenuItem6.Size = New System.Drawing.Size(143, 22)
+        Me.MenuItem6.Text = "Export to .dxf"
+        '
+        'ToolStripMenuItem1
+        '
+        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(140, 6)
+        '
+        'MenuItem9
+        '
+        Me.MenuItem9.Name = "MenuItem9"
+        Me.MenuItem9.Size = New System.Drawing.Size(143, 22)
+        Me.MenuItem9.Text = "Exit"
+        '
+        'MenuItem10
+        '
+        Me.MenuItem10.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem11, Me.MenuItem12})
+        Me.MenuItem10.Name = "MenuItem10"
+        Me.MenuItem10.Size = New System.Drawing.Size(81, 20)
+        Me.MenuItem10.Text = "Connection"
+        '
+        'MenuItem11
+        '
+        Me.MenuItem11.Name = "MenuItem11"
+        Me.MenuItem11.Size = New System.Drawing.Size(140, 22)
+        Me.MenuItem11.Text = "Calculate"
+        '
+        'MenuItem12
+        '
+        Me.MenuItem12.Name = "MenuItem12"
+        Me.MenuItem12.Size = New System.Drawing.Size(140, 22)
+        Me.MenuItem12.Text = "Show results"
+        '
+        'MenuItem14
+        '
+        Me.MenuItem14.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem15, Me.MenuItem16})
+        Me.MenuItem14.Name = "MenuItem14"
+        Me.MenuItem14.Size = New System.Drawing.Size(71, 20)
+        Me.MenuItem14.Text = "Language"
+        '
+        'MenuItem15
+        '
+        Me.MenuItem15.Checked = True
+        Me.MenuItem15.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.MenuItem15.Name = "MenuItem15"
+        Me.MenuItem15.Size = New System.Drawing.Size(112, 22)
+        Me.MenuItem15.Text = "Greek"
+        '
+        'MenuItem16
+        '
+        Me.MenuItem16.Name = "MenuItem16"
+        Me.MenuItem16.Size = New System.Drawing.Size(112, 22)
+        Me.MenuItem16.Text = "English"
+        '
+        'MenuItem8
+        '
+        Me.MenuItem8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem18, Me.MenuItem17, Me.ToolStripMenuItem3, Me.ToolStripMenuItem2, Me.MenuItem13})
+        Me.MenuItem8.Name = "MenuItem8"
+        Me.MenuItem8.Size = New System.Drawing.Size(44, 20)
+        Me.MenuItem8.Text = "Help"
+        '
+        'MenuItem18
+        '
+        Me.MenuItem18.Name = "MenuItem18"
+        Me.MenuItem18.ShortcutKeys = System.Windows.Forms.Keys.F1
+        Me.MenuItem18.Size = New System.Drawing.Size(306, 22)
+        Me.MenuItem18.Text = "User Manual"
+        '
+        'MenuItem17
+        '
+        Me.MenuItem17.Name = "MenuItem17"
+        Me.MenuItem17.Size = New System.Drawing.Size(306, 22)
+        Me.MenuItem17.Text = "Analysis reference and verification examples"
+        '
+        'ToolStripMenuItem3
+        '
+        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
+        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(306, 22)
+        Me.ToolStripMenuItem3.Text = "TechNotes"
+        '
+        'ToolStripMenuItem2
+        '
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(303, 6)
+        '
+        'MenuItem13
+        '
+        Me.MenuItem13.Name = "MenuItem13"
+        Me.MenuItem13.Size = New System.Drawing.Size(306, 22)
+        Me.MenuItem13.Text = "About"
+        '
+        'toolbar1
+        '
+        Me.toolbar1.ImageList = Me.ImageList1
+        Me.toolbar1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenFile, Me.SaveFile, Me._DXF, Me.ShowResults, Me.Label1, Me.ProjectTextBox, Me.Label2, Me.ConnectionTextBox})
+        Me.toolbar1.Location = New System.Drawing.Point(0, 24)
+        Me.toolbar1.Name = "toolbar1"
+        Me.toolbar1.Size = New System.Drawing.Size(1075, 25)
+        Me.toolbar1.TabIndex = 19
+        '
+        'OpenFile
+        '
+        Me.OpenFile.ImageIndex = 1
+        Me.OpenFile.Name = "OpenFile"
+        Me.OpenFile.Size = New System.Drawing.Size(23, 22)
+        Me.OpenFile.Tag = "OpenFile"
+        Me.OpenFile.ToolTipText = "Open Model"
+        '
+        'SaveFile
+        '
+        Me.SaveFile.ImageIndex = 3
+        Me.SaveFile.Name = "SaveFile"
+        Me.SaveFile.Size = New System.Drawing.Size(23, 22)
+        Me.SaveFile.Tag = "SaveFile"
+        Me.SaveFile.ToolTipText = "Save Model"
+        '
+        '_DXF
+        '
+        Me._DXF.ImageIndex = 6
+        Me._DXF.Name = "_DXF"
+        Me._DXF.Size = New System.Drawing.Size(23, 22)
+        Me._DXF.Tag = "DXF"
+        Me._DXF.ToolTipText = "Export to .dxf"
+        '
+        'ShowResults
+        '
+        Me.ShowResults.ImageIndex = 5
+        Me.ShowResults.Name = "ShowResults"
+        Me.ShowResults.Size = New System.Drawing.Size(23, 22)
+        Me.ShowResults.Tag = "ShowResults"
+        Me.ShowResults.ToolTipText = "Show Results"
+        '
+        'Label1
+        '
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(88, 22)
+        Me.Label1.Text = "Project's name:"
+        '
+        'ProjectTextBox
+        '
+        Me.ProjectTextBox.BackColor = System.Drawing.Color.White
+        Me.ProjectTextBox.Name = "ProjectTextBox"
+        Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        '
+        'Label2
+        '
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(113, 22)
+        Me.Label2.Text = "Connection's name:"
+        '
+        'ConnectionTextBox
+        '
+        Me.ConnectionTextBox.Name = "ConnectionTextBox"
+        Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 49)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        '
+        'SplitContainer1.Panel1
+        '
+        Me.SplitContainer1.Panel1.Controls.Add(Me.GroupBox1)
+        '
+        'SplitContainer1.Panel2
+        '
+        Me.SplitContainer1.Panel2.AutoScroll = True
+        Me.SplitContainer1.Panel2.Controls.Add(Me.TabControl2)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.GroupBox2)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.LoadCasesGrid1)
+        Me.SplitContainer1.Size = New System.Drawing.Size(1075, 635)
+        Me.SplitContainer1.SplitterDistance = 369
+        Me.SplitContainer1.TabIndex = 20
+        '
+        'LoadCasesGrid1
+        '
+        Me.LoadCasesGrid1.Location = New System.Drawing.Point(41, 14)
+        Me.LoadCasesGrid1.Name = "LoadCasesGrid1"
+        Me.LoadCasesGrid1.Size = New System.Drawing.Size(416, 160)
+        Me.LoadCasesGrid1.TabIndex = 12
+        '
+        'Form1
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1075, 684)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.toolbar1)
+        Me.Controls.Add(Me.MainMenu1)
+        Me.Controls.Add(Me.Button5)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "Form1"
+        Me.Text = "Form1"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.GroupBox1.ResumeLayout(False)
+        Me.TabControl1.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox4.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.TabPage9.ResumeLayout(False)
+        Me.TabPage9.PerformLayout()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabPage2.ResumeLayout(False)
+        Me.TabPage4.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabPage3.ResumeLayout(False)
+        Me.TabPage7.ResumeLayout(False)
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabPage8.ResumeLayout(False)
+        Me.TabPage5.ResumeLayout(False)
+        Me.GroupBox5.ResumeLayout(False)
+        Me.GroupBox5.PerformLayout()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.TabControl2.ResumeLayout(False)
+        Me.TabPage6.ResumeLayout(False)
+        Me.MainMenu1.ResumeLayout(False)
+        Me.MainMenu1.PerformLayout()
+        Me.toolbar1.ResumeLayout(False)
+        Me.toolbar1.PerformLayout()
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
