@@ -117,7 +117,7 @@ namespace FileLoaders.Libs.Sections
             {
                 // The path is always relative to the startup folder, so an absolute FileName is
                 // still prefixed with it.
-                InputStream = new System.IO.FileStream(Application.StartupPath + "\\" + FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
+                InputStream = new System.IO.FileStream(Application.StartupPath + Path.DirectorySeparatorChar + FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
 
                 BReader = new System.IO.BinaryReader(InputStream);
 
@@ -466,7 +466,7 @@ namespace FileLoaders.Libs.Sections
             try
             {
                 // The text is decoded with the system's ANSI code page.
-                SReader = new System.IO.StreamReader(Application.StartupPath + "\\" + FileName, System.Text.Encoding.Default);
+                SReader = new System.IO.StreamReader(Application.StartupPath + Path.DirectorySeparatorChar + FileName, System.Text.Encoding.Default);
                 // The first five lines are header lines and are skipped unread.
                 SReader.ReadLine();
 
