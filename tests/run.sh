@@ -3,7 +3,7 @@
 set -eo pipefail
 cd "$(dirname "$0")/.."
 need=""
-for p in mono-complete xvfb xauth libtaoframework-opengl3.0-cil libgl1-mesa-dri; do
+for p in mono-complete gcc xvfb xauth libtaoframework-opengl3.0-cil libgl1-mesa-dri; do
   dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then

@@ -306,11 +306,11 @@ Partial Public Class Form1
 
         If CentralizePlateOnFootingCheckBox.Checked Then
             Connection.Data.CentralizePlateOnFooting = True
-            ' Centres the plate: footing 1200 and plate height 500 give br = 350. EndCurrentEdit
+            ' Centres the plate: footing 1200 and plate width 500 give br = 350. EndCurrentEdit
             ' pushes the text into the bound data before the error check and redraw read it.
-            brTextBox.Text = Math.Round((Connection.Data.af - Connection.Data.BasePlate.height) / 2.0, 1)
+            brTextBox.Text = Math.Round((Connection.Data.bf - Connection.Data.BasePlate.width) / 2.0, 1)
             brTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-            arTextBox.Text = Math.Round((Connection.Data.bf - Connection.Data.BasePlate.width) / 2.0, 1)
+            arTextBox.Text = Math.Round((Connection.Data.af - Connection.Data.BasePlate.height) / 2.0, 1)
             arTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
             brTextBox.Enabled = False
             arTextBox.Enabled = False

@@ -624,7 +624,7 @@ Partial Public Class Form1
             Connection.Data.SquarePlateAnchorage = False
             ' Image.FromFile reads from a Resources folder next to the executable. It throws if
             ' the file is missing, and keeps the file open while the image is in use.
-            PictureBox4.Image = Image.FromFile(Application.StartupPath + "\Resources\linear.jpg")
+            PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "linear.jpg"))
 
         ElseIf AnchorageΤype1.Checked Then
             DNutAnchorageTextBox.Enabled = False
@@ -639,7 +639,7 @@ Partial Public Class Form1
             Connection.Data.NutAnchorage = False
             Connection.Data.CircPlateAnchorage = False
             Connection.Data.SquarePlateAnchorage = False
-            PictureBox4.Image = Image.FromFile(Application.StartupPath + "\Resources\hooked.jpg")
+            PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "hooked.jpg"))
         ElseIf AnchorageΤype2.Checked Then
             ' Only the nut anchorage uses DNutAnchorage. The plate inputs stay disabled.
             DNutAnchorageTextBox.Enabled = True
@@ -654,7 +654,7 @@ Partial Public Class Form1
             Connection.Data.NutAnchorage = True
             Connection.Data.CircPlateAnchorage = False
             Connection.Data.SquarePlateAnchorage = False
-            PictureBox4.Image = Image.FromFile(Application.StartupPath + "\Resources\bybolt.jpg")
+            PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "bybolt.jpg"))
         ElseIf AnchorageΤype3.Checked Then
             DNutAnchorageTextBox.Enabled = False
             ' The circular plate type uses its diameter, thickness and steel quality fields.
@@ -670,7 +670,7 @@ Partial Public Class Form1
             Connection.Data.CircPlateAnchorage = True
             Connection.Data.SquarePlateAnchorage = False
             ' Circular and square plate anchorages show the same picture, byplate.jpg.
-            PictureBox4.Image = Image.FromFile(Application.StartupPath + "\Resources\byplate.jpg")
+            PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
         ElseIf AnchorageΤype4.Checked Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -685,7 +685,7 @@ Partial Public Class Form1
             Connection.Data.NutAnchorage = False
             Connection.Data.CircPlateAnchorage = False
             Connection.Data.SquarePlateAnchorage = True
-            PictureBox4.Image = Image.FromFile(Application.StartupPath + "\Resources\byplate.jpg")
+            PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
         End If
         ' DataChanged is set even when no branch matched.
         DataChanged = True

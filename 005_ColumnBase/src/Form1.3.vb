@@ -33,7 +33,7 @@ Partial Public Class Form1
             Data.SquarePlateAnchorage = False
             ' Image.FromFile throws if the file is absent from Resources under the startup folder.
             ' The file stays locked while the image is in use.
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\linear.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "linear.jpg"))
         ElseIf AnchorageΤype1.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -47,7 +47,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\hooked.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "hooked.jpg"))
         ElseIf AnchorageΤype2.Checked = True Then
             ' Nut anchorage needs only the nut diameter. The plate sizes and plate steel grades
             ' stay disabled.
@@ -64,7 +64,7 @@ Partial Public Class Form1
             Data.NutAnchorage = True
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\bybolt.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "bybolt.jpg"))
 
 
         ElseIf AnchorageΤype3.Checked = True Then
@@ -84,7 +84,7 @@ Partial Public Class Form1
             Data.CircPlateAnchorage = True
             Data.SquarePlateAnchorage = False
             ' Circular and square plate anchorage share the same picture.
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         ElseIf AnchorageΤype4.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
@@ -100,7 +100,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = True
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         End If
 
@@ -128,7 +128,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\linear.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "linear.jpg"))
         ElseIf AnchorageΤype1.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -142,7 +142,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\hooked.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "hooked.jpg"))
         ElseIf AnchorageΤype2.Checked = True Then
             DNutAnchorageTextBox.Enabled = True
             DcircplateAnchorageTextbox.Enabled = False
@@ -157,7 +157,7 @@ Partial Public Class Form1
             Data.NutAnchorage = True
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\bybolt.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "bybolt.jpg"))
 
 
         ElseIf AnchorageΤype3.Checked = True Then
@@ -174,7 +174,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = True
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         ElseIf AnchorageΤype4.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
@@ -190,7 +190,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = True
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         End If
 
@@ -214,7 +214,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\linear.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "linear.jpg"))
         ElseIf AnchorageΤype1.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -228,7 +228,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\hooked.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "hooked.jpg"))
         ElseIf AnchorageΤype2.Checked = True Then
             DNutAnchorageTextBox.Enabled = True
             DcircplateAnchorageTextbox.Enabled = False
@@ -243,7 +243,7 @@ Partial Public Class Form1
             Data.NutAnchorage = True
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\bybolt.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "bybolt.jpg"))
 
 
         ElseIf AnchorageΤype3.Checked = True Then
@@ -260,7 +260,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = True
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         ElseIf AnchorageΤype4.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
@@ -276,7 +276,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = True
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         End If
 
@@ -301,7 +301,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\linear.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "linear.jpg"))
         ElseIf AnchorageΤype1.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -315,7 +315,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\hooked.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "hooked.jpg"))
         ElseIf AnchorageΤype2.Checked = True Then
             DNutAnchorageTextBox.Enabled = True
             DcircplateAnchorageTextbox.Enabled = False
@@ -330,7 +330,7 @@ Partial Public Class Form1
             Data.NutAnchorage = True
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\bybolt.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "bybolt.jpg"))
 
 
         ElseIf AnchorageΤype3.Checked = True Then
@@ -347,7 +347,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = True
             Data.SquarePlateAnchorage = False
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         ElseIf AnchorageΤype4.Checked = True Then
             DNutAnchorageTextBox.Enabled = False
@@ -363,7 +363,7 @@ Partial Public Class Form1
             Data.NutAnchorage = False
             Data.CircPlateAnchorage = False
             Data.SquarePlateAnchorage = True
-            PictureBox4.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\byplate.jpg")
+            PictureBox4.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
 
         End If
 
@@ -626,24 +626,24 @@ Partial Public Class Form1
         BaseplateBolts1.ValidateDistances()
         BaseplateBolts1.values.CopyTo(Data.BasePlate)
         If p.isI = True Or p.isH = True Then
-            PictureBox1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\degreesTaf.jpg")
-            PictureBox3.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\footingTaf.jpg")
-            PictureBox2.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\diplo_taf_welds.jpg")
+            PictureBox1.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesTaf.jpg"))
+            PictureBox3.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingTaf.jpg"))
+            PictureBox2.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "diplo_taf_welds.jpg"))
             aflTextBox.Location = New System.Drawing.Point(197, 28)
             Label23.Location = New System.Drawing.Point(234, 35)
             awTextBox.Location = New System.Drawing.Point(142, 69)
             Label22.Location = New System.Drawing.Point(174, 77)
         ElseIf p.isO = True Then
-            PictureBox1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\degreesTubo.jpg")
-            PictureBox3.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\footingTubo.jpg")
-            PictureBox2.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\rectangular_taf_welds.jpg")
+            PictureBox1.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesTubo.jpg"))
+            PictureBox3.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingTubo.jpg"))
+            PictureBox2.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "rectangular_taf_welds.jpg"))
             aflTextBox.Location = New System.Drawing.Point(146, 21)
             Label23.Location = New System.Drawing.Point(183, 28)
             awTextBox.Location = New System.Drawing.Point(226, 124)
             Label22.Location = New System.Drawing.Point(258, 132)
         ElseIf p.isO2 = True Then
-            PictureBox3.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\footingCirc.jpg")
-            PictureBox1.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\degreesCirc.jpg")
+            PictureBox3.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingCirc.jpg"))
+            PictureBox1.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesCirc.jpg"))
         End If
         GetInputErrors()
         ExecuteCommand("Draw")

@@ -59,8 +59,8 @@ Partial Public Class Form1
             ' X\Y\Z, root is X\Y and the path is X\data.lic. If the startup path holds fewer than
             ' two backslashes, LastIndexOf returns -1 and Substring throws, which the Catch turns
             ' into the no-licence result.
-            Dim root As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-            Dim path As String = root.Substring(0, root.LastIndexOf("\")) + "\" + "data.lic"
+            Dim root As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            Dim path As String = root.Substring(0, root.LastIndexOf(IO.Path.DirectorySeparatorChar)) + IO.Path.DirectorySeparatorChar + "data.lic"
             Dim res As Boolean
             Dim val As New Validator
             res = val.Validate(path)
@@ -286,9 +286,9 @@ Partial Public Class Form1
         ' Runs on the values just loaded, after the shape flags and projected sizes are set.
         BaseplateBolts1.ValidateDistances()
         If vals.isI = True Or vals.isH = True Then
-            PictureBox1.Image = Image.FromFile(Application.StartupPath + "\Resources\degreesTaf.jpg")
-            PictureBox3.Image = Image.FromFile(Application.StartupPath + "\Resources\footingTaf.jpg")
-            PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\diplo_taf_welds.jpg")
+            PictureBox1.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesTaf.jpg"))
+            PictureBox3.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingTaf.jpg"))
+            PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "diplo_taf_welds.jpg"))
             ' These fixed pixel positions place aflTextBox, awTextBox, Label22 and Label23 for
             ' this sketch. They have to move with any change to the image.
             aflTextBox.Location = New System.Drawing.Point(192, 32)
@@ -296,16 +296,16 @@ Partial Public Class Form1
             Label22.Location = New System.Drawing.Point(224, 40)
             Label23.Location = New System.Drawing.Point(176, 128)
         ElseIf vals.isO = True Then
-            PictureBox1.Image = Image.FromFile(Application.StartupPath + "\Resources\degreesTubo.jpg")
-            PictureBox3.Image = Image.FromFile(Application.StartupPath + "\Resources\footingTubo.jpg")
-            PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\rectangular_taf_welds.jpg")
+            PictureBox1.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesTubo.jpg"))
+            PictureBox3.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingTubo.jpg"))
+            PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "rectangular_taf_welds.jpg"))
             aflTextBox.Location = New System.Drawing.Point(160, 248)
             awTextBox.Location = New System.Drawing.Point(200, 64)
             Label22.Location = New System.Drawing.Point(232, 72)
             Label23.Location = New System.Drawing.Point(192, 256)
         ElseIf vals.isO2 = True Then
-            PictureBox3.Image = Image.FromFile(Application.StartupPath + "\Resources\footingCirc.jpg")
-            PictureBox1.Image = Image.FromFile(Application.StartupPath + "\Resources\degreesCirc.jpg")
+            PictureBox3.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "footingCirc.jpg"))
+            PictureBox1.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "degreesCirc.jpg"))
         End If
         LoadCasesGrid1.LoadValues(Connection.LoadCases)
         Dim i As Integer = 0

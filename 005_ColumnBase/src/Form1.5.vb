@@ -143,14 +143,6 @@ Partial Public Class Form1
                 Else : TextBox8.ForeColor = Color.Black
                 End If
 
-                TextBox5.Text = Math.Round(.BearingStrength_yy, 3)
-                TextBox6.Text = Math.Round(.Bearing_yyCapacity, 3)
-                If .BearingCapacity > 1 Then
-                    TextBox6.ForeColor = Color.Red
-
-                Else : TextBox6.ForeColor = Color.Black
-                End If
-
                 ' Shows Welds_Strength times 100, for example 0.25 shows as 25. The stiffener weld
                 ' boxes use the same factor.
                 TextBox15.Text = Math.Round(.Welds_Strength * 100, 3)
@@ -159,15 +151,6 @@ Partial Public Class Form1
                     TextBox16.ForeColor = Color.Red
 
                 Else : TextBox16.ForeColor = Color.Black
-                End If
-
-                ' Divided by 10 before display, for example 45 shows as 4.5.
-                TextBox17.Text = Math.Round(.FlangeWeldStrength / 10, 3)
-                TextBox18.Text = Math.Round(.FlangeWeldCapacity, 3)
-                If .FlangeWeldCapacity > 1 Then
-                    TextBox18.ForeColor = Color.Red
-
-                Else : TextBox18.ForeColor = Color.Black
                 End If
 
                 TextBox29.Text = Math.Round(.BoltInteractionCapacity, 3)
