@@ -1,0 +1,195 @@
+Imports System.Reflection
+Imports ColumnBase
+Imports UILibrary
+
+''' <summary>
+''' 005_ColumnBase through its Form1 (never shown: its Load shows the 3D view, whose loop never
+''' ends). Handlers are private, so a click is the handler called by name.
+''' </summary>
+Public Class ColumnBaseTests
+
+    Private Shared Function Invoke(ByVal f As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, args)
+    End Function
+
+    Private Shared Sub Click(ByVal f As Form1, ByVal handler As String)
+        Invoke(f, handler, Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' A 500 x 300 x 20 plate under an HE300B-sized column, centred on its footing, with the given
+    ''' load cases (ID, N, Vy, Vz, My, Mz; compression negative).
+    ''' </summary>
+    Private Shared Function NewForm(ByVal ParamArray cases() As LoadCase_biaxial) As Form1
+        Dim f As New Form1
+        With f.Connection.Data
+            .Column.h = 300 : .Column.b = 300 : .Column.tw = 11 : .Column.tf = 19 : .Column.r = 27
+            .Column.fy = 235 : .Column.fu = 360
+            .BasePlate.height = 500 : .BasePlate.width = 300 : .BasePlate.thickness = 20
+            .BasePlate.fy = 235 : .BasePlate.fu = 360
+        End With
+        Dim lc As New ArrayList(cases)
+        f.Connection.LoadCases = lc
+        f.LoadCasesGrid1.LoadValues(lc)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CalculateBiaxialListsFailingCasesAndShowsResults()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", -300, 5, 5, 2000, 1000))
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(New Object() {"lc2"}, f.FailComboBox.Items.Cast(Of Object).ToArray())
+        Assert.Equal("lc2", f.SelectedLoadCaseLabel.Text)
+        ' Column weld design strength, EN 1993-1-8 4.5.3.3: fu / (sqrt(3) bw gM2) = 360 / (1.732 x 0.8 x 1.25)
+        ' = 207.8 N/mm2, shown as 20.785 kN/cm2.
+        Assert.Equal(20.785, CDbl(f.TextBox15.Text), 2)
+        Click(f, "Button4_Click")
+        Assert.Equal("lc1", f.SelectedLoadCaseLabel.Text)
+    End Sub
+
+    <Fact>
+    Public Sub InteractionDiagramShowsEveryCaseCurve()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", -500, 0, 0, 40, 30))
+        f.ExecuteCommand("Calculate")
+        f.ExecuteCommand("InteractionDiagram")
+        Dim d As FunctionPlotting.Form1 = Application.OpenForms.OfType(Of FunctionPlotting.Form1)().Single()
+        Try
+            Assert.Equal(2, d.PointsToPlot.Count)
+            For Each p As EvlaVo.InteractionDiagramValues In d.PointsToPlot
+                Assert.NotEmpty(p.points1)
+                Assert.NotEmpty(p.points2)
+            Next
+            ' Each design point is the case's own |N|, |My|, |Mz|.
+            Dim second As EvlaVo.InteractionDiagramValues = d.PointsToPlot(1)
+            Assert.Equal(New Double() {500, 40, 30}, New Double() {second.N, second.My, second.Mz})
+            Assert.NotEmpty(d.Curve1)
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DesignFootingSizesTheFootingFromTheLoads()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -600, 0, 0, 0, 0))
+        f.AllowableStressTextBox.Text = "150"
+        Click(f, "AllowableStressTextBox_LostFocus")
+        Click(f, "Button5_Click_1")
+        ' Rigid pad with equal overhang t round the 0.5 x 0.3 plate, h = max(0.30, (overhang past the
+        ' 0.3 column) / 2), 25 kN/m3: t = 0.85 gives 2.2 x 2.0 x 0.475, 600 / 4.4 + 25 x 0.475 = 148.2
+        ' <= 150, while t = 0.825 gives 143.1 + 11.6 = 154.7 > 150.
+        Assert.Equal(New Double() {2200, 2000, 500}, New Double() {f.Connection.Data.af, f.Connection.Data.bf, f.Connection.Data.hf})
+        Assert.Equal("2200", f.afTextBox.Text)
+        ' Centred: (2200 - 500) / 2 and (2000 - 300) / 2.
+        Assert.Equal(New Double() {850, 850}, New Double() {f.Connection.Data.ar, f.Connection.Data.br})
+    End Sub
+
+    <Fact>
+    Public Sub AnchorageTypesSwitchTheirInputsAndPicture()
+        Dim f As Form1 = NewForm()
+        Dim before As Image = f.PictureBox4.Image
+        f.AnchorageΤype3.Checked = True
+        Assert.True(f.Connection.Data.CircPlateAnchorage)
+        Assert.False(f.Connection.Data.LinearAnchorage)
+        Assert.True(f.DcircplateAnchorageTextbox.Enabled And f.CircPlateSteelQualityCombobox.Enabled)
+        Assert.False(f.DNutAnchorageTextBox.Enabled Or f.ASquarePlateAnchorageTextBox.Enabled)
+        Assert.NotSame(before, f.PictureBox4.Image)
+        f.AnchorageΤype2.Checked = True
+        Assert.True(f.Connection.Data.NutAnchorage And f.DNutAnchorageTextBox.Enabled)
+        Assert.False(f.Connection.Data.CircPlateAnchorage Or f.DcircplateAnchorageTextbox.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAndOpenKeepTheDesign()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", -250, 1, 2, 3, 4))
+        f.Connection.Data.af = 1700
+        f.Connection.ConnectionName = "CB 1"
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_test.ecb3j05")
+        Invoke(f, "SaveModel", file)
+        Dim g As New Form1
+        Invoke(g, "OpenModel", file)
+        Assert.Equal("1700", g.afTextBox.Text)
+        Assert.Equal("CB 1", g.ConnectionTextBox.Text)
+        Assert.Equal("lc7", CType(g.Connection.LoadCases(0), LoadCase_biaxial).ID)
+        Assert.EndsWith("    " & file, g.Text)
+    End Sub
+
+    <Fact>
+    Public Sub InputErrorSlidesTheErrorPanelInAndOut()
+        Dim f As Form1 = NewForm()
+        f.tgTextBox.Text = "80"
+        f.tgTextBox.Modified = True
+        Click(f, "tgTextBox_LostFocus")
+        ' 80 > 0.2 x min(500, 300) = 60.
+        Assert.Contains("Grout thickness > 0.2 of the smallest width of base plate", f.InputErrors1.Lines.Cast(Of String))
+        For i As Integer = 1 To 10
+            Click(f, "Timer1_Tick")
+        Next
+        Assert.Equal(340, f.TabControl2.Width)
+        f.tgTextBox.Text = "30"
+        f.tgTextBox.Modified = True
+        Click(f, "tgTextBox_LostFocus")
+        For i As Integer = 1 To 10
+            Click(f, "Timer1_Tick")
+        Next
+        Assert.Equal(30, f.TabControl2.Width)
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSwitchesCaptions()
+        Dim f As Form1 = NewForm()
+        Invoke(f, "SwitchToGreek")
+        Assert.Equal("Υπολογισμός", f.Button1.Text)
+        Assert.True(f.MenuItem15.Checked)
+        Invoke(f, "SwitchToEnglish")
+        Assert.Equal("Calculate", f.Button1.Text)
+        Assert.Equal("Column", f.TabPage2.Text)
+        Assert.True(f.MenuItem16.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub DemoModeRecheckFixesTheLoadCases()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("mine", -1, 0, 0, 0, 0))
+        Click(f, "Timer2_Tick")
+        Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCase_biaxial).Select(Function(c) c.ID).ToArray())
+        Assert.False(f.LoadCasesGrid1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub DxfDrawsPlanAndElevation()
+        Dim f As Form1 = NewForm()
+        Dim dxf As New DXF.DXFExport
+        Invoke(f, "DrawDXF", dxf)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_test.dxf")
+        dxf.SaveToFile(file)
+        Dim text As String = IO.File.ReadAllText(file)
+        ' Default anchors: 2 above, 2 x 2 beside, 2 below; each plan view has bolt and washer circles.
+        Assert.True(System.Text.RegularExpressions.Regex.Matches(text, "\nCIRCLE\r?\n").Count >= 16)
+        Assert.Contains("Plan", text)
+        Assert.Contains("Elevation", text)
+    End Sub
+
+    <Fact>
+    Public Sub CentringPlacesThePlateMidFootingOnBothAxes()
+        Dim f As Form1 = NewForm()
+        f.afTextBox.Text = "1200"
+        Click(f, "afTextBox_LostFocus")
+        f.bfTextBox.Text = "1600"
+        Click(f, "bfTextBox_LostFocus")
+        ' ar along the plate height: (1200 - 500) / 2; br along its width: (1600 - 300) / 2.
+        Assert.Equal(350, f.Connection.Data.ar)
+        Assert.Equal(650, f.Connection.Data.br)
+    End Sub
+
+    <Fact>
+    Public Sub GivenAnchorageLengthIsCheckedOnlyWhenNotCalculated()
+        Dim f As Form1 = NewForm()
+        f.Connection.Data.Lb = 5
+        f.CalcLbCheckBox.Checked = False
+        Assert.Contains("Invalid anchorage length", f.InputErrors1.Lines.Cast(Of String))
+        Assert.True(f.GroupBox15.Enabled)
+        f.CalcLbCheckBox.Checked = True
+        Assert.DoesNotContain("Invalid anchorage length", f.InputErrors1.Lines.Cast(Of String))
+        Assert.False(f.GroupBox15.Enabled)
+    End Sub
+
+End Class
