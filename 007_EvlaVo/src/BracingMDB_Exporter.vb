@@ -376,7 +376,7 @@ Public Class BracingMDB_Exporter
     ''' matching row into name2 (the check results). With AllLoadCases False, only load cases whose
     ''' ID equals LoadCaseName are written, and if none match, nothing is inserted.
     ''' </summary>
-    Public Sub Outputs(ByVal name1 As String, ByVal name2 As String, ByVal values As BracingConnection, ByVal AllLoadCases As Boolean, ByVal LoadCaseName As String)
+    Public Sub Outputs(ByVal name1 As String, ByVal name2 As String, ByVal values As BracingConnection, Optional ByVal AllLoadCases As Boolean = True, Optional ByVal LoadCaseName As String = "")
         Conn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dbFile)
         ' Unlike the other methods, name1 and name2 are not wrapped in brackets, so they must be
         ' table names that need no quoting.

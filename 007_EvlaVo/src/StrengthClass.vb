@@ -6,4 +6,5 @@ Public Enum StrengthClass
     ''' </summary>
     NominallyPinned = 2 '--> proposed "zero" strength
     PartialStrength = 3
+    [Partial] = PartialStrength
 End Enum
