@@ -310,6 +310,13 @@ Public Class Form1
 
     End Sub
 
+    ''' <summary>World (kNm, kN) to pixel through the World transform.</summary>
+    Public Function ToDevice(ByVal x As Double, ByVal y As Double) As PointF
+        Dim p() As PointF = {New PointF(x, y)}
+        World.TransformPoints(p)
+        Return p(0)
+    End Function
+
     ''' <summary>
     ''' Draw rebuilds the whole bitmap on every paint. MyBase.OnPaint is not called, so Paint event
     ''' handlers attached to the form are not raised.
