@@ -27,7 +27,7 @@ Public Class BeamColumnDoubleCleatMDB_Exporter
     ''' "C:\Tools\Calc\mdb_templates". If the startup path has no backslash, Substring gets a
     ''' length of -1 and creating the instance throws.
     ''' </summary>
-    Public workDir As String = System.Windows.Forms.Application.StartupPath.Substring(0, System.Windows.Forms.Application.StartupPath.LastIndexOf("\")) + "\mdb_templates"
+    Public workDir As String = System.Windows.Forms.Application.StartupPath.Substring(0, System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\mdb_templates"
 
 #End Region
 

@@ -11,7 +11,7 @@ Public Class BeamColumnPlateMDB_Exporter
     ''' Default template folder is a sibling of the startup folder. For example, a StartupPath
     ''' of "C:\App\bin" gives "C:\App\mdb_templates".
     ''' </summary>
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
     Dim Conn As System.Data.OleDb.OleDbConnection
     Private tmplFilename As String = "BeamColumnPlate.mdb"
     Private connection As BeamColumnPlateConnection

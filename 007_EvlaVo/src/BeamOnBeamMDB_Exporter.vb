@@ -13,7 +13,7 @@ Public Class BeamOnBeamMDB_Exporter
     ''' \bin gives a sibling folder \mdb_templates. A startup path with no backslash makes Substring
     ''' throw.
     ''' </summary>
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
     Private Conn As OleDbConnection
     Private tmplFilename As String = "BeamOnBeam.mdb"
     Private connection As BeamOnBeamConnection

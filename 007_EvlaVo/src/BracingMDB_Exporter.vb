@@ -5,7 +5,7 @@ Public Class BracingMDB_Exporter
     ''' The template folder is mdb_templates beside the startup folder. A startup path of C:\App\bin
     ''' gives C:\App\mdb_templates.
     ''' </summary>
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
     Private Conn As OleDbConnection
     Private tmplFilename As String = "Bracing.mdb"
     Private connection As BracingConnection

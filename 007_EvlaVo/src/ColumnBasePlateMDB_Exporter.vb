@@ -16,7 +16,7 @@ Public Class ColumnBasePlateMDB_Exporter
     Private Conn As OleDbConnection
 
     '   Member variables
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
     ''' <summary>
     ''' This is both the template name and the base of the default output name, "_" &amp;
     ''' tmplFilename.

@@ -11,7 +11,7 @@ Public Class EndPlateBeamColumnMDB_Exporter
 	''' This is the parent of the startup folder plus "\mdb_templates". For example, a startup path
 	''' of "D:\x\bin" gives "D:\x\mdb_templates".
 	''' </summary>
-	Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+	Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
 	Private Conn As OleDbConnection
 	Private tmplFilename As String = "EndPlateBeamColumn.mdb"
 	Private connection As EndPlateBeamColumnConnection

@@ -6,7 +6,7 @@ Public Class EndPlateBeamSplicesMDB_Exporter
     ''' gives C:\App\mdb_templates. If the startup path has no backslash, LastIndexOf returns -1 and
     ''' Substring throws when the object is created.
     ''' </summary>
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates"
     Dim Conn As System.Data.OleDb.OleDbConnection
     Dim tmplFilename As String = "EndPlateBeamSplices.mdb"
     Dim connection As EndPlateBeamSplicesConnection

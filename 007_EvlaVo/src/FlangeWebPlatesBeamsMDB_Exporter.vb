@@ -16,7 +16,7 @@ Public Class FlangeWebPlatesBeamsMDB_Exporter
     ''' C:\App\mdb_templates. It is a public field, and the constructor replaces it when mdb_dir is
     ''' given.
     ''' </summary>
-    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\mdb_templates"
+    Public workDir As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\mdb_templates"
     ''' <summary>
     ''' Each export method replaces this connection and closes it when done, so calls on one
     ''' instance must not run at the same time.
