@@ -49,8 +49,8 @@ Partial Public Class TaoForm
     Dim ortho As Boolean = False
     Dim color_is_black As Boolean = True
     ''' <summary>
-    ''' Only connections 0 to 6 build a model; any other value builds nothing, and view2 and view3
-    ''' then change nothing.
+    ''' Only connections 0 to 9 build a model; any other value builds nothing. view2 and view3
+    ''' have presets for 0 to 6 only.
     ''' </summary>
     Public Sub Draw(ByVal _connection As Integer, ByVal LanguageIsGreek As Boolean)
         connection = _connection
@@ -69,6 +69,12 @@ Partial Public Class TaoForm
                 knot.CreateKnot5(16, 64, 2.0F, 4.0F, 1.0F)
             Case 6
                 knot.CreateKnot6(16, 64, 2.0F, 4.0F, 1.0F)
+            Case 7
+                knot.CreateKnot7(16, 64, 2.0F, 4.0F, 1.0F)
+            Case 8
+                knot.CreateKnot8(16, 64, 2.0F, 4.0F, 1.0F)
+            Case 9
+                knot.CreateKnot9(16, 64, 2.0F, 4.0F, 1.0F)
 
         End Select
         ' Indexes 2, 5 and 9 are separators, so they get no tooltip.
@@ -243,6 +249,12 @@ Partial Public Class TaoForm
                         knot.CreateKnot5(16, 64, 2.0F, 4.0F, 1.0F)
                     Case 6
                         knot.CreateKnot6(16, 64, 2.0F, 4.0F, 1.0F)
+                    Case 7
+                        knot.CreateKnot7(16, 64, 2.0F, 4.0F, 1.0F)
+                    Case 8
+                        knot.CreateKnot8(16, 64, 2.0F, 4.0F, 1.0F)
+                    Case 9
+                        knot.CreateKnot9(16, 64, 2.0F, 4.0F, 1.0F)
 
                 End Select
 
@@ -394,7 +406,8 @@ Partial Public Class TaoForm
 
 
     Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        End
+        ' What End compiles to; the End statement itself is not allowed in a class library.
+        Microsoft.VisualBasic.CompilerServices.ProjectData.EndApp()
 
     End Sub
 
@@ -437,7 +450,7 @@ Partial Public Class TaoForm
     ''' End stops the whole application at once, not just this form.
     ''' </summary>
     Public Sub close_me()
-        End
+        Microsoft.VisualBasic.CompilerServices.ProjectData.EndApp()
     End Sub
 
 End Class

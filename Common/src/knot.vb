@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Math
 Imports Tao.OpenGl.Gl
 
-Partial Module knot
+Partial Public Module knot
     ''' <summary>
     ''' Typed as Object, so member calls bind late at run time.
     ''' </summary>

@@ -1,0 +1,9 @@
+Imports Tao.OpenGl
+
+Partial Module knot
+
+    Public Sub CreateKnot(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
+        ' Model body is written by the 011 helper (end-plate beam splice model).
+    End Sub
+
+End Module
