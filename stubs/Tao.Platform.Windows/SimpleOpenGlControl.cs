@@ -31,6 +31,8 @@ namespace Tao.Platform.Windows
         [DllImport("libX11.so.6")] static extern IntPtr XGetVisualInfo(IntPtr display, IntPtr mask, ref XVisualInfo template, out int count);
         [DllImport("libX11.so.6")] static extern int XFree(IntPtr data);
         [DllImport("libX11.so.6")] static extern int XSync(IntPtr display, bool discard);
+        // Tao.Platform.X11's array overload of glXGetConfig does not return the value, so it is declared here.
+        [DllImport("libGL.so.1")] static extern int glXGetConfig(IntPtr display, IntPtr visualInfo, int attribute, out int value);
         [DllImport("libGL.so.1")] static extern void glFinish();
         [DllImport("libGL.so.1")] static extern int glGetError();
 
@@ -85,11 +87,11 @@ namespace Tao.Platform.Windows
                 throw new InvalidOperationException("No visual information for the control's window.");
             try
             {
-                int[] value = new int[1];
-                Glx.glXGetConfig(display, info, GLX_USE_GL, value);
-                if (value[0] == 0) throw new InvalidOperationException("The window's visual does not support OpenGL.");
-                Glx.glXGetConfig(display, info, GLX_DOUBLEBUFFER, value);
-                doubleBuffered = value[0] != 0;
+                int value;
+                if (glXGetConfig(display, info, GLX_USE_GL, out value) != 0 || value == 0)
+                    throw new InvalidOperationException("The window's visual does not support OpenGL.");
+                glXGetConfig(display, info, GLX_DOUBLEBUFFER, out value);
+                doubleBuffered = value != 0;
                 context = Glx.glXCreateContext(display, info, IntPtr.Zero, true);
             }
             finally { XFree(info); }
