@@ -160,6 +160,12 @@ Namespace DXF
                 s = CDbl(value).ToString("0.0#####", CultureInfo.InvariantCulture)
             Else
                 s = Convert.ToString(value, CultureInfo.InvariantCulture)
+                ' The file is plain ASCII; other characters (Greek text) are written as \U+XXXX.
+                Dim t As New StringBuilder
+                For Each ch As Char In s
+                    If AscW(ch) < 128 Then t.Append(ch) Else t.Append("\U+" & AscW(ch).ToString("X4"))
+                Next
+                s = t.ToString()
             End If
             sb.Append(code.ToString().PadLeft(3)).Append(vbCrLf).Append(s).Append(vbCrLf)
         End Sub
@@ -366,7 +372,7 @@ Namespace DXF
             sb.Append(entities.ToString())
             Pair(sb, 0, "ENDSEC")
             Pair(sb, 0, "EOF")
-            File.WriteAllText(fileName, sb.ToString(), Encoding.Default)
+            File.WriteAllText(fileName, sb.ToString(), Encoding.ASCII)
         End Sub
     End Class
 
