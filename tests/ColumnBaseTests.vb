@@ -17,11 +17,24 @@ Public Class ColumnBaseTests
     End Sub
 
     ''' <summary>
+    ''' Under Mono a control's data binding pushes its text to the data only once the control has a
+    ''' handle; showing the form would do it, but Form1's Load also shows the 3D view.
+    ''' </summary>
+    Private Shared Sub CreateHandles(ByVal c As Control)
+        Dim h As IntPtr = c.Handle
+        For Each child As Control In c.Controls
+            CreateHandles(child)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' A 500 x 300 x 20 plate under an HE300B-sized column, centred on its footing, with the given
     ''' load cases (ID, N, Vy, Vz, My, Mz; compression negative).
     ''' </summary>
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCase_biaxial) As Form1
         Dim f As New Form1
+        CreateHandles(f)
+        Invoke(f, "SwitchToEnglish")
         With f.Connection.Data
             .Column.h = 300 : .Column.b = 300 : .Column.tw = 11 : .Column.tf = 19 : .Column.r = 27
             .Column.fy = 235 : .Column.fu = 360
