@@ -286,14 +286,18 @@ Partial Public Class TaoForm
         ToolBar1.Buttons(0).Pushed = True
         SimpleOpenGlControl1.Cursor = New System.Windows.Forms.Cursor(Application.StartupPath & "\Resources\rot.cur")
         Me.Show()
-        ' MainLoop never returns, so Load never finishes. From here on, every event (mouse,
-        ' toolbar, timer) is handled only through the DoEvents calls inside the loop.
-        Me.MainLoop()
+        ' MainLoop starts once Load (and the owner's Load that showed this form) has finished, so
+        ' both windows are mapped (Mono maps a form only after its Load returns). From then on,
+        ' every event (mouse, toolbar, timer) is handled through the DoEvents calls inside the loop.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.MainLoop))
     End Sub
 
     Public Sub MainLoop()
         DemoStart = Kernel.GetTickCount()
-        Do While True
+        ' The loop ends when this form or its owner (the program's main form) is gone, so closing
+        ' the program ends it.
+        Dim mainForm As Form = Me.Owner
+        Do While Not (Me.IsDisposed OrElse (mainForm IsNot Nothing AndAlso mainForm.IsDisposed))
             Dim lastElapsed As Integer = ElapsedTime
             ElapsedTime = Kernel.GetTickCount() - DemoStart
             ' Averages the new time since start with the previous reading, e.g. a previous value
@@ -310,6 +314,9 @@ Partial Public Class TaoForm
             ' takes effect on the next frame.
             ResizeScene()
         Loop
+        ' The main form's closing ran inside the loop's DoEvents, which took the message that would
+        ' have ended the application's message loop; so the program is ended here.
+        If mainForm IsNot Nothing AndAlso mainForm.IsDisposed Then close_me()
 
     End Sub
 
