@@ -294,6 +294,9 @@ Partial Public Class TaoForm
 
     Public Sub MainLoop()
         DemoStart = Kernel.GetTickCount()
+        ' Mono scales the form and its controls for its font after the designer's sizes were set;
+        ' the GL control is fitted to the scaled form again.
+        Form1_Resize(Me, EventArgs.Empty)
         ' The loop ends when this form or its owner (the program's main form) is gone, so closing
         ' the program ends it.
         Dim mainForm As Form = Me.Owner
