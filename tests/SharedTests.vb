@@ -123,6 +123,18 @@ Public Class SharedTests
     End Sub
 
     <Fact>
+    Public Sub TaoFormDispatchesBracingModel()
+        Dim form As New TaoForm
+        Try
+            knot.connection = New EvlaVo.BracingConnection
+            form.Draw(7, False)
+            Assert.True(LitPixels(form) > 0)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AboutFormOpensAndCloses()
         Dim about As New AboutForm
         about.LanguageIsGreek = False

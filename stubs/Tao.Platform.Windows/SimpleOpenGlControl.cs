@@ -39,6 +39,7 @@ namespace Tao.Platform.Windows
         IntPtr display = IntPtr.Zero;
         IntPtr context = IntPtr.Zero;
         bool doubleBuffered;
+        int contextThread;
 
         public SimpleOpenGlControl()
         {
@@ -96,6 +97,7 @@ namespace Tao.Platform.Windows
             }
             finally { XFree(info); }
             if (context == IntPtr.Zero) throw new InvalidOperationException("glXCreateContext failed.");
+            contextThread = System.Threading.Thread.CurrentThread.ManagedThreadId;
             MakeCurrent();
         }
 
@@ -111,7 +113,8 @@ namespace Tao.Platform.Windows
         /// <summary>Releases and destroys the GL context.</summary>
         public void DestroyContexts()
         {
-            if (context == IntPtr.Zero) return;
+            // Called from a finalizer the X connection belongs to another thread: leave it.
+            if (context == IntPtr.Zero || System.Threading.Thread.CurrentThread.ManagedThreadId != contextThread) return;
             Glx.glXMakeCurrent(display, IntPtr.Zero, IntPtr.Zero);
             Glx.glXDestroyContext(display, context);
             context = IntPtr.Zero;
@@ -152,13 +155,13 @@ namespace Tao.Platform.Windows
         protected override void OnHandleDestroyed(EventArgs e)
         {
             // The context outlives the window; it is only released from it.
-            if (context != IntPtr.Zero) Glx.glXMakeCurrent(display, IntPtr.Zero, IntPtr.Zero);
+            if (context != IntPtr.Zero && System.Threading.Thread.CurrentThread.ManagedThreadId == contextThread) Glx.glXMakeCurrent(display, IntPtr.Zero, IntPtr.Zero);
             base.OnHandleDestroyed(e);
         }
 
         protected override void Dispose(bool disposing)
         {
-            DestroyContexts();
+            if (disposing) DestroyContexts();
             base.Dispose(disposing);
         }
 
