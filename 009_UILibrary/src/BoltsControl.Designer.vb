@@ -85,7 +85,7 @@ Partial Class BoltsControl
         Me.UseAsCheckBox.Name = "UseAsCheckBox"
         Me.UseAsCheckBox.Size = New System.Drawing.Size(136, 20)
         Me.UseAsCheckBox.TabIndex = 4
-        Me.UseAsCheckBox.Text = "Shear through thread"
+        Me.UseAsCheckBox.Text = "Shear on thread (As)"
         '
         'BoltsControl
         '

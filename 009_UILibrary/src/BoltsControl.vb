@@ -50,14 +50,14 @@ Public Class BoltsControl
         GroupBox1.Text = values.TextEN
         CustomDimsCheckBox.Text = "Custom dimensions"
         OversizeHolesCheckBox.Text = "Oversize holes"
-        UseAsCheckBox.Text = "Shear through thread"
+        UseAsCheckBox.Text = "Shear on thread (As)"
     End Sub
 
     Public Sub SwitchToGreek()
         GroupBox1.Text = values.TextGR
-        CustomDimsCheckBox.Text = "Άλλες διαστάσεις"
-        OversizeHolesCheckBox.Text = "Υπερμεγέθεις οπές"
-        UseAsCheckBox.Text = "Διάτμηση στο σπείρωμα"
+        CustomDimsCheckBox.Text = "Δικές διαστάσεις"
+        OversizeHolesCheckBox.Text = "Διευρυμένες οπές"
+        UseAsCheckBox.Text = "Σπείρωμα (As)"
     End Sub
 
     Private Sub Edited()

@@ -55,7 +55,7 @@ Friend Class FieldRows
     Public Sub Fill()
         Filling = True
         For Each kv As KeyValuePair(Of String, TextBox) In Boxes
-            kv.Value.Text = CStr(Math.Round(CDbl(CallByName(Target, kv.Key, CallType.Get)), 3))
+            kv.Value.Text = CStr(Math.Round(CDbl(CallByName(Target, kv.Key, CallType.Get)), 2))
         Next
         Filling = False
     End Sub
