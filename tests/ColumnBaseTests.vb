@@ -28,28 +28,29 @@ Public Class ColumnBaseTests
     End Sub
 
     ''' <summary>
-    ''' A 500 x 300 x 20 plate under an HE300B-sized column, centred on its footing, with the given
-    ''' load cases (ID, N, Vy, Vz, My, Mz; compression negative).
+    ''' The program's start: an HE300B column (h = b = 300) on the default 500 x 300 x 20 plate,
+    ''' centred on a 1000 x 1000 footing, with the given load cases (ID, N, Vy, Vz, My, Mz; compression
+    ''' positive).
     ''' </summary>
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCase_biaxial) As Form1
         Dim f As New Form1
         CreateHandles(f)
         Invoke(f, "SwitchToEnglish")
-        With f.Connection.Data
-            .Column.h = 300 : .Column.b = 300 : .Column.tw = 11 : .Column.tf = 19 : .Column.r = 27
-            .Column.fy = 235 : .Column.fu = 360
-            .BasePlate.height = 500 : .BasePlate.width = 300 : .BasePlate.thickness = 20
-            .BasePlate.fy = 235 : .BasePlate.fu = 360
-        End With
-        Dim lc As New ArrayList(cases)
-        f.Connection.LoadCases = lc
-        f.LoadCasesGrid1.LoadValues(lc)
+        f.Connection.Data.Column.isI = False
+        f.Connection.Data.Column.isH = True
+        f.Connection.Data.Column.SectionName = "HE300B"
+        f.Connection.LoadCases = New ArrayList(cases)
+        Invoke(f, "LoadData")
         Return f
     End Function
 
     <Fact>
     Public Sub CalculateBiaxialListsFailingCasesAndShowsResults()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", -300, 5, 5, 2000, 1000))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", 300, 5, 5, 2000, 1000))
+        f.hfTextBox.Text = "1500"
+        Click(f, "hfTextBox_LostFocus")
+        f.ast_flangeTextBox.Text = "10"
+        Click(f, "ast_flangeTextBox_LostFocus")
         f.ExecuteCommand("Calculate")
         Assert.Equal(New Object() {"lc2"}, f.FailComboBox.Items.Cast(Of Object).ToArray())
         Assert.Equal("lc2", f.SelectedLoadCaseLabel.Text)
@@ -62,7 +63,7 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub InteractionDiagramShowsEveryCaseCurve()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", -500, 0, 0, 40, 30))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 5, 5, 20, 10), New LoadCase_biaxial("lc2", 500, 0, 0, 40, 30))
         f.ExecuteCommand("Calculate")
         f.ExecuteCommand("InteractionDiagram")
         Dim d As FunctionPlotting.Form1 = Application.OpenForms.OfType(Of FunctionPlotting.Form1)().Single()
@@ -83,7 +84,7 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub DesignFootingSizesTheFootingFromTheLoads()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", -600, 0, 0, 0, 0))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 600, 0, 0, 0, 0))
         f.AllowableStressTextBox.Text = "150"
         Click(f, "AllowableStressTextBox_LostFocus")
         Click(f, "Button5_Click_1")
@@ -113,12 +114,12 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub SaveAndOpenKeepTheDesign()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", -250, 1, 2, 3, 4))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", 250, 1, 2, 3, 4))
         f.Connection.Data.af = 1700
         f.Connection.ConnectionName = "CB 1"
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_test.ecb3j05")
         Invoke(f, "SaveModel", file)
-        Dim g As New Form1
+        Dim g As Form1 = NewForm()
         Invoke(g, "OpenModel", file)
         Assert.Equal("1700", g.afTextBox.Text)
         Assert.Equal("CB 1", g.ConnectionTextBox.Text)
@@ -161,7 +162,7 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub DemoModeRecheckFixesTheLoadCases()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("mine", -1, 0, 0, 0, 0))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("mine", 1, 0, 0, 0, 0))
         Click(f, "Timer2_Tick")
         Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCase_biaxial).Select(Function(c) c.ID).ToArray())
         Assert.False(f.LoadCasesGrid1.Enabled)

@@ -7,7 +7,8 @@
  *
  * What it does (every length in m, force in kN, moment in kNm, stress in kN/m2):
  *  - each combination c sums the load cases with the factors VCombination[c][l];
- *  - VN is the column's compression (the caller passes -Ned, Ned < 0 in compression);
+ *  - VN is the column's axial force, tension positive (the caller passes -Ned, and the
+ *    program's Ned is positive in compression), so the load on the soil is -VN;
  *    VMy with VVx and VMx with VVy act along AX and AY respectively, moments taken at the
  *    footing base (M + V * height);
  *  - the footing keeps an equal overhang t around the base plate AX x AY, t growing in 25 mm
@@ -175,7 +176,7 @@ void FDIMEN(
                 mx += f * VMx[l * ncol];
                 my += f * VMy[l * ncol];
             }
-            double v = n + weight;
+            double v = -n + weight;
             if (v <= 0.0) { ok = 0; break; }
             double ea = (fabs(my) + fabs(vx) * h) / v;
             double eb = (fabs(mx) + fabs(vy) * h) / v;
