@@ -183,10 +183,12 @@ Partial Public Class Form1
                     ' The first row lying below the backing plate marks the row before it as the
                     ' lowest row on the plate. For example, hbp = 200 and ebp = 20 give 180. With
                     ' rows at 50, 120 and 210, DMaxUp = 180 − 120 = 60, which is checked against
-                    ' 2d.
+                    ' 2d. With no row below the plate the last row is the lowest; with the first row
+                    ' already below it no row is on the plate.
+                    DMaxUp = Dtemp - a3(a3.GetLength(0) - 1)
                     For i1 As Integer = 0 To a3.GetLength(0) - 1
                         If a3(i1) > Dtemp Then
-                            DMaxUp = Dtemp - a3(i1 - 1)
+                            If i1 > 0 Then DMaxUp = Dtemp - a3(i1 - 1) Else DMaxUp = Double.MaxValue
                             Exit For
                         End If
                     Next
@@ -260,9 +262,10 @@ Partial Public Class Form1
 
                     ' This is the same search as for the upper right plate, applied to the left
                     ' bolt rows.
+                    delta_over = delta_over_bp - a3(a3.GetLength(0) - 1)
                     For i01 As Integer = 0 To a3.GetLength(0) - 1
                         If a3(i01) > delta_over_bp Then
-                            delta_over = delta_over_bp - a3(i01 - 1)
+                            If i01 > 0 Then delta_over = delta_over_bp - a3(i01 - 1) Else delta_over = Double.MaxValue
                             Exit For
                         End If
                     Next
@@ -478,9 +481,9 @@ Partial Public Class Form1
                 MirosKoxliou_e2 = (.EndPlateRight.width - 2 * .EndPlateRight.e1) / _
                   (.EndPlateRight.ColumnsBelow - 1)
             End If
-            ' The product is non-zero only when the group has both rows and columns. This depends
-            ' on the zeroing at the start.
-            If .EndPlateRight.ColumnsUp * .EndPlateRight.RowsUp > 0 Then
+            ' Checked only for a group with rows and more than one column; one column has no
+            ' spacing across the force.
+            If .EndPlateRight.ColumnsUp > 1 And .EndPlateRight.RowsUp > 0 Then
                 If MirosKoxliou_e2tonos > MaxDistp1 Then
                     If LanguageIsGreek Then
                         InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [άνω δοκού, δεξιά], μέγιστη = " & Math.Round(MaxDistp1, 1))
@@ -496,7 +499,7 @@ Partial Public Class Form1
                     End If
                 End If
             End If
-            If .EndPlateRight.ColumnsBelow * .EndPlateRight.RowsBelow > 0 Then
+            If .EndPlateRight.ColumnsBelow > 1 And .EndPlateRight.RowsBelow > 0 Then
                 If MirosKoxliou_e2 > MaxDistp1 Then
                     If LanguageIsGreek Then
                         InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [κάτω δοκού, δεξιά], μέγιστη = " & Math.Round(MaxDistp1, 1))
@@ -592,7 +595,7 @@ Partial Public Class Form1
                 tfBeamInclined = .BeamLeft.tf / Math.Cos(Math.PI * .degrees_left / 180)
 
                 ' The left beam's tf is scaled by 1/cos(degrees_left) in the same way as the right
-                ' one. It is multiplied back as the last step inside the With block.
+                ' one. It is multiplied back, also only with a left connection, at the end of the With block.
                 .BeamLeft.tf = .BeamLeft.tf / Math.Cos(Math.PI * .degrees_left / 180)
 
                 If .EndPlateLeft.RowsUp >= 1 Then
@@ -673,7 +676,6 @@ Partial Public Class Form1
 
                 MinDistp1 = 2.4 * .BoltsLeft.d0
                 MaxDistp1 = Math.Min(14 * .EndPlateLeft.thickness, 200)
-                ' When ColumnsUp is 1 or less, this keeps the right-side value.
                 If .EndPlateLeft.ColumnsUp > 1 Then
                     MirosKoxliou_e2tonos = (.EndPlateLeft.width - 2 * .EndPlateLeft.e1) / _
                     (.EndPlateLeft.ColumnsUp - 1)
@@ -682,7 +684,7 @@ Partial Public Class Form1
                     MirosKoxliou_e2 = (.EndPlateLeft.width - 2 * .EndPlateLeft.e1) / _
                       (.EndPlateLeft.ColumnsBelow - 1)
                 End If
-                If .EndPlateLeft.ColumnsUp * .EndPlateLeft.RowsUp > 0 Then
+                If .EndPlateLeft.ColumnsUp > 1 And .EndPlateLeft.RowsUp > 0 Then
                     If MirosKoxliou_e2tonos > MaxDistp1 Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [άνω δοκού, αριστερά], μέγιστη = " & Math.Round(MaxDistp1, 1))
@@ -698,7 +700,7 @@ Partial Public Class Form1
                         End If
                     End If
                 End If
-                If .EndPlateLeft.ColumnsBelow * .EndPlateLeft.RowsBelow > 0 Then
+                If .EndPlateLeft.ColumnsBelow > 1 And .EndPlateLeft.RowsBelow > 0 Then
                     If MirosKoxliou_e2 > MaxDistp1 Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [κάτω δοκού, αριστερά], μέγιστη = " & Math.Round(MaxDistp1, 1))
@@ -736,7 +738,7 @@ Partial Public Class Form1
                 End If
             End If
 
-            .BeamLeft.tf = .BeamLeft.tf * Math.Cos(Math.PI * .degrees_left / 180)
+            If .Left_Connection Then .BeamLeft.tf = .BeamLeft.tf * Math.Cos(Math.PI * .degrees_left / 180)
 
         End With
 

@@ -795,7 +795,7 @@ Partial Public Class Form1
         If Left_ConnectionCheckBox.Checked = True Then
             Connection.Data.Left_Connection = True
             ' Image.FromFile throws if the file is missing from Resources under the startup path.
-            PictureBox2.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\leftconnection.jpg")
+            PictureBox2.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "leftconnection.jpg"))
             TabPage2.Enabled = True
             TabPage3.Enabled = True
             TabPage4.Enabled = True
@@ -810,7 +810,7 @@ Partial Public Class Form1
             ' CheckedChanged only if the box was checked.
             Connection.Data.Haunch_left = False
             Connection.Data.Stiffener_beam_left = False
-            PictureBox2.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\Resources\noleftconnection.jpg")
+            PictureBox2.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "noleftconnection.jpg"))
             TabPage2.Enabled = False
             TabPage3.Enabled = False
             TabPage4.Enabled = False

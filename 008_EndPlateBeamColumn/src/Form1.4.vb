@@ -332,8 +332,8 @@ Partial Public Class Form1
             ' ending in \A\B\C gives \A\data.lic. A path with fewer than two backslashes makes
             ' LastIndexOf return -1 and Substring throw, which lands in the Catch and counts as no
             ' licence.
-            Dim tmp As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-            Dim licensePath As String = tmp.Substring(0, tmp.LastIndexOf("\")) + "\data.lic"
+            Dim tmp As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            Dim licensePath As String = tmp.Substring(0, tmp.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\data.lic"
             Dim blRet As Boolean
             Dim oValidator As New LicenseValidator.Validator
             blRet = oValidator.Validate(licensePath)
