@@ -71,14 +71,14 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' Keeps SelectedLoadCaseRow at or below the number of load cases in the grid.
         If SelectedLoadCaseRow >= Me.LoadCasesGrid1.al.Count Then Exit Sub
         SelectedLoadCaseRow += 1
         ShowOutputs()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Keeps SelectedLoadCaseRow at 1 or more, so the Outputs(SelectedLoadCaseRow - 1) reads
         ' elsewhere never get a negative index.
         If SelectedLoadCaseRow <= 1 Then Exit Sub
@@ -86,15 +86,15 @@ Partial Public Class Form1
         ShowOutputs()
     End Sub
 
-    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
         SwitchToGreek()
     End Sub
 
-    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         SwitchToEnglish()
     End Sub
 
-    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
         Dim About As New AboutForm
         About.LanguageIsGreek = Me.LanguageIsGreek
         About.ShowDialog()
@@ -103,7 +103,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Clicking the errors tab toggles the errors panel between shown and hidden.
     ''' </summary>
-    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabControl2.MouseDown
         If ShowErrors Then HideInputErrors() Else ShowInputErrors()
     End Sub
 
@@ -111,7 +111,7 @@ Partial Public Class Form1
     ''' TabControl1 is kept 15 pixels narrower than its group box, and the group boxes are
     ''' repositioned after every resize.
     ''' </summary>
-    Private Sub GroupBox1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox1.Resize
         Me.TabControl1.Width = Me.GroupBox1.Width - 15
         Me.GroupBox1.BringToFront()
         SetGroupBoxesPosition()
@@ -122,7 +122,7 @@ Partial Public Class Form1
     ''' and 340. Opening from 30 goes 70, 110, … 310, then 350 is clamped to 340, so it takes 9
     ''' ticks. Closing takes 9 ticks the same way.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.ShowErrors Then
             Me.time += 40
             If time > 340 Then
@@ -167,39 +167,39 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         ExecuteCommand("OpenFile")
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         ExecuteCommand("SaveFileAs")
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         ExecuteCommand("SaveFile")
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         ExecuteCommand("DXF")
     End Sub
 
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Me.Close()
     End Sub
 
-    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         ExecuteCommand("ShowResults")
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ExecuteCommand("Predesign")
     End Sub
 
@@ -207,11 +207,11 @@ Partial Public Class Form1
     ''' Hovering over an input moves focus to the form. A box being edited therefore loses focus as
     ''' soon as the pointer enters another input.
     ''' </summary>
-    Private Sub projectTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub projectTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProjectTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub connectionTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub connectionTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectionTextBox.MouseEnter
         Me.Focus()
     End Sub
 
@@ -343,7 +343,7 @@ Partial Public Class Form1
     ''' Without a licence the form closes with no save prompt and without reaching the DrawForm
     ''' close below.
     ''' </summary>
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         If Not HaspOK Then Exit Sub
         ' Moving focus to the group box fires Leave/Validating on any box still being edited,
         ' before DataChanged is read.

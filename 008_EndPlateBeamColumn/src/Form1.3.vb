@@ -80,10 +80,9 @@ Partial Public Class Form1
 #Region " Data Validation "
 
     ''' <summary>
-    ''' Has no Handles clause, so it runs only where it is attached with AddHandler. The name is not
-    ''' data-bound and is copied into Connection by hand.
+    ''' The name is not data-bound and is copied into Connection by hand.
     ''' </summary>
-    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConnectionTextBox.LostFocus
         ' Modified is set by user edits, so leaving the box without typing does nothing.
         If ConnectionTextBox.Modified = True Then
             'sender.modified = true indicates that the user has changed
@@ -100,7 +99,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same as ConnectionTextBox_LostFocus, for the project name.
     ''' </summary>
-    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProjectTextBox.LostFocus
         If ProjectTextBox.Modified = True Then
             'sender.modified = true indicates that the user has changed
             'the contents of the textbox  

@@ -195,7 +195,7 @@ Partial Public Class Form1
 #End Region
 
 #Region "General Routines"
-    Private Sub LoadCasesGrid1_Changes()
+    Private Sub LoadCasesGrid1_Changes() Handles LoadCasesGrid1.Changes
         DataChanged = True
         Connection.LoadCases.Clear()
         ' ArrayList.Clone is shallow: Connection gets its own list, but the load case objects in
@@ -213,7 +213,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub LeftBoltsControl_Changes()
+    Private Sub LeftBoltsControl_Changes() Handles LeftBoltsControl.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -222,7 +222,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub LeftBeamControl_Changes()
+    Private Sub LeftBeamControl_Changes() Handles LeftBeamControl.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -242,7 +242,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub LeftHaunchControl_Changes()
+    Private Sub LeftHaunchControl_Changes() Handles LeftHaunchControl.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -262,7 +262,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub LeftEndplateBolts_Changes()
+    Private Sub LeftEndplateBolts_Changes() Handles LeftEndplateBolts.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -297,7 +297,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub rightHaunchControl_Changes()
+    Private Sub rightHaunchControl_Changes() Handles RightHaunchControl.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
