@@ -21,6 +21,10 @@ Public Class EndPlateBeamColumnTests
     Shared Function Run(f As Form1, name As String, ParamArray args() As Object) As Object
         Return GetType(Form1).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
     End Function
+    ''' <summary>A click as the user makes it; PerformClick needs a shown form.</summary>
+    Shared Sub Click(f As Form1, name As String)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Member(f, name), {EventArgs.Empty})
+    End Sub
     Shared Function Text(f As Form1, name As String) As String
         Return CType(Member(f, name), Control).Text
     End Function
@@ -34,14 +38,22 @@ Public Class EndPlateBeamColumnTests
     ''' haunches switched on or off with their check boxes. LC1 (M = 20 kNm) passes, LC2 (600 kNm)
     ''' fails.
     ''' </summary>
-    Shared Function NewJoint(twoSided As Boolean) As Form1
+    Shared Function NewForm() As Form1
         Dim f As New Form1
+        CType(Member(f, "MenuItem16"), ToolStripMenuItem).PerformClick()      ' English, as Load sets it
+        Return f
+    End Function
+
+    Shared Function NewJoint(twoSided As Boolean) As Form1
+        Dim f = NewForm()
         With f.Connection.Data
             .Column = LibrariesTests.HEB300() : .BeamRight = LibrariesTests.IPE300() : .BeamLeft = LibrariesTests.IPE300()
             .HaunchRight = LibrariesTests.IPE300() : .HaunchLeft = LibrariesTests.IPE300()
             .BoltsRight.Quality = "8.8" : .BoltsLeft.Quality = "8.8"
-            .EndPlateRight.fy = 235 : .EndPlateRight.fu = 360 : .EndPlateLeft.fy = 235 : .EndPlateLeft.fu = 360
             .fy_stiff = 235 : .fy_stiff_beam_right = 235 : .fy_stiff_beam_left = 235
+            For Each p In {.EndPlateRight, .EndPlateLeft}
+                EndPlate(p)
+            Next
         End With
         CType(Member(f, "RightHaunchCheckBox"), CheckBox).Checked = False
         CType(Member(f, "LeftHaunchCheckBox"), CheckBox).Checked = False
@@ -52,9 +64,22 @@ Public Class EndPlateBeamColumnTests
         Return f
     End Function
 
+    ''' <summary>
+    ''' End plate 200 x 500 x 20 on an IPE300, 100 above and below the beam; bolt rows 50, 160.7,
+    ''' 339.3 and 450 from the top, two bolts each 100 apart: p >= 2.2 d0 = 48.4, p2 >= 2.4 d0 =
+    ''' 52.8 and p <= min(14 t, 200) = 200 all hold.
+    ''' </summary>
+    Shared Sub EndPlate(p As EndplateBoltsvalues)
+        p.fy = 235 : p.fu = 360 : p.width = 200 : p.height = 500 : p.thickness = 20 : p.h_over = 100 : p.e1 = 50
+        p.RowsUp = 1 : p.ColumnsUp = 2 : p.e2up = 50 : p.e2tonosup = 50
+        p.RowsBeside = 2 : p.ColumnsBeside = 2 : p.e2beside = 50 : p.e2tonosbeside = 50
+        p.RowsBelow = 1 : p.ColumnsBelow = 2 : p.e2below = 50 : p.e2tonosbelow = 50
+    End Sub
+
     ''' <summary>Runs Calculate once the input has no errors (Calculate would ask first).</summary>
     Shared Sub Calculate(f As Form1)
-        Assert.Empty(Errors(f))
+        Dim e = Errors(f)
+        Assert.True(e.Count = 0, String.Join("; ", e.ToArray()))
         f.ExecuteCommand("Calculate")
     End Sub
 
@@ -68,21 +93,21 @@ Public Class EndPlateBeamColumnTests
         Assert.Equal(New Object() {"LC2"}, fails.Items.Cast(Of Object).ToArray())
         Assert.Equal("LC2", Text(f, "SelectedLoadCaseLabel"))
         ' Previous case: LC1, moment ratio M / MRd = 20 / MRd.
-        CType(Member(f, "Button4"), Button).PerformClick()
+        Click(f, "Button4")
         Assert.Equal("LC1", Text(f, "SelectedLoadCaseLabel"))
         Assert.Equal(CStr(Math.Round(o1.MRd_right, 3)), Text(f, "TextBox22"))
         Assert.Equal(CStr(Math.Round(20 / o1.MRd_right, 3)), Text(f, "TextBox21"))
         Assert.Equal(CStr(Math.Round(50 / o1.VRd_right, 3)), Text(f, "TextBox19"))
-        Assert.False(CType(Member(f, "GroupBox5"), GroupBox).Visible)
+        Assert.False(CType(Member(f, "TabPage2"), TabPage).Enabled)
     End Sub
 
     <Fact>
     Public Sub CalculateShowsBothSidesOfASymmetricJoint()
         Dim f = NewJoint(True)
-        CType(Member(f, "Button8"), Button).PerformClick()      ' left connection = right one
+        Click(f, "Button8")      ' left connection = right one
         Calculate(f)
         CType(Member(f, "FailComboBox"), ComboBox).SelectedIndex = -1
-        CType(Member(f, "Button4"), Button).PerformClick()
+        Click(f, "Button4")
         ' Mirror images with mirror loads: the left side shows what the right one does.
         Assert.Equal(Text(f, "TextBox22"), Text(f, "TextBox1"))
         Assert.Equal(Text(f, "TextBox21"), Text(f, "TextBox12"))
@@ -125,7 +150,7 @@ Public Class EndPlateBeamColumnTests
                                Next
                            End Sub
         t.Start()
-        CType(Member(f, "Button7"), Button).PerformClick()
+        Click(f, "Button7")
         Assert.Equal(o.V_F_final_right.Length, rows.Count)
         Assert.NotEmpty(rows)
         Assert.StartsWith("1 ", rows(0))
@@ -140,10 +165,10 @@ Public Class EndPlateBeamColumnTests
             Dim file As String = Path.GetTempFileName()
             SetField(f, "CurrentFile", file) : SetField(f, "bModelOpened", True)
             f.ExecuteCommand("SaveFile")
-            Dim g As New Form1
+            Dim g = NewForm()
             Assert.True(CBool(Run(g, "OpenProject", file)))
             Assert.Equal(twoSided, CType(Member(g, "Left_ConnectionCheckBox"), CheckBox).Checked)
-            Assert.Equal(twoSided, CType(Member(g, "GroupBox5"), GroupBox).Visible)
+            Assert.Equal(twoSided, CType(Member(g, "TabPage2"), TabPage).Enabled)
             Assert.False(CType(Member(g, "Stiffener_overCheckBox"), CheckBox).Checked)
             Assert.Equal(300.0, g.Connection.Data.Column.h)
             Assert.Equal(2, g.Connection.LoadCases.Count)
