@@ -62,7 +62,7 @@ Partial Public Class Form1
         TabControl1.SelectedIndex = 1
 
         ' Default sections until a file is loaded.
-        Connection.Data.Column.SectionName = "HEB300"
+        Connection.Data.Column.SectionName = "HE300B"
         Connection.Data.BeamRight.SectionName = "IPE400"
         Connection.Data.BeamLeft.SectionName = "IPE400"
         Connection.Data.HaunchRight.SectionName = "IPE400"
