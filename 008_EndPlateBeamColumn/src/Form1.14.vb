@@ -203,7 +203,7 @@ Partial Public Class Form1
                 If Not bCancelled Then
                     OpenFileDialog.DefaultExt = FileExtension
                     OpenFileDialog.AddExtension = True
-                    OpenFileDialog.Filter = "RennoNix3J files|*" + FileExtension
+                    OpenFileDialog.Filter = "End plate beam-column files|*" + FileExtension
                     If OpenFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         OpenProject(OpenFileDialog.FileName)
                     End If
@@ -233,7 +233,7 @@ Partial Public Class Form1
                 End If
                 SaveFileDialog.DefaultExt = FileExtension
                 SaveFileDialog.AddExtension = True
-                SaveFileDialog.Filter = "RennoNix3J files|*" + FileExtension
+                SaveFileDialog.Filter = "End plate beam-column files|*" + FileExtension
                 If SaveFileDialog.ShowDialog() = DialogResult.OK Then
                     Dim cm As New EndPlateBeamColumnFileExporter
                     cm.Save(SaveFileDialog.FileName, Connection)
@@ -377,8 +377,17 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' The grade combos show the fy number as its grade name (235 as "S235") and store it back.
+    ''' </summary>
+    Private Function GradeBinding(ByVal prop As String) As System.Windows.Forms.Binding
+        Dim b As New System.Windows.Forms.Binding("Text", Me.Connection.Data, prop)
+        AddHandler b.Format, Sub(s As Object, e As ConvertEventArgs) e.Value = "S" & CStr(e.Value)
+        AddHandler b.Parse, Sub(s As Object, e As ConvertEventArgs) e.Value = Val(CStr(e.Value).TrimStart("S"c))
+        Return b
+    End Function
+
+    ''' <summary>
     ''' Binds the inputs to the current Connection.Data; the same controls as RemoveDataBindings.
-    ''' The grade combos show the fy number as its grade name (235 as "S235").
     ''' </summary>
     Private Sub AddDataBindings()
         Extend_col_over_fbeamTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "Extend_col_over_fbeam"))
@@ -394,7 +403,7 @@ Partial Public Class Form1
         CheckrotationalcapacityCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "CheckRotationalCapacity"))
         Stiffener_overCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_over"))
         Stiffener_belowCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_below"))
-        fystiffComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff", True, DataSourceUpdateMode.OnValidation, "", "\S0"))
+        fystiffComboBox.DataBindings.Add(GradeBinding("fy_stiff"))
 
         'Column web connection data bindings
         Left_ConnectionCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Left_Connection"))
@@ -417,7 +426,7 @@ Partial Public Class Form1
         tst_beam_leftTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "tst_beam_left"))
         LeftHaunchCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Haunch_left"))
         Stiffener_beam_leftCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_beam_left"))
-        fy_stiff_beam_leftComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam_left", True, DataSourceUpdateMode.OnValidation, "", "\S0"))
+        fy_stiff_beam_leftComboBox.DataBindings.Add(GradeBinding("fy_stiff_beam_left"))
         ah_fcol_leftTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "ah_fcol_left"))
         Lb_leftTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "Lb_left"))
         abp1_leftTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "abp1_left"))
@@ -432,7 +441,7 @@ Partial Public Class Form1
         tst_beam_rightTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "tst_beam_right"))
         RightHaunchCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Haunch_right"))
         Stiffener_beam_rightCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_beam_right"))
-        fy_stiff_beam_rightComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam_right", True, DataSourceUpdateMode.OnValidation, "", "\S0"))
+        fy_stiff_beam_rightComboBox.DataBindings.Add(GradeBinding("fy_stiff_beam_right"))
         ah_fcol_rightTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "ah_fcol_right"))
         Lb_rightTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "Lb_right"))
         abp1_rightTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "abp1_right"))
