@@ -161,7 +161,8 @@ Public Class EndPlateBeamColumnTests
     Public Sub SaveAndOpenKeepBothSides()
         For Each twoSided In {False, True}
             Dim f = NewJoint(twoSided)
-            CType(Member(f, "Stiffener_overCheckBox"), CheckBox).Checked = False
+            CType(Member(f, "fy_stiff_beam_rightComboBox"), ComboBox).SelectedIndex = 2     ' S355
+            CType(Member(f, "Stiffener_overCheckBox"), CheckBox).Checked = False      ' commits every binding, the grade's too
             Dim file As String = Path.GetTempFileName()
             SetField(f, "CurrentFile", file) : SetField(f, "bModelOpened", True)
             f.ExecuteCommand("SaveFile")
@@ -170,6 +171,8 @@ Public Class EndPlateBeamColumnTests
             Assert.Equal(twoSided, CType(Member(g, "Left_ConnectionCheckBox"), CheckBox).Checked)
             Assert.Equal(twoSided, CType(Member(g, "TabPage2"), TabPage).Enabled)
             Assert.False(CType(Member(g, "Stiffener_overCheckBox"), CheckBox).Checked)
+            Assert.Equal(355.0, g.Connection.Data.fy_stiff_beam_right)
+            Assert.Equal("S355", Text(g, "fy_stiff_beam_rightComboBox"))
             Assert.Equal(300.0, g.Connection.Data.Column.h)
             Assert.Equal(2, g.Connection.LoadCases.Count)
             Assert.False(CBool(Member(g, "DataChanged")))
