@@ -212,6 +212,7 @@ Public Class EndPlateBeamColumnTests
         For Each twoSided In {False, True}
             Dim f = NewJoint(twoSided)
             Common.knot.connection = f.Connection
+            Common.knot.loads = twoSided
             Common.knot.CreateKnot2(16, 64, 2.0F, 4.0F, 1.0F)
         Next
     End Sub
