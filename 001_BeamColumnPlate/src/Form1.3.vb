@@ -26,7 +26,7 @@ Partial Public Class Form1
 #Region " Tubo "
 
     ''' <summary>
-    ''' Draws the tube with its top-left corner fixed at (200, -800). h runs along +X and b runs
+    ''' Draws the tube with its top-left corner at (x, y). h runs along +X and b runs
     ''' down along -Y. tf is the thickness of the left and right walls, and tw is the thickness of
     ''' the top and bottom walls.
     ''' </summary>
@@ -39,45 +39,45 @@ Partial Public Class Form1
         vDXF.BeginBlock("")
 
         ' Straight edges stop r short of each corner so the arcs can close the outline. With h =
-        ' 200 and r = 10, this edge runs from x = 210 to x = 390. It needs h > 2r, and b > 2r for
+        ' 200 and r = 10, this edge runs from x + 10 to x + 190. It needs h > 2r, and b > 2r for
         ' the side edges.
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * r) / 2)
-        tub.point.Y = CSng(-800)
-        tub.point1.X = CSng(200 + h / 2 + (h - 2 * r) / 2)
-        tub.point1.Y = CSng(-800)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * r) / 2)
+        tub.point.Y = CSng(y)
+        tub.point1.X = CSng(x + h / 2 + (h - 2 * r) / 2)
+        tub.point1.Y = CSng(y)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * r) / 2)
-        tub.point.Y = CSng(-800 - b)
-        tub.point1.X = CSng(200 + h / 2 + (h - 2 * r) / 2)
-        tub.point1.Y = CSng(-800 - b)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * r) / 2)
+        tub.point.Y = CSng(y - b)
+        tub.point1.X = CSng(x + h / 2 + (h - 2 * r) / 2)
+        tub.point1.Y = CSng(y - b)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - h / 2)
-        tub.point.Y = CSng(-800 - b / 2 + (b - 2 * r) / 2)
-        tub.point1.X = CSng(200 + h / 2 - h / 2)
-        tub.point1.Y = CSng(-800 - b / 2 - (b - 2 * r) / 2)
+        tub.point.X = CSng(x + h / 2 - h / 2)
+        tub.point.Y = CSng(y - b / 2 + (b - 2 * r) / 2)
+        tub.point1.X = CSng(x + h / 2 - h / 2)
+        tub.point1.Y = CSng(y - b / 2 - (b - 2 * r) / 2)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + h / 2)
-        tub.point.Y = CSng(-800 - b / 2 + (b - 2 * r) / 2)
-        tub.point1.X = CSng(200 + h / 2 + h / 2)
-        tub.point1.Y = CSng(-800 - b / 2 - (b - 2 * r) / 2)
+        tub.point.X = CSng(x + h / 2 + h / 2)
+        tub.point.Y = CSng(y - b / 2 + (b - 2 * r) / 2)
+        tub.point1.X = CSng(x + h / 2 + h / 2)
+        tub.point1.Y = CSng(y - b / 2 - (b - 2 * r) / 2)
         vDXF.AddLine(tub)
 
         'Esquina Superior Izquierda
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - h / 2 + r)
-        tub.point.Y = CSng(-800 - r)
+        tub.point.X = CSng(x + h / 2 - h / 2 + r)
+        tub.point.Y = CSng(y - r)
         tub.startAngle = 90
         tub.endAngle = 180
         tub.radius = CSng(r)
@@ -86,8 +86,8 @@ Partial Public Class Form1
         'Esquina Superior Derecha
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + h / 2 - r)
-        tub.point.Y = CSng(-800 - r)
+        tub.point.X = CSng(x + h / 2 + h / 2 - r)
+        tub.point.Y = CSng(y - r)
         tub.startAngle = 0
         tub.endAngle = 90
         tub.radius = CSng(r)
@@ -96,8 +96,8 @@ Partial Public Class Form1
         'Esquina Inferior Izquierda
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - h / 2 + r)
-        tub.point.Y = CSng(-800 - b + r)
+        tub.point.X = CSng(x + h / 2 - h / 2 + r)
+        tub.point.Y = CSng(y - b + r)
         tub.startAngle = 180
         tub.endAngle = 270
         tub.radius = CSng(r)
@@ -106,8 +106,8 @@ Partial Public Class Form1
         'Esquina Inferior Derecha
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + h / 2 - r)
-        tub.point.Y = CSng(-800 - b + r)
+        tub.point.X = CSng(x + h / 2 + h / 2 - r)
+        tub.point.Y = CSng(y - b + r)
         tub.startAngle = 270
         ' Arcs sweep counterclockwise, so 270 to 0 is the quarter that passes through 360.
         tub.endAngle = 0
@@ -115,38 +115,38 @@ Partial Public Class Form1
         vDXF.AddArc(tub)
 
         ' The inner outline is inset by tf in X and tw in Y, and still leaves room for the radius
-        ' r. With h = 200, tf = 8 and r = 10, this edge runs from x = 218 to x = 382 at y = -808.
+        ' r. With h = 200, tf = 8 and r = 10, this edge runs from x + 18 to x + 182 at y - 8.
         ' It needs h > 2tf + 2r and b > 2tw + 2r.
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * tf - 2 * r) / 2)
-        tub.point.Y = CSng(-800 - tw)
-        tub.point1.X = CSng(200 + h / 2 + (h - 2 * tf - 2 * r) / 2)
-        tub.point1.Y = CSng(-800 - tw)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * tf - 2 * r) / 2)
+        tub.point.Y = CSng(y - tw)
+        tub.point1.X = CSng(x + h / 2 + (h - 2 * tf - 2 * r) / 2)
+        tub.point1.Y = CSng(y - tw)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * tf - 2 * r) / 2)
-        tub.point.Y = CSng(-800 - b + tw)
-        tub.point1.X = CSng(200 + h / 2 + (h - 2 * tf - 2 * r) / 2)
-        tub.point1.Y = CSng(-800 - b + tw)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * tf - 2 * r) / 2)
+        tub.point.Y = CSng(y - b + tw)
+        tub.point1.X = CSng(x + h / 2 + (h - 2 * tf - 2 * r) / 2)
+        tub.point1.Y = CSng(y - b + tw)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - h / 2 + tf)
-        tub.point.Y = CSng(-800 - b / 2 + (b - 2 * tw - 2 * r) / 2)
-        tub.point1.X = CSng(200 + h / 2 - h / 2 + tf)
-        tub.point1.Y = CSng(-800 - b / 2 - (b - 2 * tw - 2 * r) / 2)
+        tub.point.X = CSng(x + h / 2 - h / 2 + tf)
+        tub.point.Y = CSng(y - b / 2 + (b - 2 * tw - 2 * r) / 2)
+        tub.point1.X = CSng(x + h / 2 - h / 2 + tf)
+        tub.point1.Y = CSng(y - b / 2 - (b - 2 * tw - 2 * r) / 2)
         vDXF.AddLine(tub)
 
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + h / 2 - tf)
-        tub.point.Y = CSng(-800 - b / 2 + (b - 2 * tw - 2 * r) / 2)
-        tub.point1.X = CSng(200 + h / 2 + h / 2 - tf)
-        tub.point1.Y = CSng(-800 - b / 2 - (b - 2 * tw - 2 * r) / 2)
+        tub.point.X = CSng(x + h / 2 + h / 2 - tf)
+        tub.point.Y = CSng(y - b / 2 + (b - 2 * tw - 2 * r) / 2)
+        tub.point1.X = CSng(x + h / 2 + h / 2 - tf)
+        tub.point1.Y = CSng(y - b / 2 - (b - 2 * tw - 2 * r) / 2)
         vDXF.AddLine(tub)
 
         'Esquina Superior Izquierda
@@ -154,8 +154,8 @@ Partial Public Class Form1
         tub.color = 2
         ' Inner arcs use the same r as the outer ones. Each centre sits r inside the inner corner
         ' so the arc meets the ends of the inner edges.
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * tf) / 2 + r)
-        tub.point.Y = CSng(-800 - tw - r)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * tf) / 2 + r)
+        tub.point.Y = CSng(y - tw - r)
         tub.startAngle = 90
         tub.endAngle = 180
         tub.radius = CSng(r)
@@ -164,8 +164,8 @@ Partial Public Class Form1
         'Esquina Superior Derecha
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + (h - 2 * tf) / 2 - r)
-        tub.point.Y = CSng(-800 - tw - r)
+        tub.point.X = CSng(x + h / 2 + (h - 2 * tf) / 2 - r)
+        tub.point.Y = CSng(y - tw - r)
         tub.startAngle = 0
         tub.endAngle = 90
         tub.radius = CSng(r)
@@ -174,8 +174,8 @@ Partial Public Class Form1
         'Esquina Inferior Izquierda
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 - (h - 2 * tf) / 2 + r)
-        tub.point.Y = CSng(-800 - b + tw + r)
+        tub.point.X = CSng(x + h / 2 - (h - 2 * tf) / 2 + r)
+        tub.point.Y = CSng(y - b + tw + r)
         tub.startAngle = 180
         tub.endAngle = 270
         tub.radius = CSng(r)
@@ -184,8 +184,8 @@ Partial Public Class Form1
         'Esquina Inferior Derecha
         tub.Clear()
         tub.color = 2
-        tub.point.X = CSng(200 + h / 2 + (h - 2 * tf) / 2 - r)
-        tub.point.Y = CSng(-800 - b + tw + r)
+        tub.point.X = CSng(x + h / 2 + (h - 2 * tf) / 2 - r)
+        tub.point.Y = CSng(y - b + tw + r)
         tub.startAngle = 270
         tub.endAngle = 0
         tub.radius = CSng(r)
@@ -201,23 +201,23 @@ Partial Public Class Form1
         tub.points.Add(New ArrayList)
         ' A new point is created for each vertex so the list entries never share an instance.
         m = New DXF.DXFPoint
-        m.X = 200
+        m.X = x
         ' The side-wall hatches stop 2 short of the inner top and bottom faces. The top and bottom
         ' hatches stop 2 short of the inner side faces. So the four hatches never overlap, and the
         ' corner squares stay unhatched.
-        m.Y = -800 - tw - 2
+        m.Y = y - tw - 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + tf
-        m.Y = -800 - tw - 2
+        m.X = x + tf
+        m.Y = y - tw - 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + tf
-        m.Y = -800 - b + tw + 2
+        m.X = x + tf
+        m.Y = y - b + tw + 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200
-        m.Y = -800 - b + tw + 2
+        m.X = x
+        m.Y = y - b + tw + 2
         CType(tub.points(0), ArrayList).Add(m)
         tub.style = 5
         vDXF.fOffset = 80
@@ -230,20 +230,20 @@ Partial Public Class Form1
         tub.points = New ArrayList
         tub.points.Add(New ArrayList)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf
-        m.Y = -800 - tw - 2
+        m.X = x + h - tf
+        m.Y = y - tw - 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h
-        m.Y = -800 - tw - 2
+        m.X = x + h
+        m.Y = y - tw - 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h
-        m.Y = -800 - b + tw + 2
+        m.X = x + h
+        m.Y = y - b + tw + 2
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf
-        m.Y = -800 - b + tw + 2
+        m.X = x + h - tf
+        m.Y = y - b + tw + 2
         CType(tub.points(0), ArrayList).Add(m)
         tub.style = 5
         vDXF.fOffset = 80
@@ -256,20 +256,20 @@ Partial Public Class Form1
         tub.points = New ArrayList
         tub.points.Add(New ArrayList)
         m = New DXF.DXFPoint
-        m.X = 200 + tf + 2
-        m.Y = -800 + tw - b
+        m.X = x + tf + 2
+        m.Y = y + tw - b
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + tf + 2
-        m.Y = -800 - b
+        m.X = x + tf + 2
+        m.Y = y - b
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf - 2
-        m.Y = -800 - b
+        m.X = x + h - tf - 2
+        m.Y = y - b
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf - 2
-        m.Y = -800 + tw - b
+        m.X = x + h - tf - 2
+        m.Y = y + tw - b
         CType(tub.points(0), ArrayList).Add(m)
         tub.style = 5
         vDXF.fOffset = 80
@@ -282,20 +282,20 @@ Partial Public Class Form1
         tub.points = New ArrayList
         tub.points.Add(New ArrayList)
         m = New DXF.DXFPoint
-        m.X = 200 + tf + 2
-        m.Y = -800
+        m.X = x + tf + 2
+        m.Y = y
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + tf + 2
-        m.Y = -800 - tw
+        m.X = x + tf + 2
+        m.Y = y - tw
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf - 2
-        m.Y = -800 - tw
+        m.X = x + h - tf - 2
+        m.Y = y - tw
         CType(tub.points(0), ArrayList).Add(m)
         m = New DXF.DXFPoint
-        m.X = 200 + h - tf - 2
-        m.Y = -800
+        m.X = x + h - tf - 2
+        m.Y = y
         CType(tub.points(0), ArrayList).Add(m)
         tub.style = 5
         vDXF.fOffset = 80
