@@ -1,0 +1,205 @@
+Imports System.Collections.Generic
+Imports System.IO
+Imports System.Linq
+Imports Tao.OpenGl
+Imports BeamColumnPlate
+
+''' <summary>
+''' Program 001 (beam to column connection with a fin plate), driven through its Form1 without
+''' showing it. The default connection: IPE300 beam (h 300, tw 7.1), HE300B column, plate
+''' 130 x 160 x 20 S235 (fu 360) with 2 x 2 M20 8.8 bolts (d0 22), e1 = e1' = 30, e2 = e2' = 40.
+''' </summary>
+Public Class BeamColumnPlateTests
+
+    ''' <summary>
+    ''' Answers the modal windows a job opens, as a user would: types fileName into a file dialog
+    ''' and presses its default button, presses OK elsewhere. Captions holds their titles.
+    ''' </summary>
+    Private Class Answers
+        Implements IDisposable
+        Public Captions As New List(Of String)
+        Private ReadOnly fileName As String
+
+        Public Sub New(Optional ByVal fileName As String = Nothing)
+            Me.fileName = fileName
+            AddHandler Application.Idle, AddressOf Answer
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                If Not f.Modal OrElse Not f.Visible Then Continue For
+                Captions.Add(f.Text)
+                Dim box As ComboBox = FindCombo(f)
+                If fileName IsNot Nothing AndAlso Not TypeOf f Is UILibrary.LoadCases AndAlso box IsNot Nothing Then box.Text = fileName
+                If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
+            Next
+        End Sub
+
+        Private Shared Function FindCombo(ByVal c As Control) As ComboBox
+            For Each child As Control In c.Controls
+                If TypeOf child Is ComboBox Then Return CType(child, ComboBox)
+                Dim found As ComboBox = FindCombo(child)
+                If found IsNot Nothing Then Return found
+            Next
+            Return Nothing
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            RemoveHandler Application.Idle, AddressOf Answer
+        End Sub
+    End Class
+
+    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Types V into the grid's first row, as a user edits the load case.</summary>
+    Private Shared Sub SetLoad(ByVal form As Form1, ByVal V As Double)
+        Dim grid As UILibrary.LoadCasesGridV = Find(Of UILibrary.LoadCasesGridV)(form, "LoadCasesGrid1")
+        Find(Of DataGridView)(grid, "DataGridView1").Rows(0).Cells("Ved").Value = V.ToString()
+    End Sub
+
+    <Fact>
+    Public Sub Start_BuildsTheDefaultConnectionIn3D()
+        Using form As New Form1
+            Gl.glDeleteLists(1, 1)
+            form.ExecuteCommand("Draw")
+            Assert.Equal(Gl.GL_TRUE, Gl.glIsList(1))
+            Assert.Equal("IPE300", form.Connection.Data.Beam.SectionName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadCaseEditedInGrid_ReachesConnection()
+        Using form As New Form1
+            SetLoad(form, 150)
+            Assert.Equal(1, form.Connection.LoadCases.Count)
+            Assert.Equal(150.0, CType(form.Connection.LoadCases(0), UILibrary.LoadCaseV).Ved)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InputCheck_PlateHigherThanBeamAllows_OpensErrorPanel()
+        Using form As New Form1
+            ' h - 2c = 300 - 0 = 300 < 320.
+            form.Connection.Data.Plate.height = 320
+            SetLoad(form, 100)
+            Assert.Contains("Plate height > h-2c of beam", Find(Of UILibrary.InputErrors)(form, "InputErrors1").Lines.Cast(Of String)())
+            Assert.Equal("X", Find(Of TabControl)(form, "TabControl2").TabPages(0).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Bearing, EN 1993-1-8 Table 3.4, on the thinner ply (web 7.1 x 360 &lt; plate 20 x 360):
+    ''' k1 = min(2.8 x 30/22 - 1.7, 2.5) = 2.1182 for both columns; ab = min(ad, fub/fu, 1) with
+    ''' ad = e1/(3 d0) = 40/66 = 0.6061 (end row) and p1/(3 d0) - 1/4 = 80/66 - 0.25 = 0.9621.
+    ''' Fb,Rd = 2 x 2.1182 x (0.6061 + 0.9621) x 0.36 x 20 x 7.1 / 1.25 = 271.688 kN; 100/271.688 = 0.368.
+    ''' </summary>
+    <Fact>
+    Public Sub Calculate_ShowsBearingOfTheLoadCase()
+        Using form As New Form1
+            SetLoad(form, 100)
+            form.ExecuteCommand("Calculate")
+            Dim o As EvlaVo.BeamColumnPlateOutputs = CType(form.Connection.Outputs(0), EvlaVo.BeamColumnPlateOutputs)
+            Assert.Equal(271.688, o.BearingStrength, 2)
+            Assert.Contains("Bearing capacity: 0.368", Find(Of TextBox)(form, "OutputsTextBox").Lines)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveThenOpen_RestoresTheLoadCases()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "bcp" & Guid.NewGuid().ToString("N") & ".ecp3j01")
+        Try
+            Using form As New Form1
+                SetLoad(form, 120)
+                Using New Answers(file)
+                    form.ExecuteCommand("SaveFileAs")
+                End Using
+                Assert.True(IO.File.Exists(file))
+                SetLoad(form, 5)
+                Using New Answers(file)
+                    form.ExecuteCommand("OpenFile")
+                End Using
+                Assert.Equal(120.0, CType(form.Connection.LoadCases(0), UILibrary.LoadCaseV).Ved)
+                Assert.Equal("120", CStr(Find(Of DataGridView)(form, "DataGridView1").Rows(0).Cells("Ved").Value))
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ''' <summary>The DXF reader's view: (group code, value) pairs.</summary>
+    Private Shared Function ReadDxf(ByVal file As String) As List(Of KeyValuePair(Of Integer, String))
+        Dim lines As String() = IO.File.ReadAllLines(file)
+        Dim pairs As New List(Of KeyValuePair(Of Integer, String))
+        For i As Integer = 0 To lines.Length - 2 Step 2
+            pairs.Add(New KeyValuePair(Of Integer, String)(Integer.Parse(lines(i).Trim()), lines(i + 1).Trim()))
+        Next
+        Return pairs
+    End Function
+
+    <Fact>
+    Public Sub ExportToDxf_DrawsEveryBoltEndOn()
+        Dim file As String = Path.GetTempFileName()
+        Try
+            Using form As New Form1
+                form.Export_to_DXF(file)
+            End Using
+            Dim pairs = ReadDxf(file)
+            Assert.Equal("EOF", pairs.Last().Value)
+            ' Bolt holes of d = 20 in the elevation: 2 rows x 2 columns.
+            Dim holes As Integer = 0
+            For i As Integer = 0 To pairs.Count - 1
+                If pairs(i).Key = 0 AndAlso pairs(i).Value = "CIRCLE" Then
+                    Dim j As Integer = i + 1
+                    Do While pairs(j).Key <> 40
+                        j += 1
+                    Loop
+                    If Double.Parse(pairs(j).Value, Globalization.CultureInfo.InvariantCulture) = 10 Then holes += 1
+                End If
+            Next
+            Assert.Equal(4, holes)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A tube column (200 x 200 x 10, r 10) is drawn in plan at its place right of the other views:
+    ''' x2 = 130 + 300 + 300 + 100 = 830, x3 = 830 + 100 + 300 + 200 = 1430, corner (1230, 100), so
+    ''' its top edge runs from 1240 to 1420 at y = 100.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportToDxf_TubeColumnDrawnAtItsPlace()
+        Dim file As String = Path.GetTempFileName()
+        Try
+            Using form As New Form1
+                With form.Connection.Data.Column
+                    .isO = True
+                    .h = 200 : .b = 200 : .tw = 10 : .tf = 10 : .r = 10
+                End With
+                form.Export_to_DXF(file)
+            End Using
+            Dim text As String = String.Join(vbLf, IO.File.ReadAllLines(file).Select(Function(l) l.Trim()))
+            Assert.Contains("LINE" & vbLf & "8" & vbLf & "0" & vbLf & "62" & vbLf & "2" & vbLf & "10" & vbLf & "1240" & vbLf & "20" & vbLf & "100", text)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Report_WithoutTemplateSaysSoAndOpensTheReportForm()
+        Using form As New Form1
+            SetLoad(form, 100)
+            form.ExecuteCommand("Calculate")
+            Using answers As New Answers()
+                form.ExecuteCommand("ShowResults")
+                Assert.Contains("Error", answers.Captions)
+            End Using
+            Dim report As Common.PrintForm = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
+            Assert.Equal("", report.MdbFile)
+            report.Dispose()
+        End Using
+    End Sub
+
+End Class
