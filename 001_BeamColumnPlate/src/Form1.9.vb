@@ -45,7 +45,11 @@ Partial Public Class Form1
             .Plate.e2tonos = 40
         End With
         Connection.LoadCases.Add(New UILibrary.LoadCaseV("1", 0))
+        LoadCasesGrid1.TextEN = "Load cases (kN units)"
+        LoadCasesGrid1.SwitchToEnglish()
         LoadCasesGrid1.LoadValues(Connection.LoadCases)
+        InputErrors1.TextEN = "Input errors"
+        InputErrors1.SwitchToEnglish()
         GetInputErrors()
         DataChanged = False
     End Sub
