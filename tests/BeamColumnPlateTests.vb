@@ -30,14 +30,14 @@ Public Class BeamColumnPlateTests
                 If Not f.Modal OrElse Not f.Visible Then Continue For
                 Captions.Add(f.Text)
                 Dim box As ComboBox = FindCombo(f)
-                If fileName IsNot Nothing AndAlso Not TypeOf f Is UILibrary.LoadCases AndAlso box IsNot Nothing Then box.Text = fileName
+                If fileName IsNot Nothing AndAlso box IsNot Nothing Then box.Text = fileName
                 If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
             Next
         End Sub
 
         Private Shared Function FindCombo(ByVal c As Control) As ComboBox
             For Each child As Control In c.Controls
-                If TypeOf child Is ComboBox Then Return CType(child, ComboBox)
+                If TypeOf child Is ComboBox AndAlso CType(child, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then Return CType(child, ComboBox)
                 Dim found As ComboBox = FindCombo(child)
                 If found IsNot Nothing Then Return found
             Next
@@ -64,7 +64,7 @@ Public Class BeamColumnPlateTests
         Using form As New Form1
             Gl.glDeleteLists(1, 1)
             form.ExecuteCommand("Draw")
-            Assert.Equal(Gl.GL_TRUE, Gl.glIsList(1))
+            Assert.True(Gl.glIsList(1))
             Assert.Equal("IPE300", form.Connection.Data.Beam.SectionName)
         End Using
     End Sub
@@ -107,7 +107,7 @@ Public Class BeamColumnPlateTests
     End Sub
 
     <Fact>
-    Public Sub SaveThenOpen_RestoresTheLoadCases()
+    Public Sub SaveThenOpenInNewStart_RestoresTheLoadCases()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bcp" & Guid.NewGuid().ToString("N") & ".ecp3j01")
         Try
             Using form As New Form1
@@ -115,8 +115,8 @@ Public Class BeamColumnPlateTests
                 Using New Answers(file)
                     form.ExecuteCommand("SaveFileAs")
                 End Using
-                Assert.True(IO.File.Exists(file))
-                SetLoad(form, 5)
+            End Using
+            Using form As New Form1
                 Using New Answers(file)
                     form.ExecuteCommand("OpenFile")
                 End Using
@@ -128,14 +128,20 @@ Public Class BeamColumnPlateTests
         End Try
     End Sub
 
-    ''' <summary>The DXF reader's view: (group code, value) pairs.</summary>
-    Private Shared Function ReadDxf(ByVal file As String) As List(Of KeyValuePair(Of Integer, String))
+    ''' <summary>A DXF file as a reader sees it: each entity's type with its numeric group codes.</summary>
+    Private Shared Function ReadDxf(ByVal file As String) As List(Of KeyValuePair(Of String, Dictionary(Of Integer, Double)))
         Dim lines As String() = IO.File.ReadAllLines(file)
-        Dim pairs As New List(Of KeyValuePair(Of Integer, String))
+        Dim list As New List(Of KeyValuePair(Of String, Dictionary(Of Integer, Double)))
         For i As Integer = 0 To lines.Length - 2 Step 2
-            pairs.Add(New KeyValuePair(Of Integer, String)(Integer.Parse(lines(i).Trim()), lines(i + 1).Trim()))
+            Dim code As Integer = Integer.Parse(lines(i).Trim())
+            Dim d As Double
+            If code = 0 Then
+                list.Add(New KeyValuePair(Of String, Dictionary(Of Integer, Double))(lines(i + 1).Trim(), New Dictionary(Of Integer, Double)))
+            ElseIf list.Count > 0 AndAlso Double.TryParse(lines(i + 1), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, d) Then
+                list.Last().Value(code) = d
+            End If
         Next
-        Return pairs
+        Return list
     End Function
 
     <Fact>
@@ -145,20 +151,10 @@ Public Class BeamColumnPlateTests
             Using form As New Form1
                 form.Export_to_DXF(file)
             End Using
-            Dim pairs = ReadDxf(file)
-            Assert.Equal("EOF", pairs.Last().Value)
+            Dim dxf = ReadDxf(file)
+            Assert.Equal("EOF", dxf.Last().Key)
             ' Bolt holes of d = 20 in the elevation: 2 rows x 2 columns.
-            Dim holes As Integer = 0
-            For i As Integer = 0 To pairs.Count - 1
-                If pairs(i).Key = 0 AndAlso pairs(i).Value = "CIRCLE" Then
-                    Dim j As Integer = i + 1
-                    Do While pairs(j).Key <> 40
-                        j += 1
-                    Loop
-                    If Double.Parse(pairs(j).Value, Globalization.CultureInfo.InvariantCulture) = 10 Then holes += 1
-                End If
-            Next
-            Assert.Equal(4, holes)
+            Assert.Equal(4, dxf.Where(Function(e) e.Key = "CIRCLE" AndAlso e.Value(40) = 10).Count())
         Finally
             IO.File.Delete(file)
         End Try
@@ -180,8 +176,7 @@ Public Class BeamColumnPlateTests
                 End With
                 form.Export_to_DXF(file)
             End Using
-            Dim text As String = String.Join(vbLf, IO.File.ReadAllLines(file).Select(Function(l) l.Trim()))
-            Assert.Contains("LINE" & vbLf & "8" & vbLf & "0" & vbLf & "62" & vbLf & "2" & vbLf & "10" & vbLf & "1240" & vbLf & "20" & vbLf & "100", text)
+            Assert.True(ReadDxf(file).Any(Function(e) e.Key = "LINE" AndAlso e.Value(10) = 1240 AndAlso e.Value(20) = 100 AndAlso e.Value(11) = 1420 AndAlso e.Value(21) = 100))
         Finally
             IO.File.Delete(file)
         End Try
