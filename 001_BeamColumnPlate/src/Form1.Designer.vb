@@ -413,7 +413,7 @@ Partial Public Class Form1
         Me.Controls.Add(Me.MainMenu1)
         Me.MainMenuStrip = Me.MainMenu1
         Me.Name = "Form1"
-        Me.Text = "Beam to column connection with plate [DEMO version]    "
+        Me.Text = "Beam to column connection with plate    "
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.MainMenu1.ResumeLayout(False)
         Me.MainMenu1.PerformLayout()
