@@ -45,10 +45,6 @@ Friend Class FieldRows
         Return t
     End Function
 
-    Public Function Box(ByVal name As String) As TextBox
-        Return Boxes(name)
-    End Function
-
     ''' <summary>
     ''' Shows every bound property of Target without reporting edits.
     ''' </summary>
