@@ -485,9 +485,9 @@ Partial Public Class Form1
             ' The manuals sit in a folder beside the startup folder. For example "C:\P\bin"
             ' becomes "C:\P\Manuals\TechNotes.pdf". Process.Start opens it with the program
             ' associated with .pdf.
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotes.pdf"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotes.pdf"
         Else
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotesEN.pdf"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotesEN.pdf"
         End If
         Process.Start(FileName)
     End Sub
@@ -514,9 +514,9 @@ Partial Public Class Form1
     Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Dim FileName As String
         If LanguageIsGreek Then
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelp.chm"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelp.chm"
         Else
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelpEN.chm"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelpEN.chm"
         End If
         ' Opens the help file at topic id "6".
         Help.ShowHelp(Me, FileName, HelpNavigator.TopicId, "6")
@@ -524,9 +524,9 @@ Partial Public Class Form1
     Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim FileName As String
         If LanguageIsGreek Then
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReference.pdf"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReference.pdf"
         Else
-            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReferenceEN.pdf"
+            FileName = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReferenceEN.pdf"
         End If
         Process.Start(FileName)
     End Sub

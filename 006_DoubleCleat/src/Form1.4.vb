@@ -288,7 +288,7 @@ Partial Public Class Form1
                     Dim k As PrintForm
                     ' The templates sit next to the startup folder's parent. A startup path of
                     ' C:\App\bin gives C:\App\mdb_templates.
-                    k = New PrintForm(Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\mdb_templates", LanguageIsGreek, OutFileName)
+                    k = New PrintForm(Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\mdb_templates", LanguageIsGreek, OutFileName)
                     w.Close()
                     k.Show()
 
@@ -579,7 +579,7 @@ Partial Public Class Form1
 
         Try
             Dim s As String
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
             Dim FileName As String
 
             ' The license file sits two levels above the startup folder. C:\A\B\bin gives
