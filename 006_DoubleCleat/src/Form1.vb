@@ -55,8 +55,11 @@ Partial Public Class Form1
     Public Sub New()
         InitializeComponent()
         ' InitializeComponent is what creates the child controls, so this call must stay after it;
-        ' run earlier, any control it touches would still be Nothing.
+        ' run earlier, any control it touches would still be Nothing. Mono pushes bound values at
+        ' once, so the CheckedChanged handlers run here, before Form1_Load joins knot to Connection.
+        bLoading = True
         AddDataBindings()
+        bLoading = False
     End Sub
 
 #End Region
