@@ -1,0 +1,126 @@
+Imports System.Reflection
+Imports DoubleCleat
+Imports UILibrary
+
+''' <summary>
+''' 006_DoubleCleat through its Form1, never shown (its Load shows the 3D view and the demo
+''' message). The inputs are loaded into the controls as Form1_Load does.
+''' </summary>
+Public Class DoubleCleatTests
+
+    Private Shared Function Invoke(ByVal f As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
+    End Function
+
+    Private Shared Sub SetField(ByVal f As Object, ByVal name As String, ByVal value As Object)
+        f.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, value)
+    End Sub
+
+    ''' <summary>IPE300 on an HE300B flange, L90X10 cleats, M20 4.6 bolts, 2 x 2 on each leg.</summary>
+    Private Shared Function NewForm(ByVal ParamArray cases() As LoadCaseV) As Form1
+        Dim f As New Form1
+        Common.knot.connection = f.Connection
+        With f.Connection.Data
+            .Beam.SectionName = "IPE300"
+            f.MemberControl1.LoadValues(.Beam)
+            .Column.isI = False : .Column.isH = True
+            .Column.SectionName = "HE300B"
+            f.MemberControl2.LoadValues(.Column)
+            .LegChannel.SectionName = "L90X10"
+            f.LegChannels1.LoadValues(.LegChannel)
+            .Bolts.Type = "M20" : .Bolts.Quality = "4.6"
+            f.BoltsControl1.LoadValues(.Bolts)
+        End With
+        f.Connection.LoadCases = New ArrayList(cases)
+        f.LoadCasesGrid1.LoadValues(f.Connection.LoadCases)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CalculateFillsTheResultsAndListsTheFailingCase()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20), New LoadCaseV("lc2", 900))
+        f.InputErrors1.Lines = New ArrayList
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(New Object() {"lc2"}, f.FailComboBox.Items.Cast(Of Object).ToArray())
+        ' Column bolts in shear, EN 1993-1-8 Table 3.4: 0.6 x 400 x 245 / 1.25 = 47.04 kN a plane,
+        ' two cleats of 2 x 2 bolts: 8 x 47.04 = 376.32 kN; lc2 uses 900 / 376.32.
+        Assert.Equal(376.32, CDbl(f.TextBox6.Text), 2)
+        Assert.Equal(900 / 376.32, CDbl(f.TextBox5.Text), 2)
+        Dim boxes() As TextBox = {f.TextBox10, f.TextBox7, f.TextBox13, f.TextBox14, f.TextBox6, f.TextBox5, f.TextBox11, f.TextBox15,
+                                  f.TextBox16, f.TextBox17, f.TextBox22, f.TextBox21, f.TextBox23, f.TextBox20, f.TextBox19,
+                                  f.TextBox18, f.TextBox25, f.TextBox24, f.TextBox32, f.TextBox31}
+        Assert.All(boxes, Sub(b) Assert.NotEqual("", b.Text))
+        Invoke(f, "Button4_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("lc1", f.SelectedLoadCaseLabel.Text)
+        Assert.Equal(20 / 376.32, CDbl(f.TextBox5.Text), 2)
+    End Sub
+
+    <Fact>
+    Public Sub BoltedCleatIsSavedAndOpenedAgain()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
+        f.BoltedConnectionOnBeamCheckBox.Checked = True
+        Assert.True(f.Connection.BoltedConnectionOnBeam)
+        Assert.False(f.aTextBox.Visible)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "bolted.ecp3j03")
+        SetField(f, "CurrentFile", file)
+        SetField(f, "bModelOpened", True)
+        f.ExecuteCommand("SaveFile")
+
+        Dim g As Form1 = NewForm()
+        Dim loader As New EvlaVo.BeamColumnDoubleCleatFileLoader
+        loader.Open(file, g.Connection)
+        Invoke(g, "LoadData")
+        Assert.True(g.BoltedConnectionOnBeamCheckBox.Checked)
+        Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
+        Assert.Equal(300.0, g.Connection.Data.Beam.h)
+    End Sub
+
+    <Fact>
+    Public Sub InputErrorsReportACleatTooLongForTheBeam()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
+        f.Connection.Data.LegChannel.L = 280
+        Invoke(f, "GetInputErrors")
+        Assert.Contains(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("h - 2c") OrElse l.Contains("h-2c"))
+        f.Connection.Data.LegChannel.L = 150
+        Invoke(f, "GetInputErrors")
+        Assert.DoesNotContain(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("h - 2c") OrElse l.Contains("h-2c"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportToDxfDrawsTheCleatsAndBolts()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cleat.dxf")
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim t As New Timer With {.Interval = 200}
+        ' Answers the save dialog the way a user does: types the name and presses Save.
+        AddHandler t.Tick, Sub()
+                               Dim df As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(f.SaveDXFFile), Form)
+                               If df Is Nothing OrElse Not df.Visible Then Return
+                               CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(f.SaveDXFFile), ComboBox).Text = file
+                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(f.SaveDXFFile, {Nothing, EventArgs.Empty})
+                           End Sub
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        ' Export_to_DXF is the routine behind the licence check: called directly, as the check refuses.
+        t.Start()
+        Try
+            Invoke(f, "Export_to_DXF")
+        Finally
+            t.Dispose()
+        End Try
+        Dim dxf As String = IO.File.ReadAllText(file)
+        Dim circles As Integer = (dxf.Length - dxf.Replace(vbLf & "CIRCLE", "").Length) \ 6
+        ' 8 column bolts and 4 beam bolts, each drawn as hole and washer circles.
+        Assert.True(circles >= 24, circles.ToString())
+        Assert.Contains("EOF", dxf)
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSwitchesCaptions()
+        Dim f As Form1 = NewForm()
+        Invoke(f, "SwitchToEnglish")
+        Dim english As String = f.MenuItem11.Text
+        Invoke(f, "SwitchToGreek")
+        Assert.NotEqual(english, f.MenuItem11.Text)
+        Assert.True(CBool(f.GetType().GetField("LanguageIsGreek", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+    End Sub
+End Class
