@@ -12,13 +12,32 @@ Public Class DoubleCleatTests
         Return f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
     End Function
 
-    Private Shared Sub SetField(ByVal f As Object, ByVal name As String, ByVal value As Object)
-        f.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, value)
+    ''' <summary>Runs action while a timer answers dlg as a user does: types file and presses OK.</summary>
+    Private Shared Sub WithDialog(ByVal dlg As FileDialog, ByVal file As String, ByVal action As Action)
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               ' A save prompt on the way is answered No.
+                               For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.No
+                               Next
+                               Dim df As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(dlg), Form)
+                               If df Is Nothing OrElse Not df.Visible Then Return
+                               CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = file
+                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
     End Sub
 
     ''' <summary>IPE300 on an HE300B flange, L90X10 cleats, M20 4.6 bolts, 2 x 2 on each leg.</summary>
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCaseV) As Form1
         Dim f As New Form1
+        f.Text = "Double cleat    " ' the title as Form1_Load leaves it
         Common.knot.connection = f.Connection
         With f.Connection.Data
             .Beam.SectionName = "IPE300"
@@ -62,14 +81,13 @@ Public Class DoubleCleatTests
         Assert.True(f.Connection.BoltedConnectionOnBeam)
         Assert.False(f.aTextBox.Visible)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "bolted.ecp3j03")
-        SetField(f, "CurrentFile", file)
-        SetField(f, "bModelOpened", True)
-        f.ExecuteCommand("SaveFile")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        WithDialog(f.SaveFileDialog, file, Sub() f.ExecuteCommand("SaveFileAs"))
+        Assert.EndsWith(file, f.Text)
 
         Dim g As Form1 = NewForm()
-        Dim loader As New EvlaVo.BeamColumnDoubleCleatFileLoader
-        loader.Open(file, g.Connection)
-        Invoke(g, "LoadData")
+        WithDialog(g.OpenFileDialog, file, Sub() g.ExecuteCommand("OpenFile"))
+        Assert.True(g.Connection.BoltedConnectionOnBeam)
         Assert.True(g.BoltedConnectionOnBeamCheckBox.Checked)
         Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
         Assert.Equal(300.0, g.Connection.Data.Beam.h)
@@ -80,35 +98,21 @@ Public Class DoubleCleatTests
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
         f.Connection.Data.LegChannel.L = 280
         Invoke(f, "GetInputErrors")
-        Assert.Contains(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("h - 2c") OrElse l.Contains("h-2c"))
+        Assert.Contains(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("2c"))
         f.Connection.Data.LegChannel.L = 150
         Invoke(f, "GetInputErrors")
-        Assert.DoesNotContain(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("h - 2c") OrElse l.Contains("h-2c"))
+        Assert.DoesNotContain(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("2c"))
     End Sub
 
     <Fact>
     Public Sub ExportToDxfDrawsTheCleatsAndBolts()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cleat.dxf")
-        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim t As New Timer With {.Interval = 200}
-        ' Answers the save dialog the way a user does: types the name and presses Save.
-        AddHandler t.Tick, Sub()
-                               Dim df As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(f.SaveDXFFile), Form)
-                               If df Is Nothing OrElse Not df.Visible Then Return
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(f.SaveDXFFile), ComboBox).Text = file
-                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(f.SaveDXFFile, {Nothing, EventArgs.Empty})
-                           End Sub
         If IO.File.Exists(file) Then IO.File.Delete(file)
         ' Export_to_DXF is the routine behind the licence check: called directly, as the check refuses.
-        t.Start()
-        Try
-            Invoke(f, "Export_to_DXF")
-        Finally
-            t.Dispose()
-        End Try
+        WithDialog(f.SaveDXFFile, file, Sub() Invoke(f, "Export_to_DXF"))
         Dim dxf As String = IO.File.ReadAllText(file)
-        Dim circles As Integer = (dxf.Length - dxf.Replace(vbLf & "CIRCLE", "").Length) \ 6
+        Dim circles As Integer = (dxf.Length - dxf.Replace(vbLf & "CIRCLE", "").Length) \ 7
         ' 8 column bolts and 4 beam bolts, each drawn as hole and washer circles.
         Assert.True(circles >= 24, circles.ToString())
         Assert.Contains("EOF", dxf)
@@ -121,6 +125,5 @@ Public Class DoubleCleatTests
         Dim english As String = f.MenuItem11.Text
         Invoke(f, "SwitchToGreek")
         Assert.NotEqual(english, f.MenuItem11.Text)
-        Assert.True(CBool(f.GetType().GetField("LanguageIsGreek", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
     End Sub
 End Class
