@@ -109,6 +109,7 @@ Partial Public Class Form1
         ElseIf IE.Type2 Then
             If IE.Beam.h < 1 Then
                 tw = 1000
+                tp = 1000
             Else
                 ' The column side is given 1000, so its weld is checked against the plate
                 ' thickness alone.

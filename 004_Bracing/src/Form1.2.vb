@@ -505,9 +505,9 @@ Partial Public Class Form1
         If LanguageIsGreek = True Then
             ' StartupPath has no trailing "\", so cutting at the last "\" gives its parent folder.
             ' For example, "C:\Prog\Bin" becomes "C:\Prog\Help\RennoNix3JHelp.chm".
-            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelp.chm")
+            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelp.chm")
         Else
-            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelpEN.chm")
+            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelpEN.chm")
         End If
 
 
@@ -519,10 +519,10 @@ Partial Public Class Form1
         Dim s As String
 
         If LanguageIsGreek = True Then
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotes.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotes.pdf"
             Process.Start(s)
         Else
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotesEN.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotesEN.pdf"
             Process.Start(s)
         End If
 
@@ -565,10 +565,10 @@ Partial Public Class Form1
         Dim s As String
 
         If LanguageIsGreek = True Then
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReference.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReference.pdf"
             Process.Start(s)
         Else
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReferenceEN.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReferenceEN.pdf"
             Process.Start(s)
         End If
     End Sub

@@ -270,7 +270,7 @@ Partial Public Class Form1
                         dbWriter.PlateBolts("PlateBolts", Connection.Data.Plate)
                         dbWriter.Section("Section", Connection.Data.Brace)
                         dbWriter.Other("Other", Connection)
-                        dbWriter.Outputs("LoadCases", "Results", Connection)
+                        dbWriter.Outputs("LoadCases", "Results", Connection, AllLoadCases, LoadCaseName)
                     Catch
 
                         MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -291,7 +291,7 @@ Partial Public Class Form1
                     ' Templates are looked up one folder above the startup folder. For example,
                     ' "C:\App\bin" gives "C:\App\mdb_templates". A startup path with no backslash
                     ' would make Substring throw.
-                    Dim DTP As PrintForm = New PrintForm(System.Windows.Forms.Application.StartupPath.Substring(0, System.Windows.Forms.Application.StartupPath.LastIndexOf("\")) & "\mdb_templates", LanguageIsGreek, N_MDB_NAME)
+                    Dim DTP As PrintForm = New PrintForm(System.Windows.Forms.Application.StartupPath.Substring(0, System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", LanguageIsGreek, N_MDB_NAME)
                     w.Close()
                     DTP.Show()
                 End If

@@ -351,8 +351,8 @@ Partial Public Class Form1
 
             ' The licence file is looked for two folders above the startup folder. A startup path
             ' A\B\C gives A\data.lic.
-            Dim s As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-            Dim licfile As String = s.Substring(0, s.LastIndexOf("\")) & "\data.lic"
+            Dim s As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            Dim licfile As String = s.Substring(0, s.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\data.lic"
 
             Dim bValid As Boolean
             Dim HaspValidator As New LicenseValidator.Validator
@@ -776,7 +776,7 @@ Partial Public Class Form1
             End If
 
             ' The weld result without bolts is always filled, whatever the connection type.
-            TextBox11.Text = CStr(Math.Round(.WeldStrength_nobolts, 3))
+            TextBox11.Text = CStr(Math.Round(100 * .WeldStrength_nobolts, 3))
             TextBox10.Text = CStr(Math.Round(.WeldCapacity_nobolts, 3))
             If .WeldCapacity_nobolts > 1 Then
                 TextBox10.ForeColor = Color.Red
