@@ -11,7 +11,7 @@ Partial Public Class Form1
     ''' bolt holes and dimensions, and the sections of the column and beam the plate is welded to
     ''' (column and beam for types 1 and 1b, beam for type 2). Sizes are in mm.
     ''' </summary>
-    Private Sub Export_to_DXF()
+    Friend Sub Export_to_DXF()
         If SaveDXFFile.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim vDXF As New DXF.DXFExport
