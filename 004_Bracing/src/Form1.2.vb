@@ -336,6 +336,8 @@ Partial Public Class Form1
             For i = 1 To strArguments.GetLength(0) - 1
                 CommandLine = CommandLine + strArguments(i) + " "
             Next
+            ' Windows drops the trailing space from a path; other systems keep it, so it goes here.
+            CommandLine = CommandLine.TrimEnd()
 
             ' In the "-p " form, everything after the first three characters is the file path.
             If CommandLine.StartsWith("-p ") Then
