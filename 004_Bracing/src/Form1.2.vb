@@ -336,6 +336,8 @@ Partial Public Class Form1
             For i = 1 To strArguments.GetLength(0) - 1
                 CommandLine = CommandLine + strArguments(i) + " "
             Next
+            ' Windows drops the trailing space from a path; other systems keep it, so it goes here.
+            CommandLine = CommandLine.TrimEnd()
 
             ' In the "-p " form, everything after the first three characters is the file path.
             If CommandLine.StartsWith("-p ") Then
@@ -505,9 +507,9 @@ Partial Public Class Form1
         If LanguageIsGreek = True Then
             ' StartupPath has no trailing "\", so cutting at the last "\" gives its parent folder.
             ' For example, "C:\Prog\Bin" becomes "C:\Prog\Help\RennoNix3JHelp.chm".
-            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelp.chm")
+            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelp.chm")
         Else
-            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelpEN.chm")
+            s = (Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelpEN.chm")
         End If
 
 
@@ -519,10 +521,10 @@ Partial Public Class Form1
         Dim s As String
 
         If LanguageIsGreek = True Then
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotes.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotes.pdf"
             Process.Start(s)
         Else
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotesEN.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotesEN.pdf"
             Process.Start(s)
         End If
 
@@ -565,10 +567,10 @@ Partial Public Class Form1
         Dim s As String
 
         If LanguageIsGreek = True Then
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReference.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReference.pdf"
             Process.Start(s)
         Else
-            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReferenceEN.pdf"
+            s = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReferenceEN.pdf"
             Process.Start(s)
         End If
     End Sub
