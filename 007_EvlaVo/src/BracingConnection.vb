@@ -117,7 +117,7 @@ Public Class BracingConnection
                     An = 2 * GeneralMethods.GetAnet(.Plate.Rows, .Plate.Columns, p2, p3, Math.Min(.Plate.e1, .Plate.e1tonos), Math.Min(.Plate.e2, .Plate.e2tonos), .Plate.height, .Brace.tw, .Bolts.d0)
                     An = An + 2 * .Brace.b * .Brace.tf
                 ElseIf .Brace.CHS Then
-                    Ag = (Math.PI / 4) * (.Brace.d ^ 2 - (.Brace.d - .Brace.t) ^ 2) 'CHS:Ggross
+                    Ag = (Math.PI / 4) * (.Brace.d ^ 2 - (.Brace.d - 2 * .Brace.t) ^ 2) 'CHS:Ggross
                     ' Each bolt row removes two holes of d0 × t.
                     An = Ag - 2 * .Plate.Rows * .Brace.t * .Bolts.d0
                 End If
