@@ -157,6 +157,20 @@ Public Class LibrariesTests
     End Sub
 
     <Fact>
+    Public Sub BracingChsGrossAreaIsTheRing()
+        Dim c As New BracingConnection
+        With c.Data
+            .Beam = IPE300() : .Column = HEB300() : .Bolts.Quality = "4.6" : S235(.Plate) : .DuctilityDesign = False
+            .Brace.L = False : .Brace.U = False : .Brace.CHS = True : .Brace.d = 100 : .Brace.t = 5 : .Brace.fy = 235 : .Brace.fu = 500
+        End With
+        c.LoadCases.Add(New LoadCaseN("LC1", 100, 0))
+        c.Calculate()
+        ' CHS 100 x 5: A = pi/4 (100^2 - 90^2) = 1492.3 mm2, Npl = 1492.3 x 0.235 = 350.7 kN (governs
+        ' net rupture 0.9 x (1492.3 - 2 x 2 x 5 x d0) x 0.5 / 1.25).
+        Assert.Equal(Math.PI / 4 * (100 ^ 2 - 90 ^ 2) * 0.235, CType(c.Outputs(0), BracingOutputs).BraceTensionStrength, 6)
+    End Sub
+
+    <Fact>
     Public Sub ColumnBasePlateBiaxialGivesInteractionPoints()
         Dim c = ColumnBasePlate()
         PassThenFail(c.Outputs)
