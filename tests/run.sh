@@ -13,7 +13,7 @@ dotnet build SteelConnections.sln
 cd tests/bin/Debug
 out=$(mktemp)
 rc=0
-xvfb-run -a env MONO_IOMAP=all mono xunit.console.exe Tests.dll -noappdomain -parallel none "$@" 2>&1 | tee "$out" || rc=$?
+timeout 2400 xvfb-run -a env MONO_IOMAP=all mono xunit.console.exe Tests.dll -noappdomain -parallel none "$@" 2>&1 | tee "$out" || rc=$?
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" | tail -1 |
   { read -r t e f s && echo "$((t - e - f - s)) passed, $((e + f)) failed, $s skipped"; }
 rm -f "$out"
