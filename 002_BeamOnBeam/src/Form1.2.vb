@@ -366,7 +366,7 @@ Partial Public Class Form1
                     ' Templates are looked up one folder above the startup folder: for a startup
                     ' folder X\Y\bin this is X\Y\mdb_templates.
                     Dim childform As New PrintForm( _
-                            Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates", _
+                            Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", _
                             LanguageIsGreek, MDB)
 
                     FC.Close()
@@ -670,8 +670,8 @@ Partial Public Class Form1
             ' The licence file sits two folders above the startup folder: for X\Y\Z\bin this is
             ' X\Y\data.lic. A path with fewer than two backslashes throws, which the Catch turns
             ' into False.
-            temp = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-            dir = temp.Substring(0, temp.LastIndexOf("\")) & "\data.lic"
+            temp = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            dir = temp.Substring(0, temp.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\data.lic"
             Dim license As Boolean
             Dim validator As New LicenseValidator.Validator()
             license = validator.Validate(dir)

@@ -86,14 +86,14 @@ Partial Public Class Form1
             TextBox7.Text = Round(.ShearStrengthAngle, 3)
             TextBox10.Text = Round(.ShearAngleCapacity, 3)
 
-            TextBox14.Text = Round(.DivulsionStrengthSecBeam(), 3)
-            TextBox13.Text = Round(.DivulsionSecBeamCapacity(), 3)
+            TextBox14.Text = Round(.DivulsionStrengthSecBeam, 3)
+            TextBox13.Text = Round(.DivulsionSecBeamCapacity, 3)
 
-            TextBox17.Text = Round(.DivulsionStrengthSecLegChannel(), 3)
-            TextBox18.Text = Round(.DivulsionSecLegChannelCapacity(), 3)
+            TextBox17.Text = Round(.DivulsionStrengthSecLegChannel, 3)
+            TextBox18.Text = Round(.DivulsionSecLegChannelCapacity, 3)
 
-            TextBox15.Text = Round(.DivulsionStrengthMainLegChannel(), 3)
-            TextBox16.Text = Round(.DivulsionMainLegChannelCapacity(), 3)
+            TextBox15.Text = Round(.DivulsionStrengthMainLegChannel, 3)
+            TextBox16.Text = Round(.DivulsionMainLegChannelCapacity, 3)
             ' The colour uses the unrounded ratio, so 1.0004 displays as 1 but turns red. Exactly
             ' 1 stays black.
             If .ShearMainCapacity > 1 Then TextBox2.ForeColor = Color.Red Else TextBox2.ForeColor = Color.Black

@@ -358,12 +358,13 @@ Partial Public Class Form1
         Dim z As String() = System.Environment.GetCommandLineArgs()
 
         ' Element 0 is the executable. The remaining arguments are joined with single spaces, so a
-        ' path that was split at its spaces comes back in one piece.
+        ' path that was split at its spaces comes back in one piece; the trailing space is dropped.
         If z.GetLength(0) > 1 Then
             str = ""
             For i = 1 To z.GetLength(0) - 1
                 str = str & z(i) & " "
             Next
+            str = str.TrimEnd(" "c)
 
             ' "-p <path>" opens a project. The path is everything after the first three
             ' characters.
@@ -530,10 +531,10 @@ Partial Public Class Form1
         Dim ind As Integer
 
         If LanguageIsGreek = True Then
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Help\RennoNix3JHelp.chm"
         Else
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Help\RennoNix3JHelpEN.chm"
         End If
 
@@ -550,10 +551,10 @@ Partial Public Class Form1
         Dim ind As Integer
 
         If LanguageIsGreek = True Then
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Manuals\TechNotes.pdf"
         Else
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Manuals\TechNotesEN.pdf"
         End If
 
@@ -600,10 +601,10 @@ Partial Public Class Form1
         Dim ind As Integer
 
         If LanguageIsGreek = True Then
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Manuals\SteelConDesignReference.pdf"
         Else
-            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf("\")
+            ind = System.Windows.Forms.Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
             str = System.Windows.Forms.Application.StartupPath.Substring(0, ind) & "\Manuals\SteelConDesignReferenceEN.pdf"
         End If
 
