@@ -65,6 +65,40 @@ Public Class BeamOnBeamTests
         End Sub
     End Class
 
+    Shared Function Field(control As Object, name As String) As TextBox
+        Return DirectCast(Run(Member(control, "Fields"), "Box", name), TextBox)
+    End Function
+    Shared Function TempFile(ext As String) As String
+        Return Path.Combine(Path.GetTempPath(), "bob" & Guid.NewGuid().ToString("N") & ext)
+    End Function
+    Shared Sub Click(f As Object, name As String)
+        DirectCast(Member(f, name), Object).PerformClick()
+    End Sub
+
+    ' Form1 with the start's defaults pushed into its controls the way Form1_Load does it (Load
+    ' itself ends by showing the 3D view, whose loop never returns).
+    Shared Function NewForm() As BeamOnBeam.Form1
+        Dim f As New BeamOnBeam.Form1
+        Run(f, "SwitchToEnglish")
+        SetField(f, "bLoading", True)
+        Common.knot.connection = f.Connection
+        f.Connection.LoadCases.Add(New LoadCaseV("1", 0))
+        Member(f, "LoadCasesGrid1").LoadValues(f.Connection.LoadCases)
+        Member(f, "BoltsOnSec").values.PlateDimsEnabled = False
+        Member(f, "BoltsOnMain").values.PlateDimsEnabled = False
+        With f.Connection.Data
+            .SecBeam.SectionName = "IPE300" : Member(f, "MemberControl1").LoadValues(.SecBeam)
+            .MainBeam.isI = False : .MainBeam.isH = True : .MainBeam.SectionName = "HE300B" : Member(f, "MemberControl2").LoadValues(.MainBeam)
+            .Legchannel.SectionName = "L90X10" : .Legchannel.L = 160 : Member(f, "Legchannels1").LoadValues(.Legchannel)
+            .BoltsOnSec.e2 = 60 : .BoltsOnSec.e2tonos = 60 : .BoltsOnSec.e1 = 20 : .BoltsOnSec.e1tonos = 20 : Member(f, "BoltsOnSec").LoadValues(.BoltsOnSec)
+            .BoltsOnMain.e2 = 60 : .BoltsOnMain.e2tonos = 60 : .BoltsOnMain.e1 = 20 : .BoltsOnMain.e1tonos = 20 : Member(f, "BoltsOnMain").LoadValues(.BoltsOnMain)
+            .Bolts.Type = "M12" : Member(f, "BoltsControl1").LoadValues(.Bolts)
+        End With
+        SetField(f, "DataChanged", False)
+        SetField(f, "bLoading", False)
+        Return f
+    End Function
+
     ' ---- Start with a file on the command line, as a user would, in a process of its own.
 
     Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
@@ -125,6 +159,187 @@ Public Class BeamOnBeamTests
             If Not p.HasExited Then p.Kill()
             Directory.Delete(dir, True)
         End Try
+    End Sub
+
+    ' ---- Jobs, through Form1
+
+    <Fact> Sub SaveAsSaveAndOpenKeepTheConnection()
+        Dim file = TempFile(".ecp3j02")
+        Using f = NewForm()
+            Dim cBox As TextBox = Member(f, "cTextBox")
+            Run(cBox, "CreateHandle")                                        ' the General tab shown
+            cBox.Text = "55" : cBox.Modified = True
+            Run(cBox, "OnValidating", New ComponentModel.CancelEventArgs())  ' leaving the box
+            Run(f, "cTextBox_LostFocus", Nothing, EventArgs.Empty)
+            Assert.Equal(55.0, f.Connection.c)
+            Using New Answer(Member(f, "SaveFileDialog"), file)
+                f.ExecuteCommand("SaveFileAs")
+            End Using
+            Assert.True(IO.File.Exists(file))
+            Assert.EndsWith("    " & file, f.Text)
+            ' Save after another edit writes the same file with no dialog.
+            f.Connection.ConnectionName = "Saved twice"
+            f.ExecuteCommand("SaveFile")
+            Assert.False(CBool(Member(f, "DataChanged")))
+        End Using
+        Using g = NewForm(), a As New Answer(Member(g, "OpenFileDialog"), file)
+            g.ExecuteCommand("OpenFile")
+            Assert.Equal(55.0, g.Connection.c)
+            Assert.Equal("55", Ctl(g, "cTextBox").Text)
+            Assert.Equal("Saved twice", Member(g, "ConnectionTextBox").Text)
+            Assert.EndsWith("    " & file, g.Text)
+            Assert.Empty(a.Seen)
+        End Using
+        IO.File.Delete(file)
+    End Sub
+
+    ' e2 of the bolts on the main beam below 1.2 d0 = 1.2 * 13 = 15.6 mm (EN 1993-1-8 Table 3.3, M12 in a 13 mm hole).
+    <Fact> Sub AnInputErrorSlidesTheErrorPanelOpenAndItsFixClosesIt()
+        Using f = NewForm()
+            Dim panel = Ctl(f, "TabControl2")
+            Assert.Equal(0, Member(f, "InputErrors1").Lines.Count)
+            Field(Member(f, "BoltsOnMain"), "e2").Text = "12"
+            Assert.Equal(12.0, f.Connection.Data.BoltsOnMain.e2)
+            Assert.Contains("Edge bolt distance parallel to force direction exceeds lower bound, minimum = 15.6[on main beam]", DirectCast(Member(f, "InputErrors1").Lines, ArrayList).Cast(Of String))
+            For i = 1 To 9 : Run(f, "Timer1_Tick", Nothing, EventArgs.Empty) : Next
+            Assert.Equal(340, panel.Width)
+            Field(Member(f, "BoltsOnMain"), "e2").Text = "16"
+            Assert.Equal(0, Member(f, "InputErrors1").Lines.Count)
+            For i = 1 To 9 : Run(f, "Timer1_Tick", Nothing, EventArgs.Empty) : Next
+            Assert.Equal(30, panel.Width)
+        End Using
+    End Sub
+
+    ' Load cases 50 and 200 kN, bolts grade 4.6: the main-beam bolt shear ratio is V / 129.485.
+    <Fact> Sub CalculateShowsEachLoadCaseAndListsTheFailingOnes()
+        Using f = NewForm(), a As New Answer()
+            Dim q As ComboBox = Member(Member(f, "BoltsControl1"), "QualityComboBox")
+            q.SelectedItem = "4.6"
+            Dim grid As DataGridView = Member(Member(f, "LoadCasesGrid1"), "DataGridView1")
+            grid.Rows(0).Cells(1).Value = 50.0
+            grid.Rows.Add("2", 0.0)
+            grid.Rows(1).Cells(1).Value = 200.0
+            Assert.Equal(2, f.Connection.LoadCases.Count)
+            f.ExecuteCommand("Calculate")
+            Assert.Empty(a.Seen)
+            Assert.Equal({"2"}, DirectCast(Member(f, "FailComboBox"), ComboBox).Items.Cast(Of String).ToArray())
+            Assert.Equal("2", Ctl(f, "SelectedLoadCaseLabel").Text)
+            Assert.Equal(Math.Round(FvMain, 3).ToString(), Ctl(f, "TextBox1").Text)
+            Assert.Equal(Math.Round(200 / FvMain, 3).ToString(), Ctl(f, "TextBox2").Text)
+            Assert.Equal(Color.Red, Ctl(f, "TextBox2").ForeColor)
+            Assert.False(Ctl(f, "FailureLabel").Visible)
+            Run(Member(f, "Button4"), "OnClick", EventArgs.Empty)
+            Assert.Equal("1", Ctl(f, "SelectedLoadCaseLabel").Text)
+            Assert.Equal(Math.Round(50 / FvMain, 3).ToString(), Ctl(f, "TextBox2").Text)
+            Assert.Equal(Color.Black, Ctl(f, "TextBox2").ForeColor)
+            Run(Member(f, "Button3"), "OnClick", EventArgs.Empty)
+            Assert.Equal("2", Ctl(f, "SelectedLoadCaseLabel").Text)
+        End Using
+    End Sub
+
+    ' The report: before calculating the program says so; afterwards it asks which load cases in
+    ' the LoadCases dialog. Past OK comes the MDB export through Jet (OleDb), which is not to be had
+    ' here, so the dialog is cancelled.
+    <Fact> Sub ShowResultsAsksToCalculateFirstThenOffersTheLoadCases()
+        Using f = NewForm(), a As New Answer()
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"Please calculate the connection first"}, a.Seen)
+            f.ExecuteCommand("Calculate")
+            a.Reply = DialogResult.Cancel
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"LoadCases"}, a.Others)
+        End Using
+    End Sub
+
+    ' Cleat L90X10, 160 long; HE300B main beam (tf 19) with w = 30 and c = 90, so the cleat top lies
+    ' 90 + 19 + 30 = 139 below the secondary beam's top.
+    <Fact> Sub DxfExportWritesBothViewsWithTheirDimensions()
+        Dim file = TempFile(".dxf")
+        Using f = NewForm(), a As New Answer(Member(f, "SaveDXFFile"), file)
+            Run(f, "Export_to_DXF")
+        End Using
+        Dim lines = IO.File.ReadAllLines(file).Select(Function(l) l.Trim()).ToArray()
+        IO.File.Delete(file)
+        ' Group code / value pairs; texts are code 1, a circle's radius its code 40.
+        Dim pairs = Enumerable.Range(0, lines.Length \ 2).Select(Function(i) Tuple.Create(lines(2 * i), lines(2 * i + 1))).ToList()
+        Dim texts = pairs.Where(Function(p) p.Item1 = "1").Select(Function(p) p.Item2).ToList()
+        Assert.Contains("160", texts)
+        Assert.Contains("139", texts)
+        Assert.Equal(2, texts.Where(Function(t) t = "90").Count())      ' leg on the secondary beam, leg on the main beam
+        ' M12 shanks end-on (radius 6): 2 x 2 on the secondary web in view 1, 2 x (2 x 2) on the main web in view 2.
+        Dim radii = Enumerable.Range(0, pairs.Count).Where(Function(i) pairs(i).Item2 = "CIRCLE").
+            Select(Function(i) Double.Parse(pairs.Skip(i).First(Function(p) p.Item1 = "40").Item2, Globalization.CultureInfo.InvariantCulture))
+        Assert.Equal(12, radii.Where(Function(r) r = 6).Count())
+    End Sub
+
+    <Fact> Sub DemoModeFixesTheLoadCasesAndRefusesDxf()
+        Dim file = TempFile(".dxf")
+        Using f = NewForm(), a As New Answer(Member(f, "SaveDXFFile"), file)
+            Run(f, "Timer2_Tick", Nothing, EventArgs.Empty)     ' the licence re-check: the stand-in refuses
+            Assert.True(CBool(Member(f, "DEMO")))
+            Assert.Equal({"lc1:300", "lc2:100"}, f.Connection.LoadCases.Cast(Of LoadCaseV).Select(Function(l) l.ID & ":" & l.Ved).ToArray())
+            Assert.False(Ctl(f, "LoadCasesGrid1").Enabled)
+            f.ExecuteCommand("DXF")
+            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Seen)
+            Assert.False(IO.File.Exists(file))
+        End Using
+    End Sub
+
+    <Fact> Sub GreekAndEnglishRewriteCaptionsAndErrors()
+        Using f = NewForm()
+            Field(Member(f, "BoltsOnMain"), "e2").Text = "12"
+            Click(f, "MenuItem15")
+            Assert.Equal("Υπολογισμός κατά ΕΚ3", Ctl(f, "Button1").Text)
+            Assert.EndsWith("[επί κύριας δοκού]", CStr(Member(f, "InputErrors1").Lines(0)))
+            Click(f, "MenuItem16")
+            Assert.Equal("Calculate (EC3)", Ctl(f, "Button1").Text)
+            Assert.EndsWith("[on main beam]", CStr(Member(f, "InputErrors1").Lines(0)))
+        End Using
+    End Sub
+
+    <Fact> Sub AboutOpensTheAboutBox()
+        Using f = NewForm(), a As New Answer()
+            Click(f, "MenuItem13")
+            Assert.Equal({"AboutForm"}, a.Others)
+        End Using
+    End Sub
+
+    ' ---- Rules the jobs rest on
+
+    <Fact> Sub CalculateWithInputErrorsAsksAndGoesOnOnlyOnYes()
+        Using f = NewForm(), a As New Answer()
+            Field(Member(f, "BoltsOnMain"), "e2").Text = "12"
+            a.Reply = DialogResult.No
+            f.ExecuteCommand("Calculate")
+            Assert.Equal({"There are input errors! Do you want to continue anyway?"}, a.Seen)
+            Assert.Null(f.Connection.Outputs)
+            a.Reply = DialogResult.Yes
+            f.ExecuteCommand("Calculate")
+            Assert.Equal(1, f.Connection.Outputs.Count)
+        End Using
+    End Sub
+
+    <Fact> Sub ShowResultsWithoutLoadCasesAsksForThem()
+        Using f = NewForm(), a As New Answer()
+            f.Connection.LoadCases.Clear()
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"Please insert Load cases"}, a.Seen)
+        End Using
+    End Sub
+
+    ' A new angle section sizes both cleat legs' bolt plates: L100X10 gives 100 x 160 x 10 on each.
+    <Fact> Sub ChangingTheAngleResizesBothBoltPlates()
+        Using f = NewForm()
+            With f.Connection.Data.Legchannel
+                .SectionName = "L100X10" : .L = 160
+                Member(f, "Legchannels1").LoadValues(f.Connection.Data.Legchannel)
+            End With
+            With f.Connection.Data
+                Assert.Equal({100.0, 160.0, 10.0}, {.BoltsOnSec.width, .BoltsOnSec.height, .BoltsOnSec.thickness})
+                Assert.Equal({100.0, 160.0, 10.0}, {.BoltsOnMain.width, .BoltsOnMain.height, .BoltsOnMain.thickness})
+            End With
+            Assert.True(CBool(Member(f, "DataChanged")))
+        End Using
     End Sub
 
 End Class
