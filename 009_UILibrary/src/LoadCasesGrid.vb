@@ -87,6 +87,7 @@ Public Class LoadCasesGrid
     End Sub
 
     Private Sub DataGridView1_UserDeletedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DataGridView1.UserDeletedRow
+        If Loading Then Exit Sub
         ReadRows()
         RaiseEvent Changes()
     End Sub
