@@ -237,17 +237,22 @@ Public Class BeamOnBeamTests
         End Using
     End Sub
 
-    ' The report: before calculating the program says so; afterwards it asks which load cases in
-    ' the LoadCases dialog. Past OK comes the MDB export through Jet (OleDb), which is not to be had
-    ' here, so the dialog is cancelled.
-    <Fact> Sub ShowResultsAsksToCalculateFirstThenOffersTheLoadCases()
+    ' The report: before calculating the program says so; afterwards the LoadCases dialog, the MDB
+    ' export and the report form. No BeamOnBeam.mdb template can be had here, so the exporter stops
+    ' before Jet, the program shows its message for a failed export and the report form says the
+    ' database is missing.
+    <Fact> Sub ShowResultsAsksToCalculateFirstThenOpensTheReport()
         Using f = NewForm(), a As New Answer()
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"Please calculate the connection first"}, a.Seen)
             f.ExecuteCommand("Calculate")
-            a.Reply = DialogResult.Cancel
+            a.Seen.Clear()
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"LoadCases"}, a.Others)
+            Assert.Equal({"There are one or more load cases with same IDs"}, a.Seen)
+            Dim report = Application.OpenForms.OfType(Of Common.PrintForm).Single()
+            Assert.Equal("", report.MdbFile)
+            report.Close()
         End Using
     End Sub
 
