@@ -65,8 +65,14 @@ Public Class BeamOnBeamTests
         End Sub
     End Class
 
-    Shared Function Field(control As Object, name As String) As TextBox
-        Return DirectCast(Run(Member(control, "Fields"), "Box", name), TextBox)
+    ' The input box of a UILibrary control for the value name (its Tag).
+    Shared Function Field(control As Control, name As String) As TextBox
+        For Each c As Control In control.Controls
+            If TypeOf c Is TextBox AndAlso Equals(c.Tag, name) Then Return c
+            Dim t = Field(c, name)
+            If t IsNot Nothing Then Return t
+        Next
+        Return Nothing
     End Function
     Shared Function TempFile(ext As String) As String
         Return Path.Combine(Path.GetTempPath(), "bob" & Guid.NewGuid().ToString("N") & ext)
