@@ -184,7 +184,10 @@ Public Class BeamOnBeamTests
             Assert.True(IO.File.Exists(file))
             Assert.EndsWith("    " & file, f.Text)
             ' Save after another edit writes the same file with no dialog.
-            f.Connection.ConnectionName = "Saved twice"
+            Dim nameBox As ToolStripTextBox = Member(f, "ConnectionTextBox")
+            nameBox.Text = "Saved twice" : nameBox.Modified = True
+            Run(f, "ConnectionTextBox_LostFocus", Nothing, EventArgs.Empty)
+            Assert.True(CBool(Member(f, "DataChanged")))
             f.ExecuteCommand("SaveFile")
             Assert.False(CBool(Member(f, "DataChanged")))
         End Using
