@@ -331,8 +331,9 @@ Partial Public Class Form1
             For i As Integer = 1 To args.GetLength(0) - 1
                 s = s + args(i) + " "
             Next i
+            s = s.TrimEnd()
             ' The arguments are rejoined with single spaces, so a path the shell split at spaces
-            ' comes back whole. A leading "-p " means the rest of the text is a model file to
+            ' comes back whole, without the trailing space. A leading "-p " means the rest of the text is a model file to
             ' open.
             If s.StartsWith("-p ") Then
                 ' bOpening is True only while a model file is being read in.
