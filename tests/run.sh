@@ -14,7 +14,11 @@ cd tests/bin/Debug
 out=$(mktemp)
 rc=0
 timeout 2400 xvfb-run -a env MONO_IOMAP=all mono xunit.console.exe Tests.dll -noappdomain -parallel none "$@" 2>&1 | tee "$out" || rc=$?
-sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" | tail -1 |
-  { read -r t e f s && echo "$((t - e - f - s)) passed, $((e + f)) failed, $s skipped"; }
+summary=$(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" | tail -1)
 rm -f "$out"
-exit $rc
+[ -n "$summary" ] || { echo "no test summary (runner exit code $rc)"; exit 1; }
+read -r t e f s <<<"$summary"
+echo "$((t - e - f - s)) passed, $((e + f)) failed, $s skipped"
+# Mono may still end with a non-zero code after the summary (a form's finalizer throwing at
+# shutdown); the summary decides.
+[ $((e + f)) -eq 0 ] && [ "$t" -gt 0 ]
