@@ -206,9 +206,14 @@ Partial Public Class Form1
             ' 60.
             e3 = (data.EndPlate.width - 2 * data.EndPlate.e1)
             e3 = e3 / (data.EndPlate.ColumnsUp - 1)
+        End If
+        ' Each group's pitch is found and checked only when that group has bolts in more than
+        ' one column.
+        If data.EndPlate.ColumnsBelow > 1 Then
             e4 = (data.EndPlate.width - 2 * data.EndPlate.e1)
             e4 = e4 / (data.EndPlate.ColumnsBelow - 1)
         End If
+        If data.BoltsUp And data.EndPlate.ColumnsUp > 1 Then
         If e3 > Bmax Then
             If LanguageIsGreek = True Then
                 InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [άνω δοκού], μέγιστη = " & Math.Round(Bmax, 1))
@@ -225,6 +230,8 @@ Partial Public Class Form1
                 InputErrors1.Lines.Add("Distance between bolts normal to force direction exceeds lower bound [above beam], minimum = " & Math.Round(Bmin, 1))
             End If
         End If
+        End If
+        If data.BoltsBelow And data.EndPlate.ColumnsBelow > 1 Then
         If e4 > Bmax Then
             If LanguageIsGreek Then
                 InputErrors1.Lines.Add("Ενδιάμεση απόσταση κοχλιών κάθετα στη φορά της δύναμης πολύ μεγάλη [κάτω δοκού], μέγιστη = " & Math.Round(Bmax, 1))
@@ -238,6 +245,7 @@ Partial Public Class Form1
             Else
                 InputErrors1.Lines.Add("Distance between bolts normal to force direction exceeds lower bound [below beam], minimum = " & Math.Round(Bmin, 1))
             End If
+        End If
         End If
 
 

@@ -299,7 +299,7 @@ Partial Public Class Form1
                     End If
                     ' Templates live in a sibling of the startup folder, for example "C:\App\bin"
                     ' gives "C:\App\mdb_templates".
-                    Dim p As New PrintForm(Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates", Me.LanguageIsGreek, fullPath)
+                    Dim p As New PrintForm(Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", Me.LanguageIsGreek, fullPath)
                     w.Close()
                     p.Show()
                 End If
@@ -379,7 +379,7 @@ Partial Public Class Form1
         awTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "aw"))
         aflTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "afl"))
 
-        fy_stiff_beamComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam"))
+        fy_stiff_beamComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam", True, DataSourceUpdateMode.Never, Nothing, "\S0"))
         tst_beamTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "tst_beam"))
         bst_beamTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "bst_beam"))
         UseBeamStiffenerCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_beam"))
@@ -402,7 +402,7 @@ Partial Public Class Form1
     ''' The project and connection names are not data-bound, so they are copied into Connection by
     ''' hand when the box loses focus.
     ''' </summary>
-    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConnectionTextBox.LostFocus
         If ConnectionTextBox.Modified Then
             ConnectionTextBox.Modified = False
             Me.DataChanged = True
@@ -410,7 +410,7 @@ Partial Public Class Form1
             Me.GetInputErrors()
         End If
     End Sub
-    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProjectTextBox.LostFocus
         If ProjectTextBox.Modified Then
             ProjectTextBox.Modified = False
             Me.DataChanged = True
@@ -423,7 +423,7 @@ Partial Public Class Form1
     ''' False. The Count check is needed because DataBindings("Text") returns Nothing while the
     ''' bindings are removed.
     ''' </summary>
-    Private Sub ThetaTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ThetaTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThetaTextBox.LostFocus
         Dim k As Double = Connection.Data.Theta
         If Me.ThetaTextBox.DataBindings.Count > 0 Then
             Me.ThetaTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
@@ -438,7 +438,7 @@ Partial Public Class Form1
     ''' Same pattern as ThetaTextBox_LostFocus: the value is compared before and after the commit,
     ''' as well as the Modified flag.
     ''' </summary>
-    Private Sub ah_fcolTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ah_fcolTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ah_fcolTextBox.LostFocus
         Dim k As Double = Connection.Data.ah_fcol
         If Me.ah_fcolTextBox.DataBindings.Count > 0 Then
             Me.ah_fcolTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
@@ -454,7 +454,7 @@ Partial Public Class Form1
     ''' Only the Modified flag decides whether to redraw. A value changed through the binding alone
     ''' is committed but not redrawn.
     ''' </summary>
-    Private Sub aflTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub aflTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles aflTextBox.LostFocus
         If Me.aflTextBox.DataBindings.Count > 0 Then
             Me.aflTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
         End If
@@ -465,7 +465,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub awTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub awTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles awTextBox.LostFocus
         If Me.awTextBox.DataBindings.Count > 0 Then
             Me.awTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
         End If
@@ -476,7 +476,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub degreesTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub degreesTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles degreesTextBox.LostFocus
         If Me.degreesTextBox.DataBindings.Count > 0 Then
             Me.degreesTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
         End If
@@ -513,7 +513,7 @@ Partial Public Class Form1
     ''' The Data flag is set explicitly as well as through the binding. The haunch inputs are shown
     ''' or hidden together with the checkbox.
     ''' </summary>
-    Private Sub useofHaunchCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub useofHaunchCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles useofHaunchCheckBox.CheckedChanged
 
         If Me.UseOfHaunchCheckBox.DataBindings.Count > 0 Then
             Me.UseOfHaunchCheckBox.DataBindings("Checked").BindingManagerBase.EndCurrentEdit()
@@ -596,12 +596,12 @@ Partial Public Class Form1
     ''' The grid's list is shallow-cloned, so Connection holds its own ArrayList while the load case
     ''' objects themselves are shared.
     ''' </summary>
-    Private Sub LoadCasesGrid1_Changes()
+    Private Sub LoadCasesGrid1_Changes() Handles LoadCasesGrid1.Changes
         Me.DataChanged = True
         Me.Connection.LoadCases.Clear()
         Me.Connection.LoadCases = CType(Me.LoadCasesGrid1.al.Clone, ArrayList)
     End Sub
-    Private Sub MemberControl1_Changes()
+    Private Sub MemberControl1_Changes() Handles MemberControl1.Changes
         ' Ignores changes fired while a file is opening, so loaded values are neither re-copied
         ' nor marked as changed.
         If bOpening Then Exit Sub
@@ -633,13 +633,13 @@ Partial Public Class Form1
             ' Picture and text box positions follow the section type. The images load from
             ' Resources under the startup folder, and Image.FromFile throws if a file is missing.
             ' isO2 keeps the previous layout.
-            Me.PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\diplo_taf_welds.jpg")
+            Me.PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "diplo_taf_welds.jpg"))
             aflTextBox.Location = New Point(192, 32)
             awTextBox.Location = New Point(144, 120)
             Label22.Location = New Point(224, 40)
             Label23.Location = New Point(176, 128)
         ElseIf boltValues.isO Then
-            Me.PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\rectangular_taf_welds.jpg")
+            Me.PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "rectangular_taf_welds.jpg"))
             aflTextBox.Location = New Point(160, 248)
             awTextBox.Location = New Point(200, 64)
             Label22.Location = New Point(232, 72)
@@ -649,7 +649,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub BoltsControl1_Changes()
+    Private Sub BoltsControl1_Changes() Handles BoltsControl1.Changes
         If bOpening Then Exit Sub
         Me.DataChanged = True
         With Connection.Data
@@ -659,7 +659,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub EndplateBolts1_Changes()
+    Private Sub EndplateBolts1_Changes() Handles EndplateBolts1.Changes
         If bOpening Then Exit Sub
         Me.DataChanged = True
         With Connection.Data
@@ -669,7 +669,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub HaunchControl_Changes()
+    Private Sub HaunchControl_Changes() Handles HaunchControl.Changes
         If bOpening Then Exit Sub
         Me.DataChanged = True
         With Connection.Data

@@ -40,8 +40,8 @@ Partial Public Class Form1
             ' The licence file is looked for two folders above the startup folder: a startup path
             ' of X\Y\Z gives X\data.lic. With fewer than two backslashes LastIndexOf returns -1,
             ' Substring throws, and the Catch treats it as a missing licence.
-            Dim szBaseDir = aa.Substring(0, aa.LastIndexOf("\"))
-            Dim strLicense As String = szBaseDir.Substring(0, szBaseDir.LastIndexOf("\")) + "\data.lic"
+            Dim szBaseDir = aa.Substring(0, aa.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            Dim strLicense As String = szBaseDir.Substring(0, szBaseDir.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\data.lic"
             Dim bLocalValidation As Boolean
             Dim mValidator As New LicenseValidator.Validator
             bLocalValidation = mValidator.Validate(strLicense)
@@ -119,7 +119,7 @@ Partial Public Class Form1
         values.isO2 = MemberControl1.values.isO2
         EndplateBolts1.LoadValues(values)
         If values.isI Or values.isH Then
-            Me.PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\diplo_taf_welds.jpg")
+            Me.PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "diplo_taf_welds.jpg"))
             ' These coordinates place the weld-size boxes and their labels over the matching welds
             ' in the drawing, so they must change whenever the image changes.
             aflTextBox.Location = New System.Drawing.Point(192, 32)
@@ -127,7 +127,7 @@ Partial Public Class Form1
             Label22.Location = New System.Drawing.Point(224, 40)
             Label23.Location = New System.Drawing.Point(176, 128)
         ElseIf values.isO Then
-            Me.PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Resources\rectangular_taf_welds.jpg")
+            Me.PictureBox2.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "rectangular_taf_welds.jpg"))
             aflTextBox.Location = New System.Drawing.Point(160, 248)
             awTextBox.Location = New System.Drawing.Point(200, 64)
             Label22.Location = New System.Drawing.Point(232, 72)

@@ -72,15 +72,57 @@ Partial Public Class Form1
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents UseBeamStiffenerCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents fy_stiff_beamComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents MenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents SaveDXFFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents _DXF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents degreesTextBox As System.Windows.Forms.TextBox
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+        AddDataBindings()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
 
 #End Region
 
-    Public Connection As EvlaVo.EndPlateBeamSplicesConnection
+    Public Connection As EvlaVo.EndPlateBeamSplicesConnection = New EvlaVo.EndPlateBeamSplicesConnection
     Private DataChanged As Boolean
     Private bModelOpened As Boolean
     Private bOpening As Boolean
     Private bLoading As Boolean
-    Private FileExtension As String
+    Private FileExtension As String = ".ecp3j11"
     Private CurrentFile As String
     Private LanguageIsGreek As Boolean
     ''' <summary>
@@ -93,13 +135,13 @@ Partial Public Class Form1
     ''' </summary>
     Private time As Int32
     Private ShowErrors As Boolean
-    Private HaspOK As Boolean
+    Private HaspOK As Boolean = True
     Private DEMO As Boolean
     ''' <summary>
     ''' This is set only by the "#" command-line form. It stays empty otherwise.
     ''' </summary>
     Private OutFolder As String
-    Private DrawForm As TaoForm
+    Private DrawForm As New TaoForm
 
 
 
@@ -305,7 +347,7 @@ Partial Public Class Form1
         GetInputErrors()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Greek is applied first so every control has text during setup. The final language is
         ' chosen from the UI culture further down.
         SwitchToGreek()
@@ -509,25 +551,25 @@ Partial Public Class Form1
         DrawForm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         Dim filepath As String
         If LanguageIsGreek Then
             ' Manuals sit one folder above the executable's folder. For example, StartupPath
             ' "C:\App\bin" gives "C:\App\Manuals\TechNotes.pdf".
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Manuals\TechNotes.pdf"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Manuals\TechNotes.pdf"
         Else
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Manuals\TechNotesEN.pdf"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Manuals\TechNotesEN.pdf"
         End If
         System.Diagnostics.Process.Start(filepath)
     End Sub
 
-    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Dim f As New AboutForm()
         f.LanguageIsGreek = LanguageIsGreek
         f.ShowDialog()
     End Sub
 
-    Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FailComboBox.SelectedIndexChanged
         Dim S As String = FailComboBox.Text
         Dim i As Int32
         i = 0
@@ -543,30 +585,30 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         SetGroupBoxesPosition()
     End Sub
 
 
-    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LocationChanged
         SetGroupBoxesPosition()
     End Sub
 
-    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim filepath As String
         If LanguageIsGreek Then
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Manuals\SteelConDesignReference.pdf"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Manuals\SteelConDesignReference.pdf"
         Else
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Manuals\SteelConDesignReferenceEN.pdf"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Manuals\SteelConDesignReferenceEN.pdf"
         End If
         System.Diagnostics.Process.Start(filepath)
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If SelectedLoadCaseRow < LoadCasesGrid1.al.Count Then
             SelectedLoadCaseRow = SelectedLoadCaseRow + 1
             ShowOutputs()
@@ -574,37 +616,37 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If SelectedLoadCaseRow > 1 Then
             SelectedLoadCaseRow = SelectedLoadCaseRow - 1
             ShowOutputs()
         End If
     End Sub
 
-    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         Dim filepath As String
         If LanguageIsGreek Then
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Help\RennoNix3JHelp.chm"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Help\RennoNix3JHelp.chm"
         Else
-            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\Help\RennoNix3JHelpEN.chm"
+            filepath = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\Help\RennoNix3JHelpEN.chm"
         End If
         ' This opens the help file at topic ID "10". The path uses the same parent-folder rule as
         ' the manuals.
         Help.ShowHelp(Me, filepath, HelpNavigator.TopicId, "10")
     End Sub
 
-    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
         SwitchToGreek()
     End Sub
 
 
-    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabControl2.MouseDown
         ' A click on the error tab toggles the panel. Timer1 then animates the width change
         ' according to ShowErrors.
         If ShowErrors Then HideInputErrors() Else ShowInputErrors()
     End Sub
 
-    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.Resize
         TabControl1.Width = GroupBox1.Width - 15
         GroupBox1.BringToFront()
         SetGroupBoxesPosition()
@@ -615,7 +657,7 @@ Partial Public Class Form1
     ''' flush with the right edge of Panel2. Opening from 30 goes 70, 110 … 310, then 350 is clamped
     ''' to 340, so it takes 8 ticks.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If ShowErrors Then
             time = time + 40
             If time > 340 Then
@@ -636,7 +678,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' This re-checks the key every 5 seconds (Timer2.Interval, set in Form1_Load). Losing it
         ' switches to demo mode while the form is running, and the user's load cases are replaced.
         ' Regaining it does not re-enable the grid here.
@@ -654,72 +696,72 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         ExecuteCommand("OpenFile")
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         ExecuteCommand("SaveFileAs")
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         ExecuteCommand("SaveFile")
     End Sub
 
-    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
         ExecuteCommand("DXF")
     End Sub
 
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         Me.Close()
     End Sub
 
-    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         ExecuteCommand("ShowResults")
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ExecuteCommand("Predesign")
     End Sub
 
-    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         SwitchToEnglish()
     End Sub
 
 
-    Private Sub projectTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub projectTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles projectTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub connectionTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub connectionTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connectionTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub aflTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub aflTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aflTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub awTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub awTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles awTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub degreesTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub degreesTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles degreesTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub thetaTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub thetaTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles thetaTextBox.MouseEnter
         Me.Focus()
     End Sub
 
-    Private Sub ah_fcolTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ah_fcolTextBox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ah_fcolTextBox.MouseEnter
         Me.Focus()
     End Sub
 
@@ -733,13 +775,13 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Sub toolbar1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub toolbar1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles toolbar1.ItemClicked
         ' Each toolbar item's Tag must hold an ExecuteCommand name. An item with no Tag passes
         ' Nothing.
         ExecuteCommand(CStr(e.ClickedItem.Tag))
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Without HaspOK the form closes with no save prompt, and DrawForm.close_me is not called.
         If HaspOK = False Then
             Exit Sub

@@ -342,7 +342,7 @@ Partial Public Class Form1
                     End If
                     ' The templates folder sits beside the startup folder. For example, a startup
                     ' path of C:\App\bin gives C:\App\mdb_templates.
-                    Dim DesignForm As New PrintForm(System.Windows.Forms.Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) & "\mdb_templates", LanguageIsGreek, MDBPath)
+                    Dim DesignForm As New PrintForm(System.Windows.Forms.Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", LanguageIsGreek, MDBPath)
                     f.Close()
                     DesignForm.Show()
 
@@ -453,7 +453,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConnectionTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConnectionTextBox.LostFocus
 
         ' The flag is reset first, so a later loss of focus without typing does not mark the
         ' project changed again.
@@ -466,7 +466,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ProjectTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProjectTextBox.LostFocus
 
         ' Same rule as the connection name: only typed changes update ProjectName and set
         ' DataChanged.
@@ -508,7 +508,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub aflTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub aflTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles aflTextBox.LostFocus
         Dim value As Double = Connection.Data.afl
 
         If aflTextBox.DataBindings.Count > 0 Then _
@@ -524,7 +524,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub awTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub awTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles awTextBox.LostFocus
         Dim value As Double = Connection.Data.aw
 
         If awTextBox.DataBindings.Count > 0 Then _
@@ -538,7 +538,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub aplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub aplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles aplate_webTextBox.LostFocus
         Dim value As Double = Connection.Data.aplate_web
 
         If aplate_webTextBox.DataBindings.Count > 0 Then _
@@ -561,7 +561,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub bplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles bplate_webTextBox.LostFocus
         Dim value As Double = Connection.Data.bplate_web
 
         If bplate_webTextBox.DataBindings.Count > 0 Then _
@@ -581,7 +581,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub tplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tplate_webTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tplate_webTextBox.LostFocus
         Dim value As Double = Connection.Data.tplate_web
 
         If tplate_webTextBox.DataBindings.Count > 0 Then _
@@ -645,7 +645,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub tplate_flangeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tplate_flangeTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tplate_flangeTextBox.LostFocus
         Dim value As Double = Connection.Data.tplate_flange
 
         If tplate_flangeTextBox.DataBindings.Count > 0 Then _
@@ -665,7 +665,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub LeftWeldsCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LeftWeldsCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LeftWeldsCheckBox.CheckedChanged
         ' The binding is committed first, and then LeftWelds is set from the check box as well, so
         ' the data matches the box even when no binding is present.
         If LeftWeldsCheckBox.DataBindings.Count > 0 Then _
@@ -686,14 +686,14 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub LoadCasesGrid1_Changes()
+    Private Sub LoadCasesGrid1_Changes() Handles LoadCasesGrid1.Changes
         Me.DataChanged = True
         ' Connection receives a clone rather than the grid's own object, so it keeps its own copy
         ' until the next change event.
         Me.Connection.LoadCases.Clear()
         Me.Connection.LoadCases = LoadCasesGrid1.al.Clone
     End Sub
-    Private Sub MemberControl1_Changes()
+    Private Sub MemberControl1_Changes() Handles MemberControl1.Changes
         ' This handler is ignored while opening so that loading the control does not count as a
         ' user edit.
         If bOpening Then Exit Sub
@@ -704,7 +704,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub BoltsControl1_Changes()
+    Private Sub BoltsControl1_Changes() Handles BoltsControl1.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -714,7 +714,7 @@ Partial Public Class Form1
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
-    Private Sub BoltsControl2_Changes()
+    Private Sub BoltsControl2_Changes() Handles BoltsControl2.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -725,7 +725,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
     'PlateBolts1
-    Private Sub PlateBolts1_Changes()
+    Private Sub PlateBolts1_Changes() Handles PlateBolts1.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -736,7 +736,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
     'PlateBolts2
-    Private Sub PlateBolts2_Changes()
+    Private Sub PlateBolts2_Changes() Handles PlateBolts2.Changes
         If bOpening Then Exit Sub
         DataChanged = True
         With Connection.Data
@@ -759,8 +759,8 @@ Partial Public Class Form1
 
             ' The license file sits two folders above the startup folder. For example,
             ' C:\Prog\App\bin gives C:\Prog\data.lic.
-            path = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-            NewString = path.Substring(0, path.LastIndexOf("\"))
+            path = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            NewString = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar))
             NewString = NewString & "\data.lic"
 
             Dim validated As Boolean

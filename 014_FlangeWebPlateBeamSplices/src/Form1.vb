@@ -281,7 +281,7 @@ Partial Public Class Form1
     ''' Order: language, key check, defaults, command-line file, drawing window, example file, demo
     ''' cases, final language, then the first draw.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim P As TabPage
         Dim i As Integer
         Dim sFileName As String
@@ -493,19 +493,19 @@ Partial Public Class Form1
     ''' <summary>
     ''' Each toolbar item's Tag holds the command name passed to ExecuteCommand.
     ''' </summary>
-    Private Sub toolbar1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub toolbar1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles toolbar1.ItemClicked
         ExecuteCommand(CType(e.ClickedItem.Tag, String))
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         Dim sPdfDoc As String
 
         If LanguageIsGreek Then
             ' The manuals sit beside the startup folder, not inside it. A StartupPath of
             ' "C:\App\bin" gives "C:\App\Manuals\TechNotes.pdf".
-            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotes.pdf"
+            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotes.pdf"
         Else
-            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\TechNotesEN.pdf"
+            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\TechNotesEN.pdf"
         End If
         System.Diagnostics.Process.Start(sPdfDoc)
     End Sub
@@ -515,7 +515,7 @@ Partial Public Class Form1
     ''' duplicate IDs, ShowOutputs runs once per match and the last match wins. With no match, the
     ''' row and display stay unchanged.
     ''' </summary>
-    Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FailComboBox.SelectedIndexChanged
         Dim sLoadCase As String
         Dim iLoadCase As Integer
 
@@ -530,32 +530,32 @@ Partial Public Class Form1
         Next
     End Sub
 
-    Private Sub Form1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         SetGroupBoxesPosition()
     End Sub
 
-    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LocationChanged
         SetGroupBoxesPosition()
     End Sub
 
-    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Dim HelpFile As String
         If LanguageIsGreek Then
             ' Same parent-folder rule as the manuals, opened at topic ID "12".
-            HelpFile = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelp.chm"
+            HelpFile = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelp.chm"
         Else
-            HelpFile = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Help\RennoNix3JHelpEN.chm"
+            HelpFile = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Help\RennoNix3JHelpEN.chm"
         End If
         Help.ShowHelp(Me, HelpFile, HelpNavigator.TopicId, "12")
     End Sub
 
-    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim sPdfDoc As String
 
         If LanguageIsGreek Then
-            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReference.pdf"
+            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReference.pdf"
         Else
-            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\Manuals\SteelConDesignReferenceEN.pdf"
+            sPdfDoc = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\Manuals\SteelConDesignReferenceEN.pdf"
         End If
         System.Diagnostics.Process.Start(sPdfDoc)
     End Sub
@@ -567,7 +567,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Steps forward while staying within 1..LoadCasesGrid1.al.Count.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If SelectedLoadCaseRow < LoadCasesGrid1.al.Count Then
             SelectedLoadCaseRow = SelectedLoadCaseRow + 1
             ShowOutputs()
@@ -577,22 +577,22 @@ Partial Public Class Form1
     ''' <summary>
     ''' Steps back, never below row 1.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If SelectedLoadCaseRow > 1 Then
             SelectedLoadCaseRow = SelectedLoadCaseRow - 1
             ShowOutputs()
         End If
     End Sub
 
-    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
         SwitchToGreek()
     End Sub
 
-    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         SwitchToEnglish()
     End Sub
 
-    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
         Dim AboutForm1 As AboutForm
 
         AboutForm1 = New AboutForm
@@ -600,7 +600,7 @@ Partial Public Class Form1
         AboutForm1.ShowDialog()
     End Sub
 
-    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabControl2.MouseDown
         If ShowErrors = True Then
             HideInputErrors()
         Else
@@ -608,7 +608,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.Resize
         TabControl1.Width = GroupBox1.Width - 15
         GroupBox1.BringToFront()
         SetGroupBoxesPosition()
@@ -619,7 +619,7 @@ Partial Public Class Form1
     ''' Opening goes 30, 70, ..., 310, then 350 is clamped to 340 on the 8th tick. Closing goes 340
     ''' down to 20, clamped to 30, also in 8 ticks. Each clamp stops the timer.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If ShowErrors = True Then
             time = time + 40
             If time > 340 Then
@@ -659,47 +659,47 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         ExecuteCommand("OpenFile")
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         ExecuteCommand("SaveFileAs")
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         ExecuteCommand("SaveFile")
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         ExecuteCommand("DXF")
     End Sub
 
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Me.Close()
     End Sub
 
-    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         ExecuteCommand("ShowResults")
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ExecuteCommand("Calculate")
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ExecuteCommand("Predesign")
     End Sub
 
-    Private Sub projectTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub projectTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles projectTextBox.MouseEnter
         Focus()
     End Sub
 
-    Private Sub connectionTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub connectionTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles connectionTextBox.MouseEnter
         Focus()
     End Sub
 
@@ -707,11 +707,11 @@ Partial Public Class Form1
         Focus()
     End Sub
 
-    Private Sub aflTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub aflTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles aflTextBox.MouseEnter
         Focus()
     End Sub
 
-    Private Sub awTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub awTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles awTextBox.MouseEnter
         Focus()
     End Sub
 
@@ -719,7 +719,7 @@ Partial Public Class Form1
         Focus()
     End Sub
 
-    Private Sub aplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub aplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles aplate_webTextBox.MouseEnter
         Focus()
     End Sub
 
@@ -727,22 +727,22 @@ Partial Public Class Form1
         Focus()
     End Sub
 
-    Private Sub bplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub bplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles bplate_webTextBox.MouseEnter
         Focus()
     End Sub
 
-    Private Sub tplate_flangeTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tplate_flangeTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tplate_flangeTextBox.MouseEnter
         Focus()
     End Sub
 
-    Private Sub tplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tplate_webTextBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tplate_webTextBox.MouseEnter
         Focus()
     End Sub
 
     ''' <summary>
     ''' Without a valid key, the form closes with no save prompt, and DrawForm is not closed here.
     ''' </summary>
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If HaspOK = False Then
             Exit Sub
         End If
