@@ -4,12 +4,12 @@ Imports LicenseValidator
 Partial Public Class Form1
 
     Inherits System.Windows.Forms.Form
-    Public Connection As FlangeWebPlatesBeamsConnection
+    Public Connection As FlangeWebPlatesBeamsConnection = New FlangeWebPlatesBeamsConnection
     Private DataChanged As Boolean
     Private bModelOpened As Boolean
     Private bOpening As Boolean
     Private bLoading As Boolean
-    Private FileExtension As String
+    Private FileExtension As String = ".ecp3j14"
     Private CurrentFile As String
     Private LanguageIsGreek As Boolean
     ''' <summary>
@@ -21,14 +21,56 @@ Partial Public Class Form1
     ''' </summary>
     Private time As Integer
     Private ShowErrors As Boolean
-    Private HaspOK As Boolean
+    Private HaspOK As Boolean = True
     Private DEMO As Boolean
     ''' <summary>
     ''' Set only from a "#" command-line argument, otherwise empty. Loading the example depends on
     ''' it being empty.
     ''' </summary>
     Private OutFolder As String
-    Private DrawForm As TaoForm
+    Private DrawForm As New TaoForm
+
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveDXFFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents _DXF As System.Windows.Forms.ToolStripButton
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+        AddDataBindings()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
 
     Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FailureLabel As System.Windows.Forms.Label
