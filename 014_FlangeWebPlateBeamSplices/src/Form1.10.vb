@@ -16,8 +16,12 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Export_to_DXF()
         GroupBox1.Focus()
-        If SaveDXFFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        If SaveDXFFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            WriteDXF(SaveDXFFile.FileName)
+        End If
+    End Sub
 
+    Private Sub WriteDXF(ByVal fileName As String)
         Dim vDXF As New DXF.DXFExport
         Dim oLine As New DXF.DXFData
         With Connection.Data
@@ -108,7 +112,7 @@ Partial Public Class Form1
             vDXF.AddText(oLine)
         End With
 
-        vDXF.SaveToFile(SaveDXFFile.FileName)
+        vDXF.SaveToFile(fileName)
     End Sub
 
     Private Sub SpliceRectangle(ByRef vDXF As DXF.DXFExport, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal color As Integer)
