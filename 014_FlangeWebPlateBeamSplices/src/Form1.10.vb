@@ -27,7 +27,7 @@ Partial Public Class Form1
         With Connection.Data
             Dim h As Double = .Beam.h
             Dim tf As Double = .Beam.tf
-            Dim L As Double = Max(2 * h, .aplate_flange, .aplate_web)
+            Dim L As Double = Max(2 * h, Max(.aplate_flange, .aplate_web))
             Dim g As Double = .gap / 2
             Dim tfp As Double = .tplate_flange
             Dim twp As Double = .tplate_web
