@@ -379,7 +379,11 @@ Partial Public Class Form1
         awTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "aw"))
         aflTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "afl"))
 
-        fy_stiff_beamComboBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam", True, DataSourceUpdateMode.Never, Nothing, "\S0"))
+        ' The combo lists grades ("S355") while fy_stiff_beam holds the number: the grade is shown
+        ' from the number, and the SelectedIndexChanged handler sets the number from the grade.
+        Dim fyBinding As New System.Windows.Forms.Binding("Text", Me.Connection.Data, "fy_stiff_beam", True, DataSourceUpdateMode.Never)
+        AddHandler fyBinding.Format, Sub(s As Object, ev As ConvertEventArgs) ev.Value = "S" & ev.Value
+        fy_stiff_beamComboBox.DataBindings.Add(fyBinding)
         tst_beamTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "tst_beam"))
         bst_beamTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.Connection.Data, "bst_beam"))
         UseBeamStiffenerCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.Connection.Data, "Stiffener_beam"))

@@ -1,0 +1,246 @@
+Imports System.Linq
+Imports System.Reflection
+Imports EvlaVo
+Imports UILibrary
+
+''' <summary>
+''' 011 end-plate beam splice, driven through its Form1 (created, never shown, so no dialog and
+''' no 3D window loop runs). Inputs: IPE300 in S235 (A = 5381 mm², h 300, b 150, tw 7.1, tf 10.7),
+''' M20 8.8 bolts (d0 22), a 20 mm end plate 200 wide.
+''' </summary>
+Public Class EndplateBeamSplicesTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
+        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+        Return o.GetType().GetField(name, Flags).GetValue(o)
+    End Function
+
+    Private Shared Sub SetM(ByVal o As Object, ByVal name As String, ByVal value As Object)
+        o.GetType().GetField(name, Flags).SetValue(o, value)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's Click as a user's click does (PerformClick needs a shown form).
+    ''' </summary>
+    Private Shared Sub ClickOn(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Run(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
+    End Function
+
+    ''' <summary>
+    ''' A splice with no input errors: one bolt row above the beam, two beside the web, one (or,
+    ''' with a haunch, three) below; row pitches 50-200 mm, column pitch 100 mm.
+    ''' </summary>
+    Private Shared Function NewSplice(ByVal haunch As Boolean, ByVal ParamArray cases() As LoadCaseMNV) As EndplateBeamSplices.Form1
+        Dim f As New EndplateBeamSplices.Form1
+        Common.knot.connection = f.Connection
+        Run(f, "SwitchToEnglish")
+        With f.Connection.Data
+            .Beam.SectionName = "IPE300" : .Beam.h = 300 : .Beam.b = 150 : .Beam.tw = 7.1 : .Beam.tf = 10.7 : .Beam.r = 15
+            .Beam.Area = 5381 : .Beam.Iy = 83560000 : .Beam.Wply = 628400 : .Beam.Wely = 557100 : .Beam.isI = True
+            .Beam.fy = 235 : .Beam.fu = 360 : .Beam.SteelQuality = "S235"
+            With .EndPlate
+                .fy = 235 : .fu = 360 : .thickness = 20 : .width = 200 : .e1 = 50 : .h_over = 120
+                .RowsUp = 1 : .ColumnsUp = 2 : .e2up = 60 : .e2tonosup = 60
+                .RowsBeside = 2 : .ColumnsBeside = 2 : .e2beside = 40 : .e2tonosbeside = 40
+                .ColumnsBelow = 2
+                If haunch Then
+                    .height = 900 : .RowsBelow = 3 : .e2below = 60 : .e2tonosbelow = 60
+                Else
+                    .height = 600 : .RowsBelow = 1 : .e2below = 80 : .e2tonosbelow = 100
+                End If
+            End With
+            .UseOfHaunch = haunch
+            .Beam.CopyTo(.Haunch)
+            .h_haunch = 289.3
+            .Theta = 30
+        End With
+        f.Connection.LoadCases = New ArrayList(cases)
+        Run(f, "RemoveDataBindings")
+        Run(f, "LoadData")
+        Run(f, "AddDataBindings")
+        Run(f, "GetInputErrors")
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Calculate per N/V/M load case: N,Rd,pl = 5381 × 235 / 1.0 = 1264.5 kN, so 70 kN (5.5 %)
+    ''' exceeds the 5 % bound (63.2 kN) and fails the case; 50 kN does not. With the beam square to
+    ''' the plate the shear ratio shown is V / V,Rd of the shown strength.
+    ''' </summary>
+    <Fact>
+    Public Sub CalculateListsFailingCasesAndShowsEachCase()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("axial", 70, 20, 10), New LoadCaseMNV("plain", 50, 20, 10))
+        Assert.Equal(0, CType(M(f, "InputErrors1"), InputErrors).Lines.Count)
+        f.Connection.Data.degrees = 0
+        f.ExecuteCommand("Calculate")
+
+        Dim fails As ComboBox = M(f, "FailComboBox")
+        Assert.Equal(New Object() {"axial"}, fails.Items.Cast(Of Object).ToArray())
+        Assert.Equal("axial", M(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal("Axial force exceeds 5% of plastic beam resistance!", M(f, "Label10").Text)
+
+        ClickOn(M(f, "Button3"))
+        Assert.Equal("plain", M(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal("Axial force does not exceed 5% of plastic beam resistance", M(f, "Label10").Text)
+        Dim vrd As Double = CDbl(M(f, "TextBox7").Text)
+        Assert.True(vrd > 0)
+        Assert.Equal(Math.Round(20 / vrd, 3), CDbl(M(f, "TextBox6").Text), 3)
+        Assert.True(CDbl(M(f, "TextBox1").Text) > 0)
+    End Sub
+
+    ''' <summary>
+    ''' A beam inclined at 5° to the plate's normal loads the plate in shear with
+    ''' V cos 5° + N sin 5° = 20 × 0.99619 + 50 × 0.08716 = 24.282 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub InclinedBeamShearsPlateWithBothForces()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 50, 20, 10))
+        f.Connection.Data.degrees = 5
+        f.ExecuteCommand("Calculate")
+        Dim vrd As Double = CDbl(M(f, "TextBox7").Text)
+        Assert.Equal(Math.Round(24.282 / vrd, 3), CDbl(M(f, "TextBox6").Text), 3)
+    End Sub
+
+    ''' <summary>
+    ''' With a haunch the bolts below reach far deeper, so the splice's moment strength grows.
+    ''' </summary>
+    <Fact>
+    Public Sub HaunchRaisesMomentStrength()
+        Dim mrd(1) As Double
+        For i As Integer = 0 To 1
+            Dim f As EndplateBeamSplices.Form1 = NewSplice(i = 1, New LoadCaseMNV("1", 0, 20, 50))
+            Assert.Equal(0, CType(M(f, "InputErrors1"), InputErrors).Lines.Count)
+            f.ExecuteCommand("Calculate")
+            mrd(i) = CDbl(M(f, "TextBox1").Text)
+        Next
+        Assert.True(mrd(1) > mrd(0), mrd(1) & " > " & mrd(0))
+    End Sub
+
+    ''' <summary>
+    ''' Save writes the project file; reading it back through the form's own load path fills the
+    ''' inputs again, the stiffener grade included (S355 shown for fy 355).
+    ''' </summary>
+    <Fact>
+    Public Sub SaveThenLoadRestoresInputs()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice011.ecp3j11")
+        f.Connection.Data.fy_stiff_beam = 355
+        f.Connection.Data.degrees = 7.5
+        f.Connection.LoadCases.Add(New LoadCaseMNV("lc", 1, 2, 3))
+        SetM(f, "CurrentFile", file)
+        SetM(f, "bModelOpened", True)
+        f.ExecuteCommand("SaveFile")
+        Assert.EndsWith(file, f.Text)
+
+        Dim g As New EndplateBeamSplices.Form1
+        Run(g, "RemoveDataBindings")
+        Call New EndPlateBeamSplicesFileLoader().Open(file, g.Connection)
+        Run(g, "LoadData")
+        Run(g, "AddDataBindings")
+        Assert.Equal("7.5", M(g, "degreesTextBox").Text)
+        Assert.Equal("S355", M(g, "fy_stiff_beamComboBox").Text)
+        Assert.Equal(1, g.Connection.LoadCases.Count)
+    End Sub
+
+    ''' <summary>
+    ''' A 20 mm plate takes welds up to 0.7 × 20 = 14 mm: 15 mm opens the error panel, 5 mm closes
+    ''' it again.
+    ''' </summary>
+    <Fact>
+    Public Sub InputErrorPanelSlidesInAndOut()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        f.Connection.Data.afl = 15
+        Run(f, "GetInputErrors")
+        Dim errs As InputErrors = M(f, "InputErrors1")
+        Assert.Contains("Weld thickness exceeds upper bound, maximum = 14[flange]", errs.Lines.Cast(Of String))
+        Assert.True(CBool(M(f, "ShowErrors")))
+        For i As Integer = 1 To 9
+            Run(f, "Timer1_Tick", f, EventArgs.Empty)
+        Next
+        Assert.Equal(340, CType(M(f, "TabControl2"), TabControl).Width)
+
+        f.Connection.Data.afl = 5
+        Run(f, "GetInputErrors")
+        Assert.Equal(0, errs.Lines.Count)
+        Assert.False(CBool(M(f, "ShowErrors")))
+        Assert.Equal("Input errors", CType(M(f, "TabControl2"), TabControl).TabPages(0).Text)
+    End Sub
+
+    ''' <summary>
+    ''' Horizontal pitch limits 2.4 d0 = 52.8 and min(14 t, 200) = 200. One column above or below
+    ''' has no pitch and must raise no pitch error; two columns on a 300 plate with e1 40 give
+    ''' (300 − 80) / 1 = 220 > 200.
+    ''' </summary>
+    <Fact>
+    Public Sub BoltPitchChecksOnlyGroupsWithSeveralColumns()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        Dim errs As InputErrors = M(f, "InputErrors1")
+        f.Connection.Data.EndPlate.ColumnsUp = 1
+        f.Connection.Data.EndPlate.ColumnsBelow = 1
+        Run(f, "GetInputErrors")
+        Assert.DoesNotContain(errs.Lines.Cast(Of String), Function(s) s.Contains("normal to force direction"))
+
+        f.Connection.Data.EndPlate.ColumnsUp = 2
+        f.Connection.Data.EndPlate.width = 300
+        f.Connection.Data.EndPlate.e1 = 40
+        Run(f, "GetInputErrors")
+        Assert.Contains("Distance between bolts normal to force direction exceeds upper bound [above beam], maximum = 200", errs.Lines.Cast(Of String))
+    End Sub
+
+    ''' <summary>
+    ''' DXF export (behind the licence check, called directly): the file holds both views, with the
+    ''' plate width 200 and plate height 600 written on their dimension lines.
+    ''' </summary>
+    <Fact>
+    Public Sub DxfExportWritesBothViews()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(True)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice011.dxf")
+        Run(f, "WriteDXF", file)
+        Dim text As String = IO.File.ReadAllText(file)
+        Assert.Contains("CIRCLE", text)
+        Assert.Contains(vbLf & "200" & vbLf, text.Replace(vbCr, ""))
+        Assert.Contains(vbLf & "900" & vbLf, text.Replace(vbCr, ""))
+        Assert.EndsWith("EOF", text.TrimEnd())
+    End Sub
+
+    ''' <summary>
+    ''' The 3D model is built for the splice with and without a haunch.
+    ''' </summary>
+    <Fact>
+    Public Sub DrawBuildsTheModel()
+        For Each haunch As Boolean In {False, True}
+            Dim f As EndplateBeamSplices.Form1 = NewSplice(haunch)
+            f.ExecuteCommand("Draw")
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub LanguageMenusSwitchCaptions()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        CType(M(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Υπολογισμός κατά ΕΚ3", M(f, "Button1").Text)
+        CType(M(f, "MenuItem14"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Calculate (EC3)", M(f, "Button1").Text)
+    End Sub
+
+    ''' <summary>
+    ''' The licence stand-in refuses, so the 5 s re-check puts the demo load cases in place and
+    ''' locks the grid.
+    ''' </summary>
+    <Fact>
+    Public Sub LicenceRecheckKeepsDemoCases()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        f.Connection.LoadCases.Add(New LoadCaseMNV("mine", 1, 1, 1))
+        Run(f, "Timer2_Tick", f, EventArgs.Empty)
+        Assert.True(CBool(M(f, "DEMO")))
+        Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
+        Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
+    End Sub
+End Class
