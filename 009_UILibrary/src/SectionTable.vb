@@ -41,10 +41,10 @@ Friend Module SectionTable
     ''' <summary>
     ''' Labels of the given series, smallest first.
     ''' </summary>
-    Public Function Labels(ByVal ParamArray series() As String) As String()
+    Public Function Labels(ByVal ParamArray names() As String) As String()
         Dim l As New List(Of SectionType)
         For Each s As SectionType In Sections().Values
-            If Array.IndexOf(series, Series(s.LABEL)) >= 0 Then l.Add(s)
+            If Array.IndexOf(names, Series(s.LABEL)) >= 0 Then l.Add(s)
         Next
         l.Sort(Function(a, b) Order(a).CompareTo(Order(b)))
         Return l.ConvertAll(Function(s) s.LABEL).ToArray()
