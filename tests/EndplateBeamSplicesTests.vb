@@ -62,9 +62,12 @@ Public Class EndplateBeamSplicesTests
             .Theta = 30
         End With
         f.Connection.LoadCases = New ArrayList(cases)
+        ' As the program opens a file: bindings off and bOpening set while the controls are filled.
+        SetM(f, "bOpening", True)
         Run(f, "RemoveDataBindings")
         Run(f, "LoadData")
         Run(f, "AddDataBindings")
+        SetM(f, "bOpening", False)
         Run(f, "GetInputErrors")
         Return f
     End Function
@@ -77,7 +80,7 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub CalculateListsFailingCasesAndShowsEachCase()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("axial", 70, 20, 10), New LoadCaseMNV("plain", 50, 20, 10))
-        Assert.Equal(0, CType(M(f, "InputErrors1"), InputErrors).Lines.Count)
+        Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
         f.Connection.Data.degrees = 0
         f.ExecuteCommand("Calculate")
 
@@ -116,7 +119,7 @@ Public Class EndplateBeamSplicesTests
         Dim mrd(1) As Double
         For i As Integer = 0 To 1
             Dim f As EndplateBeamSplices.Form1 = NewSplice(i = 1, New LoadCaseMNV("1", 0, 20, 50))
-            Assert.Equal(0, CType(M(f, "InputErrors1"), InputErrors).Lines.Count)
+            Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
             f.ExecuteCommand("Calculate")
             mrd(i) = CDbl(M(f, "TextBox1").Text)
         Next

@@ -87,6 +87,8 @@ Public Class LoadCasesGrid
     End Sub
 
     Private Sub DataGridView1_UserDeletedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DataGridView1.UserDeletedRow
+        ' Mono raises this from Rows.Clear (the new row's edit is cancelled) while LoadValues runs.
+        If Loading Then Exit Sub
         ReadRows()
         RaiseEvent Changes()
     End Sub

@@ -405,7 +405,8 @@ Partial Public Class Form1
             Dim i As Int32
 
             ' Arguments are re-joined with one space each, so a path split across several
-            ' arguments is rebuilt. The result always ends with a space.
+            ' arguments is rebuilt. The result always ends with a space, which is cut from the file
+            ' name, as Windows cuts it.
             For i = 1 To Args.GetLength(0) - 1
                 path = path + Args(i) + " "
             Next
@@ -418,17 +419,17 @@ Partial Public Class Form1
                     ' Bindings are detached while Connection is refilled. They are reattached in
                     ' Finally, so a file that fails to load still leaves the controls bound.
                     RemoveDataBindings()
-                    loader.Open(path.Remove(0, 3), Connection)
+                    loader.Open(path.Remove(0, 3).TrimEnd(), Connection)
                     LoadData()
 
-                    CurrentFile = path.Remove(0, 3)
+                    CurrentFile = path.Remove(0, 3).TrimEnd()
                     bModelOpened = True
                     DataChanged = False
                     ' The title ends with four spaces, which act as a marker: everything from the
                     ' last four-space run onwards is cut off and replaced by the opened file's
                     ' path. SwitchToEnglish and SwitchToGreek must keep those four trailing
                     ' spaces, or this cut lands in the wrong place.
-                    Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + path.Remove(0, 3)
+                    Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + path.Remove(0, 3).TrimEnd()
 
                 Catch
                     If LanguageIsGreek Then
@@ -449,7 +450,7 @@ Partial Public Class Form1
                 ' The arguments were joined with single spaces, so "Xa.ext" "#C:\out" gives path
                 ' "Xa.ext #C:\out " and OutFolder "C:\out".
                 filenamea = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
-                filenameC = filenamea.Remove(0, 1)
+                filenameC = filenamea.Remove(0, 1).TrimEnd()
                 OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "")
                 ' This strips every space, both the trailing one added by the join and any inside
                 ' the folder name.

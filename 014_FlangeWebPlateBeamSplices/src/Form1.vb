@@ -386,7 +386,7 @@ Partial Public Class Form1
             sFileName = ""
             ' Arguments are rejoined with one space after each. This rebuilds a path the shell
             ' split at its spaces: "-p", "C:\My", "beam.bsp" gives "-p C:\My beam.bsp ", trailing
-            ' space included.
+            ' space included; it is cut from the file name, as Windows cuts it.
             For i = 1 To oArgs.GetLength(0) - 1
                 sFileName = sFileName + oArgs(i) + " "
             Next
@@ -400,16 +400,16 @@ Partial Public Class Form1
                     ' Open and LoadData run with bindings removed and bOpening True. Finally
                     ' re-adds the bindings even when Open throws.
                     RemoveDataBindings()
-                    cFileLoader.Open(sFileName.Remove(0, 3), Connection)
+                    cFileLoader.Open(sFileName.Remove(0, 3).TrimEnd(), Connection)
                     LoadData()
-                    CurrentFile = sFileName.Remove(0, 3)
+                    CurrentFile = sFileName.Remove(0, 3).TrimEnd()
                     bModelOpened = True
                     DataChanged = False
                     ' The title from SwitchToGreek or SwitchToEnglish always ends in four spaces.
                     ' Everything from the last four-space run onward is cut, then four spaces and
                     ' the path are added back. Opening another file therefore replaces the old
                     ' name instead of stacking names.
-                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + sFileName.Remove(0, 3)
+                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + sFileName.Remove(0, 3).TrimEnd()
                 Catch
                     ' On failure, CurrentFile, bModelOpened and the title keep their previous
                     ' values.
@@ -431,7 +431,7 @@ Partial Public Class Form1
                 ' "xC:\m.bsp#C:\out " gives sOne "xC:\m.bsp", which becomes sModelFile "C:\m.bsp".
                 sOne = sFileName.Remove(sFileName.IndexOf("#"), sFileName.Length - sFileName.IndexOf("#"))
 
-                sModelFile = sOne.Remove(0, 1)
+                sModelFile = sOne.Remove(0, 1).TrimEnd()
                 ' Everything from the first "#" is taken, and every "#" and every space is
                 ' stripped. "#C:\out " becomes "C:\out". Spaces inside the folder path are removed
                 ' too.
