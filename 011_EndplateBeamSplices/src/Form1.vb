@@ -204,9 +204,9 @@ Partial Public Class Form1
         If DEMO Then
             ' The four trailing spaces are the marker that the file-open code looks for when it
             ' appends the file path.
-            Me.Text = "RennoNix3J - Beam splices connection with endplates [DEMO version]    "
+            Me.Text = "RennoNix3J - Beam splices connection with endplates [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Beam splices connection with endplates    "
+            Me.Text = "RennoNix3J - Beam splices connection with endplates    " & CurrentFile
         End If
         Label19.Text = "Load case"
         FailCombosLabel.Text = "Combinations that fail:"
@@ -303,9 +303,9 @@ Partial Public Class Form1
         ToolStripMenuItem1.Text = "Τεχνικές οδηγίες"
 
         If DEMO Then
-            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με μετωπικές πλάκες [DEMO version]    "
+            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με μετωπικές πλάκες [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με μετωπικές πλάκες    "
+            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με μετωπικές πλάκες    " & CurrentFile
         End If
         Label19.Text = "Συνδυασμός φόρτισης"
         FailCombosLabel.Text = "Συνδυασμοί που αστοχούν:"

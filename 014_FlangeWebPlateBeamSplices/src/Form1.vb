@@ -183,9 +183,9 @@ Partial Public Class Form1
         If (DEMO = True) Then
             ' Both titles must end in four spaces: the file-open code cuts the title at the last
             ' four-space run.
-            Me.Text = "RennoNix3J - Flange & web plates beams connection [DEMO version]    "
+            Me.Text = "RennoNix3J - Flange & web plates beams connection [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Flange & web plates beams connection    "
+            Me.Text = "RennoNix3J - Flange & web plates beams connection    " & CurrentFile
         End If
         Label19.Text = "Load case"
         FailCombosLabel.Text = "Combinations that fail:"
@@ -270,9 +270,9 @@ Partial Public Class Form1
         ToolStripMenuItem3.Text = "Τεχνικές οδηγίες"
         If (DEMO = True) Then
             ' The trailing four spaces are required by the title rewrite when a file is opened.
-            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με πλάκες πέλματος και κορμού [DEMO version]    "
+            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με πλάκες πέλματος και κορμού [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με πλάκες πέλματος και κορμού    "
+            Me.Text = "RennoNix3J - Αποκατάσταση συνέχειας δοκού με πλάκες πέλματος και κορμού    " & CurrentFile
         End If
         Label19.Text = "Συνδυασμός φόρτισης"
         FailCombosLabel.Text = "Συνδυασμοί που αστοχούν:"
