@@ -98,7 +98,7 @@ Partial Public Class Form1
             Next
 
             ' Plate height and row distances from its top edge.
-            VerDimLine(vDXF, -t - 60, 0, -t - 60, -.EndPlate.height, CStr(Round(.EndPlate.height, 1)))
+            VerDimLine(vDXF, -t - L - 60, 0, -t - L - 60, -.EndPlate.height, CStr(Round(.EndPlate.height, 1)))
             Dim ylast As Double = 0
             For Each r As Double() In rows
                 If r(0) > ylast Then

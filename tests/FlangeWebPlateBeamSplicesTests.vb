@@ -1,0 +1,193 @@
+Imports System.Linq
+Imports System.Reflection
+Imports EvlaVo
+Imports UILibrary
+
+''' <summary>
+''' 014 flange and web cover plate splice, driven through its Form1 (created, never shown). Inputs:
+''' IPE300 in S235 (h 300, b 150, tw 7.1, tf 10.7, c 25.7), M20 bolts (d0 22) in 2 × 2 groups on
+''' each side, 20 mm web plates 200 high and flange plates 150 wide, both 300 long, gap 10.
+''' </summary>
+Public Class FlangeWebPlateBeamSplicesTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
+        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+        Return o.GetType().GetField(name, Flags).GetValue(o)
+    End Function
+
+    Private Shared Sub SetM(ByVal o As Object, ByVal name As String, ByVal value As Object)
+        o.GetType().GetField(name, Flags).SetValue(o, value)
+    End Sub
+
+    Private Shared Function Run(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
+    End Function
+
+    Private Shared Sub ClickOn(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function NewSplice(ByVal ParamArray cases() As LoadCaseMNV) As FlangeWebPlateBeamSplices.Form1
+        Dim f As New FlangeWebPlateBeamSplices.Form1
+        Common.knot.connection = f.Connection
+        Run(f, "SwitchToEnglish")
+        With f.Connection.Data
+            .Beam.SectionName = "IPE300" : .Beam.h = 300 : .Beam.b = 150 : .Beam.tw = 7.1 : .Beam.tf = 10.7 : .Beam.r = 15 : .Beam.c = 25.7
+            .Beam.Area = 5381 : .Beam.Iy = 83560000 : .Beam.Wply = 628400 : .Beam.Wely = 557100 : .Beam.isI = True
+            .Beam.fy = 235 : .Beam.fu = 360 : .Beam.SteelQuality = "S235"
+            .gap = 10
+            .aplate_web = 300 : .bplate_web = 200 : .tplate_web = 20
+            .aplate_flange = 300 : .bplate_flange = 150 : .tplate_flange = 20
+            For Each p As PlateBoltsValues In New PlateBoltsValues() {.WebPlate, .FlangePlate}
+                p.fy = 235 : p.fu = 360 : p.thickness = 20 : p.width = 145
+                p.Rows = 2 : p.Columns = 2 : p.e1 = 40 : p.e1tonos = 40
+            Next
+            .WebPlate.height = 200 : .WebPlate.e2 = 50 : .WebPlate.e2tonos = 50
+            .FlangePlate.height = 150 : .FlangePlate.e2 = 40 : .FlangePlate.e2tonos = 40
+        End With
+        f.Connection.LoadCases = New ArrayList(cases)
+        SetM(f, "bOpening", True)
+        Run(f, "RemoveDataBindings")
+        Run(f, "LoadData")
+        Run(f, "AddDataBindings")
+        SetM(f, "bOpening", False)
+        Run(f, "GetInputErrors")
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Beam shear strength at the splice (net web, as 0.9 A,v,net / A,v = 0.773 is below
+    ''' fy/fu · γM2/γM0 = 0.816): A,v = 1.04 × 300 × 7.1 = 2215.2, less 2 holes 22 × 7.1 gives
+    ''' 1902.8 mm², V,Rd = 1902.8 × 235 / √3 = 258.17 kN. V = 300 kN fails (1.162), 100 kN passes.
+    ''' </summary>
+    <Fact>
+    Public Sub CalculateShowsStrengthsAndFailingCases()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("big", 0, 300, 0), New LoadCaseMNV("small", 0, 100, 0))
+        Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
+        f.ExecuteCommand("Calculate")
+
+        Dim fails As ComboBox = M(f, "FailComboBox")
+        Assert.Equal(New Object() {"big"}, fails.Items.Cast(Of Object).ToArray())
+        Assert.Equal(258.17, CDbl(M(f, "TextBox3").Text), 2)
+        Assert.Equal(1.162, CDbl(M(f, "TextBox4").Text), 3)
+        Assert.Equal(Color.Red, CType(M(f, "TextBox4"), TextBox).ForeColor)
+
+        ClickOn(M(f, "Button3"))
+        Assert.Equal("small", M(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal(0.387, CDbl(M(f, "TextBox4").Text), 3)
+        Assert.Equal(Color.Black, CType(M(f, "TextBox4"), TextBox).ForeColor)
+    End Sub
+
+    ''' <summary>
+    ''' Flange plate in tension: N,pl = 150 × 20 × 235 = 705 kN, N,u = 0.9 × (150 − 2 × 22) × 20 ×
+    ''' 360 / 1.25 = 549.50 kN, so 549.50 governs. Flange bolts, 4.6 (αv 0.6): 4 × 0.6 × 400 × 245 /
+    ''' 1.25 = 188.16 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub FlangePlateAndBoltStrengths()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 10, 10))
+        f.Connection.Data.FlangeBolts.Quality = "4.6"
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(549.504, CDbl(M(f, "TextBox11").Text), 3)
+        Assert.Equal(188.16, CDbl(M(f, "TextBox8").Text), 3)
+    End Sub
+
+    ''' <summary>
+    ''' Save writes the project file; reading it back through the form's own load path fills the
+    ''' inputs again.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveThenLoadRestoresInputs()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("lc", 1, 2, 3))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice014.ecp3j14")
+        f.Connection.Data.gap = 12
+        f.Connection.Data.LeftWelds = True
+        SetM(f, "CurrentFile", file)
+        SetM(f, "bModelOpened", True)
+        f.ExecuteCommand("SaveFile")
+        Assert.EndsWith(file, f.Text)
+
+        Dim g As New FlangeWebPlateBeamSplices.Form1
+        Run(g, "RemoveDataBindings")
+        Call New FlangeWebPlatesBeamsFileLoader().Open(file, g.Connection)
+        Run(g, "LoadData")
+        Run(g, "AddDataBindings")
+        Assert.Equal("12", M(g, "gapTextBox").Text)
+        Assert.True(CType(M(g, "LeftWeldsCheckBox"), CheckBox).Checked)
+        Assert.Equal(1, g.Connection.LoadCases.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The web plate must fit between the root radii, h − 2c = 300 − 51.4 = 248.6: 250 opens the
+    ''' error panel, 200 closes it again.
+    ''' </summary>
+    <Fact>
+    Public Sub InputErrorPanelSlidesInAndOut()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Dim errs As InputErrors = M(f, "InputErrors1")
+        f.Connection.Data.bplate_web = 250
+        Run(f, "GetInputErrors")
+        Assert.Contains("Web plate height > h-2c of beam", errs.Lines.Cast(Of String))
+        Assert.True(CBool(M(f, "ShowErrors")))
+        For i As Integer = 1 To 9
+            Run(f, "Timer1_Tick", f, EventArgs.Empty)
+        Next
+        Assert.Equal(340, CType(M(f, "TabControl2"), TabControl).Width)
+
+        f.Connection.Data.bplate_web = 200
+        Run(f, "GetInputErrors")
+        Assert.Empty(errs.Lines)
+        Assert.False(CBool(M(f, "ShowErrors")))
+    End Sub
+
+    ''' <summary>
+    ''' DXF export (behind the licence check, called directly): side view and section, with the
+    ''' plate lengths 300 and the flange plate width 150 on their dimension lines; with LeftWelds
+    ''' only the second side's web bolts are drawn end on, so fewer circles are written.
+    ''' </summary>
+    <Fact>
+    Public Sub DxfExportWritesBothViews()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice014.dxf")
+        Run(f, "WriteDXF", file)
+        Dim text As String = IO.File.ReadAllText(file).Replace(vbCr, "")
+        Assert.Contains(vbLf & "300" & vbLf, text)
+        Assert.Contains(vbLf & "150" & vbLf, text)
+        Assert.EndsWith("EOF", text.TrimEnd())
+        Dim both As Integer = (text.Length - text.Replace("CIRCLE", "").Length) \ 6
+
+        f.Connection.Data.LeftWelds = True
+        Run(f, "WriteDXF", file)
+        text = IO.File.ReadAllText(file)
+        Dim one As Integer = (text.Length - text.Replace("CIRCLE", "").Length) \ 6
+        ' Each end-on bolt is two circles; 4 web bolts fewer.
+        Assert.Equal(both - 8, one)
+    End Sub
+
+    <Fact>
+    Public Sub DrawBuildsTheModel()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        f.ExecuteCommand("Draw")
+    End Sub
+
+    <Fact>
+    Public Sub LanguageMenusSwitchCaptions()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        CType(M(f, "MenuItem15"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Υπολογισμός κατά ΕΚ3", M(f, "Button1").Text)
+        CType(M(f, "MenuItem16"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Calculate (EC3)", M(f, "Button1").Text)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceRecheckKeepsDemoCases()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("mine", 1, 1, 1))
+        Run(f, "Timer2_Tick", f, EventArgs.Empty)
+        Assert.True(CBool(M(f, "DEMO")))
+        Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
+        Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
+    End Sub
+End Class
