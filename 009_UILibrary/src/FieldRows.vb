@@ -45,17 +45,13 @@ Friend Class FieldRows
         Return t
     End Function
 
-    Public Function Box(ByVal name As String) As TextBox
-        Return Boxes(name)
-    End Function
-
     ''' <summary>
     ''' Shows every bound property of Target without reporting edits.
     ''' </summary>
     Public Sub Fill()
         Filling = True
         For Each kv As KeyValuePair(Of String, TextBox) In Boxes
-            kv.Value.Text = CStr(Math.Round(CDbl(CallByName(Target, kv.Key, CallType.Get)), 3))
+            kv.Value.Text = CStr(Math.Round(CDbl(CallByName(Target, kv.Key, CallType.Get)), 2))
         Next
         Filling = False
     End Sub
