@@ -1,4 +1,5 @@
 Imports System.Linq
+Imports System.Collections.Generic
 Imports System.Reflection
 Imports EvlaVo
 Imports UILibrary
@@ -127,29 +128,75 @@ Public Class EndplateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Save writes the project file; reading it back through the form's own load path fills the
-    ''' inputs again, the stiffener grade included (S355 shown for fy 355).
+    ''' Save As writes the project file; Open in a new window fills the inputs again, the stiffener
+    ''' grade included (S355 shown for fy 355), and both put the file in the title.
     ''' </summary>
     <Fact>
-    Public Sub SaveThenLoadRestoresInputs()
-        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+    Public Sub SaveAsThenOpenRestoresInputs()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("lc", 1, 2, 3))
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice011.ecp3j11")
+        IO.File.Delete(file)
         f.Connection.Data.fy_stiff_beam = 355
         f.Connection.Data.degrees = 7.5
-        f.Connection.LoadCases.Add(New LoadCaseMNV("lc", 1, 2, 3))
-        SetM(f, "CurrentFile", file)
-        SetM(f, "bModelOpened", True)
-        f.ExecuteCommand("SaveFile")
+        Using New SpliceDialogAnswerer(file, M(f, "SaveFileDialog"))
+            f.ExecuteCommand("SaveFileAs")
+        End Using
         Assert.EndsWith(file, f.Text)
 
-        Dim g As New EndplateBeamSplices.Form1
-        Run(g, "RemoveDataBindings")
-        Call New EndPlateBeamSplicesFileLoader().Open(file, g.Connection)
-        Run(g, "LoadData")
-        Run(g, "AddDataBindings")
+        Dim g As EndplateBeamSplices.Form1 = NewSplice(False)
+        Using a As New SpliceDialogAnswerer(file, M(g, "OpenFileDialog"))
+            a.Answer = DialogResult.No
+            g.ExecuteCommand("OpenFile")
+        End Using
+        Assert.EndsWith(file, g.Text)
         Assert.Equal("7.5", M(g, "degreesTextBox").Text)
         Assert.Equal("S355", M(g, "fy_stiff_beamComboBox").Text)
         Assert.Equal(1, g.Connection.LoadCases.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The report asks for results first; after Calculate it offers the load-case choice, tries the
+    ''' database export (no Jet template here, so the program's own export error) and opens the
+    ''' report window.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportNeedsResultsThenOpensTheReportWindow()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, 50))
+        Using a As New SpliceDialogAnswerer("")
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"Please calculate the connection first"}, a.Messages)
+            f.ExecuteCommand("Calculate")
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"LoadCases"}, a.Shown)
+            Assert.Equal("There are one or more load cases with same IDs", a.Messages.Last())
+        End Using
+        Dim report As Form = Application.OpenForms.OfType(Of Common.PrintForm).Single()
+        report.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closing an edited, never saved splice asks to save it to a new file; Cancel keeps it open.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingAsksToSave()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        SetM(f, "DataChanged", True)
+        Dim e As New System.ComponentModel.CancelEventArgs
+        Using a As New SpliceDialogAnswerer("")
+            a.Answer = DialogResult.Cancel
+            Run(f, "Form1_Closing", f, e)
+            Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages)
+        End Using
+        Assert.True(e.Cancel)
+    End Sub
+
+    <Fact>
+    Public Sub AboutOpensTheAboutBox()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        Using a As New SpliceDialogAnswerer("")
+            CType(M(f, "MenuItem18"), ToolStripMenuItem).PerformClick()
+            Assert.Equal({"AboutForm"}, a.Shown)
+        End Using
     End Sub
 
     ''' <summary>
@@ -235,7 +282,7 @@ Public Class EndplateBeamSplicesTests
 
     ''' <summary>
     ''' The licence stand-in refuses, so the 5 s re-check puts the demo load cases in place and
-    ''' locks the grid.
+    ''' locks the grid, and DXF export is refused.
     ''' </summary>
     <Fact>
     Public Sub LicenceRecheckKeepsDemoCases()
@@ -245,5 +292,56 @@ Public Class EndplateBeamSplicesTests
         Assert.True(CBool(M(f, "DEMO")))
         Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
         Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
+        Using a As New SpliceDialogAnswerer("")
+            f.ExecuteCommand("DXF")
+            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
+        End Using
+    End Sub
+End Class
+
+''' <summary>
+''' Answers the modal windows a job opens, as a user does, for the splice tests (011, 014): each
+''' message box's text is kept in Messages and answered with Answer; the given file dialogs get File
+''' typed in and OK; any other modal dialog (load case choice, About) is accepted with OK and its
+''' type name kept in Shown.
+''' </summary>
+Friend Class SpliceDialogAnswerer
+    Implements IDisposable
+    Public Messages As New List(Of String)
+    Public Shown As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Private ReadOnly t As New Timer With {.Interval = 150}
+    Private ReadOnly dialogs() As FileDialog
+    Private ReadOnly file As String
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    Public Sub New(ByVal file As String, ByVal ParamArray dialogs() As FileDialog)
+        Me.file = file
+        Me.dialogs = dialogs
+        AddHandler t.Tick, AddressOf Tick
+        t.Start()
+    End Sub
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not m.Visible OrElse Not m.Modal Then Continue For
+            If m.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(m.GetType().GetField("msgbox_text", Flags).GetValue(m)))
+                m.DialogResult = Answer
+            ElseIf Not m.GetType().Namespace.StartsWith("System.Windows.Forms") Then
+                Shown.Add(m.GetType().Name)
+                m.DialogResult = DialogResult.OK
+            End If
+        Next
+        For Each dlg As FileDialog In dialogs
+            Dim df As Form = CType(GetType(FileDialog).GetField("form", Flags).GetValue(dlg), Form)
+            If df Is Nothing OrElse Not df.Visible Then Continue For
+            CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
+            GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        t.Dispose()
     End Sub
 End Class

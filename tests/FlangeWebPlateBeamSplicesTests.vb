@@ -96,28 +96,75 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Save writes the project file; reading it back through the form's own load path fills the
-    ''' inputs again.
+    ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
+    ''' in the title.
     ''' </summary>
     <Fact>
-    Public Sub SaveThenLoadRestoresInputs()
+    Public Sub SaveAsThenOpenRestoresInputs()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("lc", 1, 2, 3))
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "splice014.ecp3j14")
+        IO.File.Delete(file)
         f.Connection.Data.gap = 12
         f.Connection.Data.LeftWelds = True
-        SetM(f, "CurrentFile", file)
-        SetM(f, "bModelOpened", True)
-        f.ExecuteCommand("SaveFile")
+        Using New SpliceDialogAnswerer(file, M(f, "SaveFileDialog"))
+            f.ExecuteCommand("SaveFileAs")
+        End Using
         Assert.EndsWith(file, f.Text)
 
-        Dim g As New FlangeWebPlateBeamSplices.Form1
-        Run(g, "RemoveDataBindings")
-        Call New FlangeWebPlatesBeamsFileLoader().Open(file, g.Connection)
-        Run(g, "LoadData")
-        Run(g, "AddDataBindings")
+        Dim g As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Using a As New SpliceDialogAnswerer(file, M(g, "OpenFileDialog"))
+            a.Answer = DialogResult.No
+            g.ExecuteCommand("OpenFile")
+        End Using
+        Assert.EndsWith(file, g.Text)
         Assert.Equal("12", M(g, "gapTextBox").Text)
         Assert.True(CType(M(g, "LeftWeldsCheckBox"), CheckBox).Checked)
         Assert.Equal(1, g.Connection.LoadCases.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The report asks for results first; after Calculate it offers the load-case choice, tries the
+    ''' database export (no Jet template here, so the program's own export error) and opens the
+    ''' report window.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportNeedsResultsThenOpensTheReportWindow()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 20, 50))
+        Using a As New SpliceDialogAnswerer("")
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"Please calculate the connection first"}, a.Messages)
+            f.ExecuteCommand("Calculate")
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"LoadCases"}, a.Shown)
+            Assert.Equal("There are one or more load cases with same IDs", a.Messages.Last())
+        End Using
+        Dim report As Form = Application.OpenForms.OfType(Of Common.PrintForm).Single()
+        report.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closing an edited, never saved splice asks to save it to a new file; Cancel keeps it open.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingAsksToSave()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        SetM(f, "DataChanged", True)
+        Dim e As New System.ComponentModel.CancelEventArgs
+        Using a As New SpliceDialogAnswerer("")
+            a.Answer = DialogResult.Cancel
+            Run(f, "Form1_Closing", f, e)
+            Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages)
+        End Using
+        Assert.True(e.Cancel)
+    End Sub
+
+    <Fact>
+    Public Sub AboutOpensTheAboutBox()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Using a As New SpliceDialogAnswerer("")
+            CType(M(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
+            Assert.Equal({"AboutForm"}, a.Shown)
+        End Using
     End Sub
 
     ''' <summary>
@@ -189,5 +236,9 @@ Public Class FlangeWebPlateBeamSplicesTests
         Assert.True(CBool(M(f, "DEMO")))
         Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
         Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
+        Using a As New SpliceDialogAnswerer("")
+            f.ExecuteCommand("DXF")
+            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
+        End Using
     End Sub
 End Class
