@@ -261,14 +261,17 @@ Public Class EndplateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' The 3D model is built for the splice with and without a haunch.
+    ''' The 3D model is built for the splice without, and with a haunch, stiffeners and load arrows.
     ''' </summary>
     <Fact>
     Public Sub DrawBuildsTheModel()
         For Each haunch As Boolean In {False, True}
             Dim f As EndplateBeamSplices.Form1 = NewSplice(haunch)
+            f.Connection.Data.Stiffener_beam = haunch
+            Common.knot.loads = haunch
             f.ExecuteCommand("Draw")
         Next
+        Common.knot.loads = False
     End Sub
 
     <Fact>
