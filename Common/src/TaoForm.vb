@@ -460,6 +460,9 @@ Partial Public Class TaoForm
     ''' End stops the whole application at once, not just this form.
     ''' </summary>
     Public Sub close_me()
+        ' Mono runs the finalizers of forms still alive when the process ends, and a tool strip's
+        ' text box throws there (exit code 255): the owner and the forms it owns are disposed first.
+        If Owner IsNot Nothing Then Owner.Dispose()
         Microsoft.VisualBasic.CompilerServices.ProjectData.EndApp()
     End Sub
 
