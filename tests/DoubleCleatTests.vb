@@ -34,6 +34,32 @@ Public Class DoubleCleatTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs action while a timer answers what it shows modally: each message box gets reply and its
+    ''' text is returned; any other dialog (the load-case picker) gets OK.
+    ''' </summary>
+    Private Shared Function Answering(ByVal reply As DialogResult, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If m.GetType().Name = "MessageBoxForm" Then
+                                       seen.Add(CStr(m.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(m)))
+                                       m.DialogResult = reply
+                                   ElseIf m.Modal Then
+                                       m.DialogResult = DialogResult.OK
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
     ''' <summary>IPE300 on an HE300B flange, L90X10 cleats, M20 4.6 bolts, 2 x 2 on each leg.</summary>
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCaseV) As Form1
         Dim f As New Form1
@@ -125,5 +151,33 @@ Public Class DoubleCleatTests
         Dim english As String = f.MenuItem11.Text
         Invoke(f, "SwitchToGreek")
         Assert.NotEqual(english, f.MenuItem11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ReportNeedsResultsThenOpensTheReport()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20))
+        f.InputErrors1.Lines = New ArrayList
+        Assert.Equal({"Please calculate the connection first"}, Answering(DialogResult.OK, Sub() f.ExecuteCommand("ShowResults")))
+        f.ExecuteCommand("Calculate")
+        ' No Jet template here: the exporter stops at its own check, the program says so, and the
+        ' report form opens saying that the database is missing.
+        Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() f.ExecuteCommand("ShowResults"))
+        Assert.NotEmpty(seen)
+        Dim report As Common.PrintForm = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
+        Try
+            Assert.Equal("", report.MdbFile)
+        Finally
+            report.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DemoRefusesDxfAndClosingAChangedConnectionOffersToSave()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20))
+        Assert.Equal({"You can not create .dxf files in the demo version"}, Answering(DialogResult.OK, Sub() f.ExecuteCommand("DXF")))
+        f.LegChannels1.LoadValues(f.Connection.Data.LegChannel)
+        Dim closing As New ComponentModel.CancelEventArgs
+        Assert.Equal({"Do you want to save your project to a new file?"}, Answering(DialogResult.Cancel, Sub() Invoke(f, "Form1_Closing", f, closing)))
+        Assert.True(closing.Cancel)
     End Sub
 End Class
