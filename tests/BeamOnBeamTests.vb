@@ -6,64 +6,16 @@ Imports UILibrary
 
 ' 002 BeamOnBeam through its Form1. The form is created and driven without being shown (showing
 ' it starts the 3D view's endless loop); its controls and state are Friend/Private and are reached
-' by reflection. Modal boxes the code raises are answered by Answer.
+' by reflection. Modal boxes the code raises are answered by DialogAnswerer.
 ' Hand values (EN 1993-1-8, kN and mm): M12 grade 4.6 sheared through the thread,
 '  Fv,Rd = 0.6 * 400 * 84.3 / 1.25 = 16.186 kN per bolt (Table 3.4);
 '  cleat bolts on the main beam, two cleats of 2 x 2 bolts: 8 * 16.186 = 129.49 kN.
 Public Class BeamOnBeamTests
-    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Const FvMain As Double = 8 * 0.6 * 400 * 84.3 / 1.25 / 1000
 
-    Shared Function Member(o As Object, name As String) As Object
-        Dim p = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-    Shared Sub SetField(o As Object, name As String, value As Object)
-        o.GetType().GetField(name, Flags).SetValue(o, value)
-    End Sub
-    Shared Function Run(o As Object, name As String, ParamArray args() As Object) As Object
-        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
-    End Function
     Shared Function Ctl(f As Object, name As String) As Control
         Return DirectCast(Member(f, name), Control)
     End Function
-
-    ' Answers what the code shows modally while a test drives it: every message box gets Reply and
-    ' its text goes to Seen; Dialog, when given, gets FileName and OK; any other dialog form gets Reply.
-    Class Answer
-        Implements IDisposable
-        Public Seen As New List(Of String)
-        Public Reply As DialogResult = DialogResult.OK
-        Public Others As New List(Of String)
-        ReadOnly Dialog As FileDialog, FileName As String
-        WithEvents T As New Timer With {.Interval = 100}
-        Sub New(Optional dlg As Object = Nothing, Optional file As String = Nothing)
-            Dialog = dlg : FileName = file : T.Start()
-        End Sub
-        Sub Tick() Handles T.Tick
-            If Dialog IsNot Nothing Then
-                Dim df As Form = GetType(FileDialog).GetField("form", Flags).GetValue(Dialog)
-                If df IsNot Nothing AndAlso df.Visible Then
-                    DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(Dialog), ComboBox).Text = FileName
-                    GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(Dialog, {Nothing, EventArgs.Empty})
-                    Return
-                End If
-            End If
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.GetType().Name = "MessageBoxForm" Then
-                    Seen.Add(CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
-                    f.DialogResult = Reply
-                ElseIf f.Modal AndAlso f.GetType().Name <> "DialogForm" Then
-                    Others.Add(f.GetType().Name)
-                    f.DialogResult = Reply
-                End If
-            Next
-        End Sub
-        Sub Dispose() Implements IDisposable.Dispose
-            T.Dispose()
-        End Sub
-    End Class
 
     ' The input box of a UILibrary control for the value name (its Tag).
     Shared Function Field(control As Control, name As String) As TextBox
@@ -178,7 +130,7 @@ Public Class BeamOnBeamTests
             Run(cBox, "OnValidating", New ComponentModel.CancelEventArgs())  ' leaving the box
             Run(f, "cTextBox_LostFocus", Nothing, EventArgs.Empty)
             Assert.Equal(55.0, f.Connection.c)
-            Using New Answer(Member(f, "SaveFileDialog"), file)
+            Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
                 f.ExecuteCommand("SaveFileAs")
             End Using
             Assert.True(IO.File.Exists(file))
@@ -191,13 +143,13 @@ Public Class BeamOnBeamTests
             f.ExecuteCommand("SaveFile")
             Assert.False(CBool(Member(f, "DataChanged")))
         End Using
-        Using g = NewForm(), a As New Answer(Member(g, "OpenFileDialog"), file)
+        Using g = NewForm(), a As New DialogAnswerer(file, Member(g, "OpenFileDialog"))
             g.ExecuteCommand("OpenFile")
             Assert.Equal(55.0, g.Connection.c)
             Assert.Equal("55", Ctl(g, "cTextBox").Text)
             Assert.Equal("Saved twice", Member(g, "ConnectionTextBox").Text)
             Assert.EndsWith("    " & file, g.Text)
-            Assert.Empty(a.Seen)
+            Assert.Empty(a.Messages)
         End Using
         IO.File.Delete(file)
     End Sub
@@ -221,7 +173,7 @@ Public Class BeamOnBeamTests
 
     ' Load cases 50 and 200 kN, bolts grade 4.6: the main-beam bolt shear ratio is V / 129.485.
     <Fact> Sub CalculateShowsEachLoadCaseAndListsTheFailingOnes()
-        Using f = NewForm(), a As New Answer()
+        Using f = NewForm(), a As New DialogAnswerer("")
             Dim q As ComboBox = Member(Member(f, "BoltsControl1"), "QualityComboBox")
             q.SelectedItem = "4.6"
             Dim grid As DataGridView = Member(Member(f, "LoadCasesGrid1"), "DataGridView1")
@@ -230,7 +182,7 @@ Public Class BeamOnBeamTests
             grid.Rows(1).Cells(1).Value = 200.0
             Assert.Equal(2, f.Connection.LoadCases.Count)
             f.ExecuteCommand("Calculate")
-            Assert.Empty(a.Seen)
+            Assert.Empty(a.Messages)
             Assert.Equal({"2"}, DirectCast(Member(f, "FailComboBox"), ComboBox).Items.Cast(Of String).ToArray())
             Assert.Equal("2", Ctl(f, "SelectedLoadCaseLabel").Text)
             Assert.Equal(Math.Round(FvMain, 3).ToString(), Ctl(f, "TextBox1").Text)
@@ -251,14 +203,14 @@ Public Class BeamOnBeamTests
     ' before Jet, the program shows its message for a failed export and the report form says the
     ' database is missing.
     <Fact> Sub ShowResultsAsksToCalculateFirstThenOpensTheReport()
-        Using f = NewForm(), a As New Answer()
+        Using f = NewForm(), a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
-            Assert.Equal({"Please calculate the connection first"}, a.Seen)
+            Assert.Equal({"Please calculate the connection first"}, a.Messages)
             f.ExecuteCommand("Calculate")
-            a.Seen.Clear()
+            a.Messages.Clear()
             f.ExecuteCommand("ShowResults")
-            Assert.Equal({"LoadCases"}, a.Others)
-            Assert.Equal({"There are one or more load cases with same IDs"}, a.Seen)
+            Assert.Equal({"LoadCases"}, a.Shown)
+            Assert.Equal({"There are one or more load cases with same IDs"}, a.Messages)
             Dim report = Application.OpenForms.OfType(Of Common.PrintForm).Single()
             Assert.Equal("", report.MdbFile)
             report.Close()
@@ -269,7 +221,7 @@ Public Class BeamOnBeamTests
     ' 90 + 19 + 30 = 139 below the secondary beam's top.
     <Fact> Sub DxfExportWritesBothViewsWithTheirDimensions()
         Dim file = TempFile(".dxf")
-        Using f = NewForm(), a As New Answer(Member(f, "SaveDXFFile"), file)
+        Using f = NewForm(), a As New DialogAnswerer(file, Member(f, "SaveDXFFile"))
             Run(f, "Export_to_DXF")
         End Using
         Dim lines = IO.File.ReadAllLines(file).Select(Function(l) l.Trim()).ToArray()
@@ -288,13 +240,13 @@ Public Class BeamOnBeamTests
 
     <Fact> Sub DemoModeFixesTheLoadCasesAndRefusesDxf()
         Dim file = TempFile(".dxf")
-        Using f = NewForm(), a As New Answer(Member(f, "SaveDXFFile"), file)
+        Using f = NewForm(), a As New DialogAnswerer(file, Member(f, "SaveDXFFile"))
             Run(f, "Timer2_Tick", Nothing, EventArgs.Empty)     ' the licence re-check: the stand-in refuses
             Assert.True(CBool(Member(f, "DEMO")))
             Assert.Equal({"lc1:300", "lc2:100"}, f.Connection.LoadCases.Cast(Of LoadCaseV).Select(Function(l) l.ID & ":" & l.Ved).ToArray())
             Assert.False(Ctl(f, "LoadCasesGrid1").Enabled)
             f.ExecuteCommand("DXF")
-            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Seen)
+            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
             Assert.False(IO.File.Exists(file))
         End Using
     End Sub
@@ -312,32 +264,32 @@ Public Class BeamOnBeamTests
     End Sub
 
     <Fact> Sub AboutOpensTheAboutBox()
-        Using f = NewForm(), a As New Answer()
+        Using f = NewForm(), a As New DialogAnswerer("")
             Click(f, "MenuItem13")
-            Assert.Equal({"AboutForm"}, a.Others)
+            Assert.Equal({"AboutForm"}, a.Shown)
         End Using
     End Sub
 
     ' ---- Rules the jobs rest on
 
     <Fact> Sub CalculateWithInputErrorsAsksAndGoesOnOnlyOnYes()
-        Using f = NewForm(), a As New Answer()
+        Using f = NewForm(), a As New DialogAnswerer("")
             Field(Member(f, "BoltsOnMain"), "e2").Text = "12"
-            a.Reply = DialogResult.No
+            a.Answer = DialogResult.No
             f.ExecuteCommand("Calculate")
-            Assert.Equal({"There are input errors! Do you want to continue anyway?"}, a.Seen)
+            Assert.Equal({"There are input errors! Do you want to continue anyway?"}, a.Messages)
             Assert.Null(f.Connection.Outputs)
-            a.Reply = DialogResult.Yes
+            a.Answer = DialogResult.Yes
             f.ExecuteCommand("Calculate")
             Assert.Equal(1, f.Connection.Outputs.Count)
         End Using
     End Sub
 
     <Fact> Sub ShowResultsWithoutLoadCasesAsksForThem()
-        Using f = NewForm(), a As New Answer()
+        Using f = NewForm(), a As New DialogAnswerer("")
             f.Connection.LoadCases.Clear()
             f.ExecuteCommand("ShowResults")
-            Assert.Equal({"Please insert Load cases"}, a.Seen)
+            Assert.Equal({"Please insert Load cases"}, a.Messages)
         End Using
     End Sub
 

@@ -51,16 +51,8 @@ Public Class BracingTests
         End Sub
     End Class
 
-    Private Shared Function Call_(f As Bracing.Form1, name As String, ParamArray args() As Object) As Object
-        Return GetType(Bracing.Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
-    End Function
-
-    Private Shared Function Field(f As Object, name As String) As Object
-        Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-    End Function
-
     Private Shared Function Radio(f As Bracing.Form1, type As String) As RadioButton
-        Return CType(GetType(Bracing.Form1).GetProperty("RadioButton" & type, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), RadioButton)
+        Return CType(Member(f, "RadioButton" & type), RadioButton)
     End Function
 
     ''' <summary>Types into a box and leaves it, as a user does.</summary>
@@ -69,10 +61,6 @@ Public Class BracingTests
         box.Text = text
         box.Modified = True
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
-    End Sub
-
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     Private Shared Sub Pump(milliseconds As Integer)
@@ -119,7 +107,7 @@ Public Class BracingTests
         Assert.Equal(New Point(ax, ay), f.aTextBox.Location)
         ' The column tab is only for the types that weld the plate to a column.
         Assert.Equal(type.StartsWith("1"), f.TabPage7.Enabled)
-        Assert.Equal(model, Field(Field(f, "DrawForm"), "connection"))
+        Assert.Equal(model, Member(Member(f, "DrawForm"), "connection"))
     End Sub
 
     <Theory>
@@ -165,7 +153,7 @@ Public Class BracingTests
         Assert.Equal("36", f.TextBox11.Text)
         Assert.Equal("1.308", f.TextBox10.Text)
         Assert.Equal(Color.Red, f.TextBox10.ForeColor)
-        Click(f.Button4)
+        ClickOn(f.Button4)
         Assert.Equal("lc2", f.SelectedLoadCaseLabel.Text)
         Assert.Equal("0.872", f.TextBox10.Text)
         For i As Integer = 1 To 18
@@ -301,7 +289,7 @@ Public Class BracingTests
             f.ExecuteCommand("DXF")
             Assert.Equal({"Demo version: You can not create .dxf files in the demo version"}, a.Shown)
         End Using
-        Call_(f, "Timer2_Tick", f, EventArgs.Empty)
+        Run(f, "Timer2_Tick", f, EventArgs.Empty)
         Assert.Equal({"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseN)().Select(Function(l) l.ID).ToArray())
         Assert.Equal(100.0, CType(f.Connection.LoadCases(1), LoadCaseN).Ned1)
         Assert.False(f.LoadCasesGrid1.Enabled)
@@ -331,7 +319,7 @@ Public Class BracingTests
         Enter(f.AngleTextBox, "30")
         Dim e As New ComponentModel.CancelEventArgs
         Using a As New Answers("Cancel")
-            Call_(f, "Form1_Closing", f, e)
+            Run(f, "Form1_Closing", f, e)
             Assert.Equal({"Save: Do you want to save your project to a new file?"}, a.Shown)
         End Using
         Assert.True(e.Cancel)

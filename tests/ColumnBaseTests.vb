@@ -8,12 +8,8 @@ Imports UILibrary
 ''' </summary>
 Public Class ColumnBaseTests
 
-    Private Shared Function Invoke(ByVal f As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, args)
-    End Function
-
     Private Shared Sub Click(ByVal f As Form1, ByVal handler As String)
-        Invoke(f, handler, Nothing, EventArgs.Empty)
+        Run(f, handler, Nothing, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -35,12 +31,12 @@ Public Class ColumnBaseTests
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCase_biaxial) As Form1
         Dim f As New Form1
         CreateHandles(f)
-        Invoke(f, "SwitchToEnglish")
+        Run(f, "SwitchToEnglish")
         f.Connection.Data.Column.isI = False
         f.Connection.Data.Column.isH = True
         f.Connection.Data.Column.SectionName = "HE300B"
         f.Connection.LoadCases = New ArrayList(cases)
-        Invoke(f, "LoadData")
+        Run(f, "LoadData")
         Return f
     End Function
 
@@ -118,9 +114,9 @@ Public Class ColumnBaseTests
         f.Connection.Data.af = 1700
         f.Connection.ConnectionName = "CB 1"
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_test.ecb3j05")
-        Invoke(f, "SaveModel", file)
+        Run(f, "SaveModel", file)
         Dim g As Form1 = NewForm()
-        Invoke(g, "OpenModel", file)
+        Run(g, "OpenModel", file)
         Assert.Equal("1700", g.afTextBox.Text)
         Assert.Equal("CB 1", g.ConnectionTextBox.Text)
         Assert.Equal("lc7", CType(g.Connection.LoadCases(0), LoadCase_biaxial).ID)
@@ -151,10 +147,10 @@ Public Class ColumnBaseTests
     <Fact>
     Public Sub LanguageSwitchesCaptions()
         Dim f As Form1 = NewForm()
-        Invoke(f, "SwitchToGreek")
+        Run(f, "SwitchToGreek")
         Assert.Equal("Υπολογισμός", f.Button1.Text)
         Assert.True(f.MenuItem15.Checked)
-        Invoke(f, "SwitchToEnglish")
+        Run(f, "SwitchToEnglish")
         Assert.Equal("Calculate", f.Button1.Text)
         Assert.Equal("Column", f.TabPage2.Text)
         Assert.True(f.MenuItem16.Checked)
@@ -172,7 +168,7 @@ Public Class ColumnBaseTests
     Public Sub DxfDrawsPlanAndElevation()
         Dim f As Form1 = NewForm()
         Dim dxf As New DXF.DXFExport
-        Invoke(f, "DrawDXF", dxf)
+        Run(f, "DrawDXF", dxf)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_test.dxf")
         dxf.SaveToFile(file)
         Dim text As String = IO.File.ReadAllText(file)

@@ -8,58 +8,6 @@ Imports UILibrary
 ''' </summary>
 Public Class DoubleCleatTests
 
-    Private Shared Function Invoke(ByVal f As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
-    End Function
-
-    ''' <summary>Runs action while a timer answers dlg as a user does: types file and presses OK.</summary>
-    Private Shared Sub WithDialog(ByVal dlg As FileDialog, ByVal file As String, ByVal action As Action)
-        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               ' A save prompt on the way is answered No.
-                               For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If m.GetType().Name = "MessageBoxForm" Then m.DialogResult = DialogResult.No
-                               Next
-                               Dim df As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(dlg), Form)
-                               If df Is Nothing OrElse Not df.Visible Then Return
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = file
-                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dlg, {Nothing, EventArgs.Empty})
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Runs action while a timer answers what it shows modally: each message box gets reply and its
-    ''' text is returned; any other dialog (the load-case picker) gets OK.
-    ''' </summary>
-    Private Shared Function Answering(ByVal reply As DialogResult, ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If m.GetType().Name = "MessageBoxForm" Then
-                                       seen.Add(CStr(m.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(m)))
-                                       m.DialogResult = reply
-                                   ElseIf m.Modal Then
-                                       m.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-        Return seen
-    End Function
-
     ''' <summary>IPE300 on an HE300B flange, L90X10 cleats, M20 4.6 bolts, 2 x 2 on each leg.</summary>
     Private Shared Function NewForm(ByVal ParamArray cases() As LoadCaseV) As Form1
         Dim f As New Form1
@@ -95,7 +43,7 @@ Public Class DoubleCleatTests
                                   f.TextBox16, f.TextBox17, f.TextBox22, f.TextBox21, f.TextBox23, f.TextBox20, f.TextBox19,
                                   f.TextBox18, f.TextBox25, f.TextBox24, f.TextBox32, f.TextBox31}
         Assert.All(boxes, Sub(b) Assert.NotEqual("", b.Text))
-        Invoke(f, "Button4_Click", Nothing, EventArgs.Empty)
+        Run(f, "Button4_Click", Nothing, EventArgs.Empty)
         Assert.Equal("lc1", f.SelectedLoadCaseLabel.Text)
         Assert.Equal(20 / 376.32, CDbl(f.TextBox5.Text), 2)
     End Sub
@@ -108,11 +56,16 @@ Public Class DoubleCleatTests
         Assert.False(f.aTextBox.Visible)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "bolted.ecp3j03")
         If IO.File.Exists(file) Then IO.File.Delete(file)
-        WithDialog(f.SaveFileDialog, file, Sub() f.ExecuteCommand("SaveFileAs"))
+        Using New DialogAnswerer(file, f.SaveFileDialog)
+            f.ExecuteCommand("SaveFileAs")
+        End Using
         Assert.EndsWith(file, f.Text)
 
         Dim g As Form1 = NewForm()
-        WithDialog(g.OpenFileDialog, file, Sub() g.ExecuteCommand("OpenFile"))
+        Using a As New DialogAnswerer(file, g.OpenFileDialog)
+            a.Answer = DialogResult.No ' the save prompt for the unsaved defaults
+            g.ExecuteCommand("OpenFile")
+        End Using
         Assert.True(g.Connection.BoltedConnectionOnBeam)
         Assert.True(g.BoltedConnectionOnBeamCheckBox.Checked)
         Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
@@ -123,10 +76,10 @@ Public Class DoubleCleatTests
     Public Sub InputErrorsReportACleatTooLongForTheBeam()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
         f.Connection.Data.LegChannel.L = 280
-        Invoke(f, "GetInputErrors")
+        Run(f, "GetInputErrors")
         Assert.Contains(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("2c"))
         f.Connection.Data.LegChannel.L = 150
-        Invoke(f, "GetInputErrors")
+        Run(f, "GetInputErrors")
         Assert.DoesNotContain(f.InputErrors1.Lines.Cast(Of String), Function(l) l.Contains("2c"))
     End Sub
 
@@ -136,7 +89,9 @@ Public Class DoubleCleatTests
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cleat.dxf")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         ' Export_to_DXF is the routine behind the licence check: called directly, as the check refuses.
-        WithDialog(f.SaveDXFFile, file, Sub() Invoke(f, "Export_to_DXF"))
+        Using New DialogAnswerer(file, f.SaveDXFFile)
+            Run(f, "Export_to_DXF")
+        End Using
         Dim dxf As String = IO.File.ReadAllText(file)
         Dim circles As Integer = (dxf.Length - dxf.Replace(vbLf & "CIRCLE", "").Length) \ 7
         ' 8 column bolts and 4 beam bolts, each drawn as hole and washer circles.
@@ -147,9 +102,9 @@ Public Class DoubleCleatTests
     <Fact>
     Public Sub LanguageSwitchesCaptions()
         Dim f As Form1 = NewForm()
-        Invoke(f, "SwitchToEnglish")
+        Run(f, "SwitchToEnglish")
         Dim english As String = f.MenuItem11.Text
-        Invoke(f, "SwitchToGreek")
+        Run(f, "SwitchToGreek")
         Assert.NotEqual(english, f.MenuItem11.Text)
     End Sub
 
@@ -157,12 +112,16 @@ Public Class DoubleCleatTests
     Public Sub ReportNeedsResultsThenOpensTheReport()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20))
         f.InputErrors1.Lines = New ArrayList
-        Assert.Equal({"Please calculate the connection first"}, Answering(DialogResult.OK, Sub() f.ExecuteCommand("ShowResults")))
-        f.ExecuteCommand("Calculate")
-        ' No Jet template here: the exporter stops at its own check, the program says so, and the
-        ' report form opens saying that the database is missing.
-        Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() f.ExecuteCommand("ShowResults"))
-        Assert.NotEmpty(seen)
+        Using a As New DialogAnswerer("")
+            f.ExecuteCommand("ShowResults")
+            Assert.Equal({"Please calculate the connection first"}, a.Messages)
+            f.ExecuteCommand("Calculate")
+            ' No Jet template here: the exporter stops at its own check, the program says so, and the
+            ' report form opens saying that the database is missing.
+            a.Messages.Clear()
+            f.ExecuteCommand("ShowResults")
+            Assert.NotEmpty(a.Messages)
+        End Using
         Dim report As Common.PrintForm = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
         Try
             Assert.Equal("", report.MdbFile)
@@ -174,10 +133,17 @@ Public Class DoubleCleatTests
     <Fact>
     Public Sub DemoRefusesDxfAndClosingAChangedConnectionOffersToSave()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20))
-        Assert.Equal({"You can not create .dxf files in the demo version"}, Answering(DialogResult.OK, Sub() f.ExecuteCommand("DXF")))
+        Using a As New DialogAnswerer("")
+            f.ExecuteCommand("DXF")
+            Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
+        End Using
         f.LegChannels1.LoadValues(f.Connection.Data.LegChannel)
         Dim closing As New ComponentModel.CancelEventArgs
-        Assert.Equal({"Do you want to save your project to a new file?"}, Answering(DialogResult.Cancel, Sub() Invoke(f, "Form1_Closing", f, closing)))
+        Using a As New DialogAnswerer("")
+            a.Answer = DialogResult.Cancel
+            Run(f, "Form1_Closing", f, closing)
+            Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages)
+        End Using
         Assert.True(closing.Cancel)
     End Sub
 End Class

@@ -9,21 +9,9 @@ Imports EndPlateBeamColumn
 ' reflection. Sections: HEB300 column, IPE300 beams, as in LibrariesTests; bolts M20 (d0 = 22).
 Public Class EndPlateBeamColumnTests
 
-    Shared Function Member(f As Form1, name As String) As Object
-        Dim t As Type = GetType(Form1)
-        Dim p As PropertyInfo = t.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If p IsNot Nothing Then Return p.GetValue(f, Nothing)
-        Return t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f)
-    End Function
-    Shared Sub SetField(f As Form1, name As String, value As Object)
-        GetType(Form1).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, value)
-    End Sub
-    Shared Function Run(f As Form1, name As String, ParamArray args() As Object) As Object
-        Return GetType(Form1).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
-    End Function
     ''' <summary>A click as the user makes it; PerformClick needs a shown form.</summary>
     Shared Sub Click(f As Form1, name As String)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Member(f, name), {EventArgs.Empty})
+        ClickOn(Member(f, name))
     End Sub
     Shared Function Text(f As Form1, name As String) As String
         Return CType(Member(f, name), Control).Text

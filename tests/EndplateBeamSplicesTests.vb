@@ -11,29 +11,6 @@ Imports UILibrary
 ''' </summary>
 Public Class EndplateBeamSplicesTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub SetM(ByVal o As Object, ByVal name As String, ByVal value As Object)
-        o.GetType().GetField(name, Flags).SetValue(o, value)
-    End Sub
-
-    ''' <summary>
-    ''' Raises a control's Click as a user's click does (PerformClick needs a shown form).
-    ''' </summary>
-    Private Shared Sub ClickOn(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    Private Shared Function Run(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
-    End Function
-
     ''' <summary>
     ''' A splice with no input errors: one bolt row above the beam, two beside the web, one (or,
     ''' with a haunch, three) below; row pitches 50-200 mm, column pitch 100 mm.
@@ -64,11 +41,11 @@ Public Class EndplateBeamSplicesTests
         End With
         f.Connection.LoadCases = New ArrayList(cases)
         ' As the program opens a file: bindings off and bOpening set while the controls are filled.
-        SetM(f, "bOpening", True)
+        SetField(f, "bOpening", True)
         Run(f, "RemoveDataBindings")
         Run(f, "LoadData")
         Run(f, "AddDataBindings")
-        SetM(f, "bOpening", False)
+        SetField(f, "bOpening", False)
         Run(f, "GetInputErrors")
         Return f
     End Function
@@ -81,22 +58,22 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub CalculateListsFailingCasesAndShowsEachCase()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("axial", 70, 20, 10), New LoadCaseMNV("plain", 50, 20, 10))
-        Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
+        Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
         f.Connection.Data.degrees = 0
         f.ExecuteCommand("Calculate")
 
-        Dim fails As ComboBox = M(f, "FailComboBox")
+        Dim fails As ComboBox = Member(f, "FailComboBox")
         Assert.Equal(New Object() {"axial"}, fails.Items.Cast(Of Object).ToArray())
-        Assert.Equal("axial", M(f, "SelectedLoadCaseLabel").Text)
-        Assert.Equal("Axial force exceeds 5% of plastic beam resistance!", M(f, "Label10").Text)
+        Assert.Equal("axial", Member(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal("Axial force exceeds 5% of plastic beam resistance!", Member(f, "Label10").Text)
 
-        ClickOn(M(f, "Button3"))
-        Assert.Equal("plain", M(f, "SelectedLoadCaseLabel").Text)
-        Assert.Equal("Axial force does not exceed 5% of plastic beam resistance", M(f, "Label10").Text)
-        Dim vrd As Double = CDbl(M(f, "TextBox7").Text)
+        ClickOn(Member(f, "Button3"))
+        Assert.Equal("plain", Member(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal("Axial force does not exceed 5% of plastic beam resistance", Member(f, "Label10").Text)
+        Dim vrd As Double = CDbl(Member(f, "TextBox7").Text)
         Assert.True(vrd > 0)
-        Assert.Equal(Math.Round(20 / vrd, 3), CDbl(M(f, "TextBox6").Text), 3)
-        Assert.True(CDbl(M(f, "TextBox1").Text) > 0)
+        Assert.Equal(Math.Round(20 / vrd, 3), CDbl(Member(f, "TextBox6").Text), 3)
+        Assert.True(CDbl(Member(f, "TextBox1").Text) > 0)
     End Sub
 
     ''' <summary>
@@ -108,8 +85,8 @@ Public Class EndplateBeamSplicesTests
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 50, 20, 10))
         f.Connection.Data.degrees = 5
         f.ExecuteCommand("Calculate")
-        Dim vrd As Double = CDbl(M(f, "TextBox7").Text)
-        Assert.Equal(Math.Round(24.282 / vrd, 3), CDbl(M(f, "TextBox6").Text), 3)
+        Dim vrd As Double = CDbl(Member(f, "TextBox7").Text)
+        Assert.Equal(Math.Round(24.282 / vrd, 3), CDbl(Member(f, "TextBox6").Text), 3)
     End Sub
 
     ''' <summary>
@@ -120,9 +97,9 @@ Public Class EndplateBeamSplicesTests
         Dim mrd(1) As Double
         For i As Integer = 0 To 1
             Dim f As EndplateBeamSplices.Form1 = NewSplice(i = 1, New LoadCaseMNV("1", 0, 20, 50))
-            Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
+            Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
             f.ExecuteCommand("Calculate")
-            mrd(i) = CDbl(M(f, "TextBox1").Text)
+            mrd(i) = CDbl(Member(f, "TextBox1").Text)
         Next
         Assert.True(mrd(1) > mrd(0), mrd(1) & " > " & mrd(0))
     End Sub
@@ -138,19 +115,19 @@ Public Class EndplateBeamSplicesTests
         IO.File.Delete(file)
         f.Connection.Data.fy_stiff_beam = 355
         f.Connection.Data.degrees = 7.5
-        Using New SpliceDialogAnswerer(file, M(f, "SaveFileDialog"))
+        Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
             f.ExecuteCommand("SaveFileAs")
         End Using
         Assert.EndsWith(file, f.Text)
 
         Dim g As EndplateBeamSplices.Form1 = NewSplice(False)
-        Using a As New SpliceDialogAnswerer(file, M(g, "OpenFileDialog"))
+        Using a As New DialogAnswerer(file, Member(g, "OpenFileDialog"))
             a.Answer = DialogResult.No
             g.ExecuteCommand("OpenFile")
         End Using
         Assert.EndsWith(file, g.Text)
-        Assert.Equal("7.5", M(g, "degreesTextBox").Text)
-        Assert.Equal("S355", M(g, "fy_stiff_beamComboBox").Text)
+        Assert.Equal("7.5", Member(g, "degreesTextBox").Text)
+        Assert.Equal("S355", Member(g, "fy_stiff_beamComboBox").Text)
         Assert.Equal(1, g.Connection.LoadCases.Count)
     End Sub
 
@@ -162,7 +139,7 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub ReportNeedsResultsThenOpensTheReportWindow()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, 50))
-        Using a As New SpliceDialogAnswerer("")
+        Using a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"Please calculate the connection first"}, a.Messages)
             f.ExecuteCommand("Calculate")
@@ -180,9 +157,9 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub ClosingAsksToSave()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
-        SetM(f, "DataChanged", True)
+        SetField(f, "DataChanged", True)
         Dim e As New System.ComponentModel.CancelEventArgs
-        Using a As New SpliceDialogAnswerer("")
+        Using a As New DialogAnswerer("")
             a.Answer = DialogResult.Cancel
             Run(f, "Form1_Closing", f, e)
             Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages)
@@ -193,8 +170,8 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub AboutOpensTheAboutBox()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
-        Using a As New SpliceDialogAnswerer("")
-            CType(M(f, "MenuItem18"), ToolStripMenuItem).PerformClick()
+        Using a As New DialogAnswerer("")
+            CType(Member(f, "MenuItem18"), ToolStripMenuItem).PerformClick()
             Assert.Equal({"AboutForm"}, a.Shown)
         End Using
     End Sub
@@ -208,19 +185,19 @@ Public Class EndplateBeamSplicesTests
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
         f.Connection.Data.afl = 15
         Run(f, "GetInputErrors")
-        Dim errs As InputErrors = M(f, "InputErrors1")
+        Dim errs As InputErrors = Member(f, "InputErrors1")
         Assert.Contains("Weld thickness exceeds upper bound, maximum = 14[flange]", errs.Lines.Cast(Of String))
-        Assert.True(CBool(M(f, "ShowErrors")))
+        Assert.True(CBool(Member(f, "ShowErrors")))
         For i As Integer = 1 To 9
             Run(f, "Timer1_Tick", f, EventArgs.Empty)
         Next
-        Assert.Equal(340, CType(M(f, "TabControl2"), TabControl).Width)
+        Assert.Equal(340, CType(Member(f, "TabControl2"), TabControl).Width)
 
         f.Connection.Data.afl = 5
         Run(f, "GetInputErrors")
         Assert.Equal(0, errs.Lines.Count)
-        Assert.False(CBool(M(f, "ShowErrors")))
-        Assert.Equal("Input errors", CType(M(f, "TabControl2"), TabControl).TabPages(0).Text)
+        Assert.False(CBool(Member(f, "ShowErrors")))
+        Assert.Equal("Input errors", CType(Member(f, "TabControl2"), TabControl).TabPages(0).Text)
     End Sub
 
     ''' <summary>
@@ -231,7 +208,7 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub BoltPitchChecksOnlyGroupsWithSeveralColumns()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
-        Dim errs As InputErrors = M(f, "InputErrors1")
+        Dim errs As InputErrors = Member(f, "InputErrors1")
         f.Connection.Data.EndPlate.ColumnsUp = 1
         f.Connection.Data.EndPlate.ColumnsBelow = 1
         Run(f, "GetInputErrors")
@@ -277,10 +254,10 @@ Public Class EndplateBeamSplicesTests
     <Fact>
     Public Sub LanguageMenusSwitchCaptions()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
-        CType(M(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
-        Assert.Equal("Υπολογισμός κατά ΕΚ3", M(f, "Button1").Text)
-        CType(M(f, "MenuItem14"), ToolStripMenuItem).PerformClick()
-        Assert.Equal("Calculate (EC3)", M(f, "Button1").Text)
+        CType(Member(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Υπολογισμός κατά ΕΚ3", Member(f, "Button1").Text)
+        CType(Member(f, "MenuItem14"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Calculate (EC3)", Member(f, "Button1").Text)
     End Sub
 
     ''' <summary>
@@ -292,59 +269,12 @@ Public Class EndplateBeamSplicesTests
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
         f.Connection.LoadCases.Add(New LoadCaseMNV("mine", 1, 1, 1))
         Run(f, "Timer2_Tick", f, EventArgs.Empty)
-        Assert.True(CBool(M(f, "DEMO")))
+        Assert.True(CBool(Member(f, "DEMO")))
         Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
-        Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
-        Using a As New SpliceDialogAnswerer("")
+        Assert.False(CType(Member(f, "LoadCasesGrid1"), Control).Enabled)
+        Using a As New DialogAnswerer("")
             f.ExecuteCommand("DXF")
             Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
         End Using
-    End Sub
-End Class
-
-''' <summary>
-''' Answers the modal windows a job opens, as a user does, for the splice tests (011, 014): each
-''' message box's text is kept in Messages and answered with Answer; the given file dialogs get File
-''' typed in and OK; any other modal dialog (load case choice, About) is accepted with OK and its
-''' type name kept in Shown.
-''' </summary>
-Friend Class SpliceDialogAnswerer
-    Implements IDisposable
-    Public Messages As New List(Of String)
-    Public Shown As New List(Of String)
-    Public Answer As DialogResult = DialogResult.OK
-    Private ReadOnly t As New Timer With {.Interval = 150}
-    Private ReadOnly dialogs() As FileDialog
-    Private ReadOnly file As String
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-
-    Public Sub New(ByVal file As String, ByVal ParamArray dialogs() As FileDialog)
-        Me.file = file
-        Me.dialogs = dialogs
-        AddHandler t.Tick, AddressOf Tick
-        t.Start()
-    End Sub
-
-    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        For Each m As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not m.Visible OrElse Not m.Modal Then Continue For
-            If m.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(m.GetType().GetField("msgbox_text", Flags).GetValue(m)))
-                m.DialogResult = Answer
-            ElseIf Not m.GetType().Namespace.StartsWith("System.Windows.Forms") Then
-                Shown.Add(m.GetType().Name)
-                m.DialogResult = DialogResult.OK
-            End If
-        Next
-        For Each dlg As FileDialog In dialogs
-            Dim df As Form = CType(GetType(FileDialog).GetField("form", Flags).GetValue(dlg), Form)
-            If df Is Nothing OrElse Not df.Visible Then Continue For
-            CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
-            GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        t.Dispose()
     End Sub
 End Class

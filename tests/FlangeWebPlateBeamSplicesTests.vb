@@ -10,26 +10,6 @@ Imports UILibrary
 ''' </summary>
 Public Class FlangeWebPlateBeamSplicesTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub SetM(ByVal o As Object, ByVal name As String, ByVal value As Object)
-        o.GetType().GetField(name, Flags).SetValue(o, value)
-    End Sub
-
-    Private Shared Function Run(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
-    End Function
-
-    Private Shared Sub ClickOn(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Shared Function NewSplice(ByVal ParamArray cases() As LoadCaseMNV) As FlangeWebPlateBeamSplices.Form1
         Dim f As New FlangeWebPlateBeamSplices.Form1
         Common.knot.connection = f.Connection
@@ -49,11 +29,11 @@ Public Class FlangeWebPlateBeamSplicesTests
             .FlangePlate.height = 150 : .FlangePlate.e2 = 40 : .FlangePlate.e2tonos = 40
         End With
         f.Connection.LoadCases = New ArrayList(cases)
-        SetM(f, "bOpening", True)
+        SetField(f, "bOpening", True)
         Run(f, "RemoveDataBindings")
         Run(f, "LoadData")
         Run(f, "AddDataBindings")
-        SetM(f, "bOpening", False)
+        SetField(f, "bOpening", False)
         Run(f, "GetInputErrors")
         Return f
     End Function
@@ -66,19 +46,19 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub CalculateShowsStrengthsAndFailingCases()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("big", 0, 300, 0), New LoadCaseMNV("small", 0, 100, 0))
-        Assert.Empty(CType(M(f, "InputErrors1"), InputErrors).Lines)
+        Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
         f.ExecuteCommand("Calculate")
 
-        Dim fails As ComboBox = M(f, "FailComboBox")
+        Dim fails As ComboBox = Member(f, "FailComboBox")
         Assert.Equal(New Object() {"big"}, fails.Items.Cast(Of Object).ToArray())
-        Assert.Equal(258.17, CDbl(M(f, "TextBox3").Text), 2)
-        Assert.Equal(1.162, CDbl(M(f, "TextBox4").Text), 3)
-        Assert.Equal(Color.Red, CType(M(f, "TextBox4"), TextBox).ForeColor)
+        Assert.Equal(258.17, CDbl(Member(f, "TextBox3").Text), 2)
+        Assert.Equal(1.162, CDbl(Member(f, "TextBox4").Text), 3)
+        Assert.Equal(Color.Red, CType(Member(f, "TextBox4"), TextBox).ForeColor)
 
-        ClickOn(M(f, "Button3"))
-        Assert.Equal("small", M(f, "SelectedLoadCaseLabel").Text)
-        Assert.Equal(0.387, CDbl(M(f, "TextBox4").Text), 3)
-        Assert.Equal(Color.Black, CType(M(f, "TextBox4"), TextBox).ForeColor)
+        ClickOn(Member(f, "Button3"))
+        Assert.Equal("small", Member(f, "SelectedLoadCaseLabel").Text)
+        Assert.Equal(0.387, CDbl(Member(f, "TextBox4").Text), 3)
+        Assert.Equal(Color.Black, CType(Member(f, "TextBox4"), TextBox).ForeColor)
     End Sub
 
     ''' <summary>
@@ -91,8 +71,8 @@ Public Class FlangeWebPlateBeamSplicesTests
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 10, 10))
         f.Connection.Data.FlangeBolts.Quality = "4.6"
         f.ExecuteCommand("Calculate")
-        Assert.Equal(549.504, CDbl(M(f, "TextBox11").Text), 3)
-        Assert.Equal(188.16, CDbl(M(f, "TextBox8").Text), 3)
+        Assert.Equal(549.504, CDbl(Member(f, "TextBox11").Text), 3)
+        Assert.Equal(188.16, CDbl(Member(f, "TextBox8").Text), 3)
     End Sub
 
     ''' <summary>
@@ -106,19 +86,19 @@ Public Class FlangeWebPlateBeamSplicesTests
         IO.File.Delete(file)
         f.Connection.Data.gap = 12
         f.Connection.Data.LeftWelds = True
-        Using New SpliceDialogAnswerer(file, M(f, "SaveFileDialog"))
+        Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
             f.ExecuteCommand("SaveFileAs")
         End Using
         Assert.EndsWith(file, f.Text)
 
         Dim g As FlangeWebPlateBeamSplices.Form1 = NewSplice()
-        Using a As New SpliceDialogAnswerer(file, M(g, "OpenFileDialog"))
+        Using a As New DialogAnswerer(file, Member(g, "OpenFileDialog"))
             a.Answer = DialogResult.No
             g.ExecuteCommand("OpenFile")
         End Using
         Assert.EndsWith(file, g.Text)
-        Assert.Equal("12", M(g, "gapTextBox").Text)
-        Assert.True(CType(M(g, "LeftWeldsCheckBox"), CheckBox).Checked)
+        Assert.Equal("12", Member(g, "gapTextBox").Text)
+        Assert.True(CType(Member(g, "LeftWeldsCheckBox"), CheckBox).Checked)
         Assert.Equal(1, g.Connection.LoadCases.Count)
     End Sub
 
@@ -130,7 +110,7 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub ReportNeedsResultsThenOpensTheReportWindow()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 20, 50))
-        Using a As New SpliceDialogAnswerer("")
+        Using a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"Please calculate the connection first"}, a.Messages)
             f.ExecuteCommand("Calculate")
@@ -148,9 +128,9 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub ClosingAsksToSave()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
-        SetM(f, "DataChanged", True)
+        SetField(f, "DataChanged", True)
         Dim e As New System.ComponentModel.CancelEventArgs
-        Using a As New SpliceDialogAnswerer("")
+        Using a As New DialogAnswerer("")
             a.Answer = DialogResult.Cancel
             Run(f, "Form1_Closing", f, e)
             Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages)
@@ -161,8 +141,8 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub AboutOpensTheAboutBox()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
-        Using a As New SpliceDialogAnswerer("")
-            CType(M(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
+        Using a As New DialogAnswerer("")
+            CType(Member(f, "MenuItem13"), ToolStripMenuItem).PerformClick()
             Assert.Equal({"AboutForm"}, a.Shown)
         End Using
     End Sub
@@ -174,20 +154,20 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub InputErrorPanelSlidesInAndOut()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
-        Dim errs As InputErrors = M(f, "InputErrors1")
+        Dim errs As InputErrors = Member(f, "InputErrors1")
         f.Connection.Data.bplate_web = 250
         Run(f, "GetInputErrors")
         Assert.Contains("Web plate height > h-2c of beam", errs.Lines.Cast(Of String))
-        Assert.True(CBool(M(f, "ShowErrors")))
+        Assert.True(CBool(Member(f, "ShowErrors")))
         For i As Integer = 1 To 9
             Run(f, "Timer1_Tick", f, EventArgs.Empty)
         Next
-        Assert.Equal(340, CType(M(f, "TabControl2"), TabControl).Width)
+        Assert.Equal(340, CType(Member(f, "TabControl2"), TabControl).Width)
 
         f.Connection.Data.bplate_web = 200
         Run(f, "GetInputErrors")
         Assert.Empty(errs.Lines)
-        Assert.False(CBool(M(f, "ShowErrors")))
+        Assert.False(CBool(Member(f, "ShowErrors")))
     End Sub
 
     ''' <summary>
@@ -223,20 +203,20 @@ Public Class FlangeWebPlateBeamSplicesTests
     <Fact>
     Public Sub LanguageMenusSwitchCaptions()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
-        CType(M(f, "MenuItem15"), ToolStripMenuItem).PerformClick()
-        Assert.Equal("Υπολογισμός κατά ΕΚ3", M(f, "Button1").Text)
-        CType(M(f, "MenuItem16"), ToolStripMenuItem).PerformClick()
-        Assert.Equal("Calculate (EC3)", M(f, "Button1").Text)
+        CType(Member(f, "MenuItem15"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Υπολογισμός κατά ΕΚ3", Member(f, "Button1").Text)
+        CType(Member(f, "MenuItem16"), ToolStripMenuItem).PerformClick()
+        Assert.Equal("Calculate (EC3)", Member(f, "Button1").Text)
     End Sub
 
     <Fact>
     Public Sub LicenceRecheckKeepsDemoCases()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("mine", 1, 1, 1))
         Run(f, "Timer2_Tick", f, EventArgs.Empty)
-        Assert.True(CBool(M(f, "DEMO")))
+        Assert.True(CBool(Member(f, "DEMO")))
         Assert.Equal(New String() {"lc1", "lc2"}, f.Connection.LoadCases.Cast(Of LoadCaseMNV).Select(Function(c) c.ID).ToArray())
-        Assert.False(CType(M(f, "LoadCasesGrid1"), Control).Enabled)
-        Using a As New SpliceDialogAnswerer("")
+        Assert.False(CType(Member(f, "LoadCasesGrid1"), Control).Enabled)
+        Using a As New DialogAnswerer("")
             f.ExecuteCommand("DXF")
             Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
         End Using
