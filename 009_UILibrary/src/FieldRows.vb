@@ -46,6 +46,32 @@ Friend Class FieldRows
     End Function
 
     ''' <summary>
+    ''' The plate, bolt-group and steel rows that the end-plate and base-plate inputs share
+    ''' (EndplateBoltsvalues and BaseplateBoltsvalues name these values alike).
+    ''' </summary>
+    Public Sub AddEndPlateRows(ByVal parent As Control)
+        Add(parent, "width", "width (mm)", "πλάτος (mm)", 0, 0)
+        Add(parent, "height", "height (mm)", "ύψος (mm)", 1, 0)
+        Add(parent, "thickness", "thickness (mm)", "πάχος (mm)", 0, 1)
+        Add(parent, "h_over", "h over (mm)", "h υπερ. (mm)", 1, 1)
+        Add(parent, "ColumnsUp", "columns up", "στήλες άνω", 0, 2)
+        Add(parent, "RowsUp", "rows up", "σειρές άνω", 1, 2)
+        Add(parent, "ColumnsBeside", "columns beside", "στήλες πλάι", 0, 3)
+        Add(parent, "RowsBeside", "rows beside", "σειρές πλάι", 1, 3)
+        Add(parent, "ColumnsBelow", "columns below", "στήλες κάτω", 0, 4)
+        Add(parent, "RowsBelow", "rows below", "σειρές κάτω", 1, 4)
+        Add(parent, "e1", "e1 (mm)", "e1 (mm)", 0, 5)
+        Add(parent, "e2up", "e2 up (mm)", "e2 άνω (mm)", 0, 6)
+        Add(parent, "e2tonosup", "e2' up (mm)", "e2' άνω (mm)", 1, 6)
+        Add(parent, "e2beside", "e2 beside (mm)", "e2 πλάι (mm)", 0, 7)
+        Add(parent, "e2tonosbeside", "e2' beside (mm)", "e2' πλάι (mm)", 1, 7)
+        Add(parent, "e2below", "e2 below (mm)", "e2 κάτω (mm)", 0, 8)
+        Add(parent, "e2tonosbelow", "e2' below (mm)", "e2' κάτω (mm)", 1, 8)
+        Add(parent, "fy", "fy (N/mm²)", "fy (N/mm²)", 0, 9)
+        Add(parent, "fu", "fu (N/mm²)", "fu (N/mm²)", 1, 9)
+    End Sub
+
+    ''' <summary>
     ''' Shows every bound property of Target without reporting edits.
     ''' </summary>
     Public Sub Fill()
