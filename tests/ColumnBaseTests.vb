@@ -202,4 +202,18 @@ Public Class ColumnBaseTests
         Assert.False(f.GroupBox15.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub SaveWithNoModelAsksForAFileNameWhenStartedWithAnOutFolder()
+        Dim f As Form1 = NewForm()
+        ' Started as the launcher does, "file#outfolder", with a file that failed to open.
+        SetField(f, "OutFolder", "out")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cb_save.ecb3j05")
+        IO.File.Delete(file)
+        Using New DialogAnswerer(file, f.SaveFileDialog)
+            f.ExecuteCommand("SaveFile")
+        End Using
+        Assert.True(IO.File.Exists(file))
+        Assert.Equal(file, Member(f, "CurrentFile"))
+    End Sub
+
 End Class
