@@ -111,6 +111,7 @@ Public Class BeamOnBeamTests
             Assert.NotNull(opened)                ' the Results tab shows the file's load case
             Assert.Single(boxes)                  ' only the licence message, no "invalid file"
             Dim main = Windows().First(Function(w) w.Value.StartsWith("RennoNix3J")).Key
+            Assert.EndsWith("    " & file, Windows().First(Function(w) w.Key = main).Value)   ' the title shows the file
             CloseWindow(main)                     ' nothing changed, so no save prompt
             Assert.True(p.WaitForExit(30000))
         Finally

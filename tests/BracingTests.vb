@@ -256,6 +256,7 @@ Public Class BracingTests
         Assert.Equal("K2", f.ConnectionTextBox.Text)
         Assert.Equal("A", CType(f.LoadCasesGrid1.al(0), LoadCaseN).ID)
         Assert.EndsWith("    " & path, f.Text)
+        f.MenuItem15.PerformClick() : Assert.EndsWith("    " & path, f.Text)   ' a language switch keeps it
     End Sub
 
     <Theory>

@@ -70,6 +70,7 @@ Public Class DoubleCleatTests
         Assert.True(g.BoltedConnectionOnBeamCheckBox.Checked)
         Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
         Assert.Equal(300.0, g.Connection.Data.Beam.h)
+        Run(g, "SwitchToGreek") : Assert.EndsWith("    " & file, g.Text)   ' the title keeps the file
     End Sub
 
     <Fact>

@@ -164,6 +164,7 @@ Public Class EndPlateBeamColumnTests
             Assert.Equal(300.0, g.Connection.Data.Column.h)
             Assert.Equal(2, g.Connection.LoadCases.Count)
             Assert.False(CBool(Member(g, "DataChanged")))
+            CType(Member(g, "MenuItem15"), ToolStripMenuItem).PerformClick() : Assert.EndsWith("    " & file, g.Text)
             IO.File.Delete(file)
         Next
     End Sub

@@ -56,9 +56,9 @@ Partial Public Class Form1
         If DEMO Then
             ' The title must keep its four trailing spaces, because the file open code finds them
             ' to attach the file path.
-            Me.Text = "RennoNix3J - Beam on beam connection [DEMO version]    "
+            Me.Text = "RennoNix3J - Beam on beam connection [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Beam on beam connection    "
+            Me.Text = "RennoNix3J - Beam on beam connection    " & CurrentFile
         End If
 
         Label19.Text = "Load case"
@@ -189,9 +189,9 @@ Partial Public Class Form1
         ToolStripMenuItem3.Text = "Τεχνικές οδηγίες"
         'text
         If DEMO Then
-            Me.Text = "RennoNix3J - Σύνδεση δοκού επί δοκού [DEMO version]    "
+            Me.Text = "RennoNix3J - Σύνδεση δοκού επί δοκού [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Σύνδεση δοκού επί δοκού    "
+            Me.Text = "RennoNix3J - Σύνδεση δοκού επί δοκού    " & CurrentFile
         End If
 
         Label19.Text = "Συνδυασμός φόρτισης"

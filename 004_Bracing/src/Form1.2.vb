@@ -13,7 +13,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' LanguageIsGreek is set first. Every window title set here must end with four spaces, because
     ''' the file-open code uses the last four-space run to find where the file path goes.
-    ''' Reassigning the title replaces any path shown after it.
+    ''' The current file's path goes back after them.
     ''' </summary>
     Private Sub SwitchToEnglish()
         LanguageIsGreek = False
@@ -59,9 +59,9 @@ Partial Public Class Form1
         ToolStripMenuItem3.Text = "Tecnical Notes"
 
         If DEMO Then
-            Me.Text = "RennoNix3J - Bracing connection [DEMO Version]    "
+            Me.Text = "RennoNix3J - Bracing connection [DEMO Version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Bracing connection    "
+            Me.Text = "RennoNix3J - Bracing connection    " & CurrentFile
         End If
 
         Label19.Text = "Load case"
@@ -177,9 +177,9 @@ Partial Public Class Form1
         Label33.Text = "Διαστάσεις σε mm"
         ToolStripMenuItem3.Text = "Τεχνικές οδηγίες"
         If DEMO Then
-            Me.Text = "RennoNix3J - Σύνδεση χιαστί συνδέσμων [DEMO Version]    "
+            Me.Text = "RennoNix3J - Σύνδεση χιαστί συνδέσμων [DEMO Version]    " & CurrentFile
         Else
-            Me.Text = "RennoNix3J - Σύνδεση χιαστί συνδέσμων    "
+            Me.Text = "RennoNix3J - Σύνδεση χιαστί συνδέσμων    " & CurrentFile
         End If
 
         Label19.Text = "Συνδυασμός φόρτισης"

@@ -56,9 +56,9 @@ Partial Public Class Form1
         ' The title ends in four spaces, which Form1_Load uses to find where to append the file
         ' path.
         If DEMO Then
-            Text = "RennoNix3J - Beam Column Connection with double cleat [DEMO Version]    "
+            Text = "RennoNix3J - Beam Column Connection with double cleat [DEMO Version]    " & CurrentFile
         Else
-            Text = "RennoNix3J - Beam Column Connection with double cleat    "
+            Text = "RennoNix3J - Beam Column Connection with double cleat    " & CurrentFile
         End If
 
         Label19.Text = "Load case"
@@ -135,7 +135,7 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' This is the Greek counterpart of SwitchToEnglish and must cover the same controls. It also
-    ''' resets the window title, which replaces any file path shown there.
+    ''' resets the window title, with the current file's path after it.
     ''' </summary>
     Private Sub SwitchToGreek()
         LanguageIsGreek = True
@@ -178,9 +178,9 @@ Partial Public Class Form1
         ' The four trailing spaces are the separator searched for when a file path is added to the
         ' title.
         If DEMO Then
-            Text = "RennoNix3J - Σύνδεση δοκού υποστυλώματος με διπλά γωνιακά [DEMO Version]    "
+            Text = "RennoNix3J - Σύνδεση δοκού υποστυλώματος με διπλά γωνιακά [DEMO Version]    " & CurrentFile
         Else
-            Text = "RennoNix3J - Σύνδεση δοκού υποστυλώματος με διπλά γωνιακά    "
+            Text = "RennoNix3J - Σύνδεση δοκού υποστυλώματος με διπλά γωνιακά    " & CurrentFile
         End If
 
         Label19.Text = "Συνδυασμός φόρτισης"

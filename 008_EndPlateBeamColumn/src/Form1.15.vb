@@ -119,9 +119,9 @@ Partial Public Class Form1
         TabControl2.TabPages(0).Text = "Input errors"
 
         If DEMO Then
-            Me.Text = "Beam to column connection with end plates [DEMO version]    "
+            Me.Text = "Beam to column connection with end plates [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "Beam to column connection with end plates    "
+            Me.Text = "Beam to column connection with end plates    " & CurrentFile
         End If
 
         ColumnControl.values.TextEN = "Column"
@@ -267,9 +267,9 @@ Partial Public Class Form1
         TabControl2.TabPages(0).Text = "Σφάλματα"
 
         If DEMO Then
-            Me.Text = "Σύνδεση δοκού-υποστυλώματος με μετωπική πλάκα [DEMO version]    "
+            Me.Text = "Σύνδεση δοκού-υποστυλώματος με μετωπική πλάκα [DEMO version]    " & CurrentFile
         Else
-            Me.Text = "Σύνδεση δοκού-υποστυλώματος με μετωπική πλάκα    "
+            Me.Text = "Σύνδεση δοκού-υποστυλώματος με μετωπική πλάκα    " & CurrentFile
         End If
 
         ColumnControl.values.TextGR = "Υποστύλωμα"
