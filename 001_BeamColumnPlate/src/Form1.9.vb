@@ -7,7 +7,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' DataChanged is set by edits and cleared by a save or a successful open. bModelOpened is
     ''' True once the connection has a file, so SaveFile falls back to Save As while it is False.
-    ''' bOpening keeps the grid's Changes handler and Draw quiet while a file is being loaded.
+    ''' bOpening keeps the Changes handlers and Draw quiet while a file is being loaded.
     ''' </summary>
     Private DataChanged As Boolean
     Private bModelOpened As Boolean
@@ -20,37 +20,25 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The default connection: an IPE300 beam on the flange of an HE300B column, with the plate,
-    ''' weld and M20 8.8 bolts of the data classes, S235 plate and one load case "1" of 0 kN.
+    ''' weld and M20 8.8 bolts of the data classes, S235 plate and one load case "1" of 0 kN. The
+    ''' member controls take the sections' dimensions from the section table into Data.
     ''' </summary>
     Private Sub LoadDefaults()
         With Connection.Data
             .Beam.isI = True
             .Beam.SectionName = "IPE300"
-            .Beam.h = 300
-            .Beam.b = 150
-            .Beam.tw = 7.1
-            .Beam.tf = 10.7
-            .Beam.r = 15
 
             .Column.isH = True
             .Column.SectionName = "HE300B"
-            .Column.h = 300
-            .Column.b = 300
-            .Column.tw = 11
-            .Column.tf = 19
-            .Column.r = 27
 
             .Plate.fy = 235
             .Plate.fu = 360
             .Plate.e2tonos = 40
         End With
         Connection.LoadCases.Add(New UILibrary.LoadCaseV("1", 0))
-        LoadCasesGrid1.TextEN = "Load cases (kN units)"
-        LoadCasesGrid1.SwitchToEnglish()
-        LoadCasesGrid1.LoadValues(Connection.LoadCases)
-        InputErrors1.TextEN = "Input errors"
-        InputErrors1.SwitchToEnglish()
-        GetInputErrors()
+        PlateBolts1.values.PlateDimsEnabled = True
+        LoadData()
+        SwitchToEnglish()
         DataChanged = False
     End Sub
 
@@ -80,7 +68,7 @@ Partial Public Class Form1
         Select Case cmd
             Case "OpenFile"
                 If DataChanged Then
-                    Select Case MessageBox.Show("Do you want to save the changes you made to your project?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    Select Case MessageBox.Show(If(LanguageIsGreek, "Να αποθηκευτούν οι αλλαγές που έγιναν;", "Do you want to save the changes you made to your project?"), If(LanguageIsGreek, "Αποθήκευση", "Save"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case DialogResult.Yes
                             ExecuteCommand("SaveFile")
                         Case DialogResult.Cancel
@@ -102,7 +90,7 @@ Partial Public Class Form1
                         bModelOpened = True
                         DataChanged = False
                     Catch
-                        MessageBox.Show("Invalid file format", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(If(LanguageIsGreek, "Το αρχείο δεν είναι έγκυρο.", "Invalid file format"), If(LanguageIsGreek, "Σφάλμα", "Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
                 bOpening = False
@@ -131,11 +119,11 @@ Partial Public Class Form1
 
             Case "ShowResults"
                 If Connection.LoadCases.Count = 0 Then
-                    MessageBox.Show("Please insert Load cases", "No loads have been given", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(If(LanguageIsGreek, "Παρακαλώ εισάγετε συνδυασμούς φόρτισης", "Please insert Load cases"), If(LanguageIsGreek, "Δεν υπάρχει φόρτιση", "No loads have been given"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
                 If Connection.Outputs Is Nothing Then
-                    MessageBox.Show("Please calculate the connection first", "Calculate", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(If(LanguageIsGreek, "Δεν έχουν γίνει οι υπολογισμοί", "Please calculate the connection first"), If(LanguageIsGreek, "Εκτελέστε υπολογισμούς", "Calculate"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
 
@@ -159,7 +147,7 @@ Partial Public Class Form1
                         mdb_export.Other("Other", Me.Connection)
                         mdb_export.Outputs("LoadCases", "Results", Me.Connection, frm.AllLoadCases, frm.LoadCaseName)
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, If(LanguageIsGreek, "Σφάλμα", "Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
 
                     Dim FC As New WaitForm(LanguageIsGreek)
@@ -175,14 +163,14 @@ Partial Public Class Form1
 
             Case "DXF"
                 If Me.DEMO Then
-                    MessageBox.Show("You can not create .dxf files in the demo version", "Demo version", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(If(LanguageIsGreek, "Στην έκδοση demo δεν είναι δυνατή η εξαγωγή σε .dxf αρχείο", "You can not create .dxf files in the demo version"), If(LanguageIsGreek, "Demo έκδοση", "Demo version"), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
                 If SaveDXFFile.ShowDialog() = DialogResult.OK Then Export_to_DXF(SaveDXFFile.FileName)
 
             Case "Calculate"
                 If Me.InputErrors1.Lines.Count > 0 Then
-                    If MessageBox.Show("There are input errors! Do you want to continue anyway?", "Warnings", MessageBoxButtons.YesNo, MessageBoxIcon.Error) <> DialogResult.Yes Then
+                    If MessageBox.Show(If(LanguageIsGreek, "Υπάρχουν σφάλματα στην εισαγωγή δεδομένων! Θέλετε να προχωρήσετε οπωσδήποτε;", "There are input errors! Do you want to continue anyway?"), If(LanguageIsGreek, "Σφάλματα", "Warnings"), MessageBoxButtons.YesNo, MessageBoxIcon.Error) <> DialogResult.Yes Then
                         Exit Sub
                     End If
                 End If
@@ -224,26 +212,40 @@ Partial Public Class Form1
         If Connection.Outputs Is Nothing OrElse SelectedLoadCaseRow < 1 OrElse SelectedLoadCaseRow > Connection.Outputs.Count Then Exit Sub
         SelectedLoadCaseLabel.Text = CType(Connection.LoadCases(SelectedLoadCaseRow - 1), UILibrary.LoadCaseV).ID
         Dim lines As New ArrayList
-        Dim Add = Sub(name As String, strength As Double, ratio As Double)
-                      lines.Add(name & " strength: " & Round(strength, 3))
-                      lines.Add(name & " capacity: " & Round(ratio, 3) & If(ratio > 1, "  FAILS", ""))
+        Dim Add = Sub(name As String, nameGR As String, strength As Double, ratio As Double)
+                      If LanguageIsGreek Then
+                          lines.Add("Αντοχή " & nameGR & ": " & Round(strength, 3))
+                          lines.Add("Λόγος αστοχίας " & nameGR & ": " & Round(ratio, 3) & If(ratio > 1, "  ΑΣΤΟΧΕΙ", ""))
+                      Else
+                          lines.Add(name & " strength: " & Round(strength, 3))
+                          lines.Add(name & " capacity: " & Round(ratio, 3) & If(ratio > 1, "  FAILS", ""))
+                      End If
                   End Sub
         With CType(Connection.Outputs(SelectedLoadCaseRow - 1), BeamColumnPlateOutputs)
-            Add("Bolts shear", .BoltsShearStrength, .BoltsShearCapacity)
-            Add("Bearing", .BearingStrength, .BearingCapacity)
-            Add("Weld shear", .WeldShearStrength, .WeldShearCapacity)
-            Add("Weld direct", .WeldDirectStrength, .WeldDirectCapacity)
-            Add("Plate block shear", .DivulsionPlateStrength, .DivulsionPlateCapacity)
-            Add("Beam block shear", .DivulsionBeamStrength, .DivulsionBeamCapacity)
-            If Connection.Data.Column.isO Then Add("Tube column axial", .TuboColumnAxialStrength, .TuboColumnAxialCapacity)
+            Add("Bolts shear", "κοχλιών σε διάτμηση", .BoltsShearStrength, .BoltsShearCapacity)
+            Add("Bearing", "κοχλιών σε σύνθλιψη άντυγας", .BearingStrength, .BearingCapacity)
+            Add("Weld shear", "συγκόλλησης σε διάτμηση", .WeldShearStrength, .WeldShearCapacity)
+            Add("Weld direct", "συγκόλλησης σε ορθή τάση", .WeldDirectStrength, .WeldDirectCapacity)
+            Add("Plate block shear", "ελάσματος σε απόσχιση τεμαχίου", .DivulsionPlateStrength, .DivulsionPlateCapacity)
+            Add("Beam block shear", "δοκού σε απόσχιση τεμαχίου", .DivulsionBeamStrength, .DivulsionBeamCapacity)
+            If Connection.Data.Column.isO Then Add("Tube column axial", "κοίλου υποστυλώματος σε αξονική δύναμη", .TuboColumnAxialStrength, .TuboColumnAxialCapacity)
         End With
         OutputsTextBox.Lines = CType(lines.ToArray(GetType(String)), String())
     End Sub
 
     ''' <summary>
-    ''' Fills the grid and the failure list from Connection after a file was opened.
+    ''' Fills the input controls, the grid and the failure list from Connection, at the start and
+    ''' after a file was opened (Connection is then a new object, so the weld box is bound anew).
+    ''' At the start the member controls' Changes bring the tabled section dimensions into Data;
+    ''' while a file opens, bOpening keeps the file's values.
     ''' </summary>
     Private Sub LoadData()
+        RemoveDataBindings()
+        AddDataBindings()
+        MemberControl1.LoadValues(Connection.Data.Beam)
+        MemberControl2.LoadValues(Connection.Data.Column)
+        PlateBolts1.LoadValues(Connection.Data.Plate)
+        BoltsControl1.LoadValues(Connection.Data.Bolts)
         LoadCasesGrid1.LoadValues(Connection.LoadCases)
         FailComboBox.Items.Clear()
         OutputsTextBox.Clear()
@@ -274,6 +276,71 @@ Partial Public Class Form1
         ' A shallow clone: the list is new, the LoadCaseV items are shared with the grid.
         Connection.LoadCases = CType(LoadCasesGrid1.al.Clone, ArrayList)
         GetInputErrors()
+    End Sub
+
+    Private Sub AddDataBindings()
+        aTextBox.DataBindings.Add(New Binding("Text", Connection.Data, "a"))
+    End Sub
+
+    Private Sub RemoveDataBindings()
+        aTextBox.DataBindings.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Each input control's Changes copies its values into Connection.Data, then checks the input
+    ''' and redraws.
+    ''' </summary>
+    Private Sub MemberControl1_Changes() Handles MemberControl1.Changes
+        If bOpening Then Exit Sub
+        DataChanged = True
+        MemberControl1.values.CopyTo(Connection.Data.Beam)
+        GetInputErrors()
+        ExecuteCommand("Draw")
+    End Sub
+
+    Private Sub MemberControl2_Changes() Handles MemberControl2.Changes
+        If bOpening Then Exit Sub
+        DataChanged = True
+        MemberControl2.values.CopyTo(Connection.Data.Column)
+        GetInputErrors()
+        ExecuteCommand("Draw")
+    End Sub
+
+    Private Sub PlateBolts1_Changes() Handles PlateBolts1.Changes
+        If bOpening Then Exit Sub
+        DataChanged = True
+        PlateBolts1.values.CopyTo(Connection.Data.Plate)
+        GetInputErrors()
+        ExecuteCommand("Draw")
+    End Sub
+
+    Private Sub BoltsControl1_Changes() Handles BoltsControl1.Changes
+        If bOpening Then Exit Sub
+        DataChanged = True
+        BoltsControl1.values.CopyTo(Connection.Data.Bolts)
+        GetInputErrors()
+        ExecuteCommand("Draw")
+    End Sub
+
+    ''' <summary>
+    ''' EndCurrentEdit pushes the typed weld size into Connection.Data.a before it is checked.
+    ''' </summary>
+    Private Sub aTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles aTextBox.LostFocus
+        If aTextBox.DataBindings.Count > 0 Then aTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
+        If aTextBox.Modified Then
+            aTextBox.Modified = False
+            DataChanged = True
+            GetInputErrors()
+            ExecuteCommand("Draw")
+        End If
+    End Sub
+
+    Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
+        SwitchToGreek()
+    End Sub
+
+    Private Sub MenuItem16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
+        SwitchToEnglish()
     End Sub
 
     ''' <summary>
@@ -378,7 +445,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If DataChanged Then
-            Select Case MessageBox.Show("Do you want to save the changes you made to your project?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+            Select Case MessageBox.Show(If(LanguageIsGreek, "Να αποθηκευτούν οι αλλαγές που έγιναν;", "Do you want to save the changes you made to your project?"), If(LanguageIsGreek, "Αποθήκευση", "Save"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 Case DialogResult.Yes
                     ExecuteCommand("SaveFile")
                 Case DialogResult.Cancel

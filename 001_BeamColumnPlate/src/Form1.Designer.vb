@@ -40,6 +40,9 @@ Partial Public Class Form1
         Me.MenuItem10 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuItem11 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem14 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem15 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItem16 = New System.Windows.Forms.ToolStripMenuItem
         Me.toolbar1 = New System.Windows.Forms.ToolStrip
         Me.OpenFile = New System.Windows.Forms.ToolStripButton
         Me.SaveFile = New System.Windows.Forms.ToolStripButton
@@ -59,6 +62,16 @@ Partial Public Class Form1
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.OutputsTextBox = New System.Windows.Forms.TextBox
+        Me.TabPage3 = New System.Windows.Forms.TabPage
+        Me.MemberControl1 = New UILibrary.MemberControl
+        Me.TabPage4 = New System.Windows.Forms.TabPage
+        Me.MemberControl2 = New UILibrary.MemberControl
+        Me.TabPage5 = New System.Windows.Forms.TabPage
+        Me.PlateBolts1 = New UILibrary.PlateBolts
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.aTextBox = New System.Windows.Forms.TextBox
+        Me.TabPage6 = New System.Windows.Forms.TabPage
+        Me.BoltsControl1 = New UILibrary.BoltsControl
         Me.LoadCasesGrid1 = New UILibrary.LoadCasesGridV
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.Button1 = New System.Windows.Forms.Button
@@ -87,7 +100,7 @@ Partial Public Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem1, Me.MenuItem10})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem1, Me.MenuItem10, Me.MenuItem14})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Size = New System.Drawing.Size(1028, 24)
@@ -154,6 +167,26 @@ Partial Public Class Form1
         Me.MenuItem12.Name = "MenuItem12"
         Me.MenuItem12.Size = New System.Drawing.Size(140, 22)
         Me.MenuItem12.Text = "Show results"
+        '
+        'MenuItem14
+        '
+        Me.MenuItem14.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem15, Me.MenuItem16})
+        Me.MenuItem14.Name = "MenuItem14"
+        Me.MenuItem14.Size = New System.Drawing.Size(71, 20)
+        Me.MenuItem14.Text = "Language"
+        '
+        'MenuItem15
+        '
+        Me.MenuItem15.Name = "MenuItem15"
+        Me.MenuItem15.Size = New System.Drawing.Size(112, 22)
+        Me.MenuItem15.Text = "Greek"
+        '
+        'MenuItem16
+        '
+        Me.MenuItem16.Checked = True
+        Me.MenuItem16.Name = "MenuItem16"
+        Me.MenuItem16.Size = New System.Drawing.Size(112, 22)
+        Me.MenuItem16.Text = "English"
         '
         'toolbar1
         '
@@ -233,6 +266,10 @@ Partial Public Class Form1
         'TabControl1
         '
         Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabControl1.Controls.Add(Me.TabPage4)
+        Me.TabControl1.Controls.Add(Me.TabPage5)
+        Me.TabControl1.Controls.Add(Me.TabPage6)
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabControl1.Location = New System.Drawing.Point(3, 16)
         Me.TabControl1.Name = "TabControl1"
@@ -340,6 +377,79 @@ Partial Public Class Form1
         Me.OutputsTextBox.ReadOnly = True
         Me.OutputsTextBox.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.OutputsTextBox.TabIndex = 0
+        '
+        'TabPage3
+        '
+        Me.TabPage3.AutoScroll = True
+        Me.TabPage3.Controls.Add(Me.MemberControl1)
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.TabIndex = 1
+        Me.TabPage3.Text = "Beam"
+        '
+        'MemberControl1
+        '
+        Me.MemberControl1.Location = New System.Drawing.Point(8, 8)
+        Me.MemberControl1.Name = "MemberControl1"
+        Me.MemberControl1.TabIndex = 0
+        '
+        'TabPage4
+        '
+        Me.TabPage4.AutoScroll = True
+        Me.TabPage4.Controls.Add(Me.MemberControl2)
+        Me.TabPage4.Name = "TabPage4"
+        Me.TabPage4.TabIndex = 2
+        Me.TabPage4.Text = "Column"
+        '
+        'MemberControl2
+        '
+        Me.MemberControl2.Location = New System.Drawing.Point(8, 8)
+        Me.MemberControl2.Name = "MemberControl2"
+        Me.MemberControl2.TabIndex = 0
+        '
+        'TabPage5
+        '
+        Me.TabPage5.AutoScroll = True
+        Me.TabPage5.Controls.Add(Me.PlateBolts1)
+        Me.TabPage5.Controls.Add(Me.Label1)
+        Me.TabPage5.Controls.Add(Me.aTextBox)
+        Me.TabPage5.Name = "TabPage5"
+        Me.TabPage5.TabIndex = 3
+        Me.TabPage5.Text = "Plate"
+        '
+        'PlateBolts1
+        '
+        Me.PlateBolts1.Location = New System.Drawing.Point(0, 8)
+        Me.PlateBolts1.Name = "PlateBolts1"
+        Me.PlateBolts1.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 419)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(200, 16)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Weld thickness a (mm)"
+        '
+        'aTextBox
+        '
+        Me.aTextBox.Location = New System.Drawing.Point(212, 416)
+        Me.aTextBox.Name = "aTextBox"
+        Me.aTextBox.Size = New System.Drawing.Size(48, 20)
+        Me.aTextBox.TabIndex = 2
+        '
+        'TabPage6
+        '
+        Me.TabPage6.AutoScroll = True
+        Me.TabPage6.Controls.Add(Me.BoltsControl1)
+        Me.TabPage6.Name = "TabPage6"
+        Me.TabPage6.TabIndex = 4
+        Me.TabPage6.Text = "Bolts"
+        '
+        'BoltsControl1
+        '
+        Me.BoltsControl1.Location = New System.Drawing.Point(8, 8)
+        Me.BoltsControl1.Name = "BoltsControl1"
+        Me.BoltsControl1.TabIndex = 0
         '
         'LoadCasesGrid1
         '
@@ -464,5 +574,18 @@ Partial Public Class Form1
     Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
     Friend WithEvents SaveDXFFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents MemberControl1 As UILibrary.MemberControl
+    Friend WithEvents MemberControl2 As UILibrary.MemberControl
+    Friend WithEvents PlateBolts1 As UILibrary.PlateBolts
+    Friend WithEvents BoltsControl1 As UILibrary.BoltsControl
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents aTextBox As System.Windows.Forms.TextBox
 
 End Class
