@@ -81,11 +81,43 @@ Public Class BeamColumnPlateTests
     <Fact>
     Public Sub InputCheck_PlateHigherThanBeamAllows_OpensErrorPanel()
         Using form As New Form1
-            ' h - 2c = 300 - 0 = 300 < 320.
+            ' IPE300: c = tf + r = 10.7 + 15 = 25.7, h - 2c = 300 - 51.4 = 248.6 < 320.
             form.Connection.Data.Plate.height = 320
             SetLoad(form, 100)
             Assert.Contains("Plate height > h-2c of beam", Find(Of UILibrary.InputErrors)(form, "InputErrors1").Lines.Cast(Of String)())
             Assert.Equal("X", Find(Of TabControl)(form, "TabControl2").TabPages(0).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The plate's e1 runs across the shear: EN 1993-1-8 Table 3.3 asks e2 >= 1.2 d0 = 1.2 x 22 =
+    ''' 26.4 there, so 20 typed into the plate control is too small and 30 is enough.
+    ''' </summary>
+    <Fact>
+    Public Sub PlateEdgeDistanceTyped_ErrorPanelReportsItThenClears()
+        Using form As New Form1
+            Dim e1 As TextBox = Find(Of TextBox)(Find(Of UILibrary.PlateBolts)(form, "PlateBolts1"), "e1TextBox")
+            Dim shown As TextBox = Find(Of TextBox)(Find(Of UILibrary.InputErrors)(form, "InputErrors1"), "TextBox1")
+            Dim tab As TabPage = Find(Of TabControl)(form, "TabControl2").TabPages(0)
+            e1.Text = "20"
+            Assert.Equal({"Edge bolt distance normal to force direction exceeds lower bound, minimum = 26.4"}, shown.Lines)
+            Assert.Equal("X", tab.Text)
+            e1.Text = "30"
+            Assert.Empty(shown.Lines)
+            Assert.Equal("Input errors", tab.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A plate 260 high on the IPE300: h - 2c = 300 - 2 x (10.7 + 15) = 248.6 &lt; 260. After Greek
+    ''' is chosen from the Language menu the error panel says so in Greek.
+    ''' </summary>
+    <Fact>
+    Public Sub GreekChosen_ErrorPanelSpeaksGreek()
+        Using form As New Form1
+            Find(Of TextBox)(Find(Of UILibrary.PlateBolts)(form, "PlateBolts1"), "heightTextBox").Text = "260"
+            CType(Member(form, "MenuItem15"), ToolStripMenuItem).PerformClick()
+            Assert.Equal({"Ύψος ελάσματος > h-2c δοκού"}, Find(Of TextBox)(Find(Of UILibrary.InputErrors)(form, "InputErrors1"), "TextBox1").Lines)
         End Using
     End Sub
 
