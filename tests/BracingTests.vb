@@ -258,6 +258,34 @@ Public Class BracingTests
         Assert.EndsWith("    " & path, f.Text)
     End Sub
 
+    <Fact>
+    Public Sub PlateThicknessShowsOverThePlateControlAndIsSavedAndReopened()
+        Dim f = NewForm()
+        Enter(f.ThicknessTextBox, "8")
+        Assert.Equal(8.0, f.Connection.Data.Thickness)
+        Assert.Equal(8.0, f.Connection.Data.Plate.thickness)
+        Assert.Equal("8", f.tPlateTextBox.Text)
+        ' The program's read-only thickness and height boxes lie on top of the plate control's own.
+        For Each pair In {Tuple.Create(f.tPlateTextBox, "thicknessTextBox"), Tuple.Create(f.hTextBox, "heightTextBox")}
+            Dim own As Control = f.PlateBolts1.Controls.Find(pair.Item2, True).Single()
+            Assert.Equal(pair.Item1.Bounds, New Rectangle(f.PlateBolts1.Location + CType(own.Location, Size), own.Size))
+            Assert.True(f.TabPage4.Controls.GetChildIndex(pair.Item1) < f.TabPage4.Controls.GetChildIndex(f.PlateBolts1))
+        Next
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "bracing_thickness.brc")
+        IO.File.Delete(path)
+        f.SaveFileDialog.FileName = path
+        Using a As New Answers("Save")
+            f.ExecuteCommand("SaveFileAs")
+        End Using
+        Dim g = NewForm()
+        g.OpenFileDialog.FileName = path
+        Using a As New Answers("No", "Open")
+            g.ExecuteCommand("OpenFile")
+        End Using
+        Assert.Equal(8.0, g.Connection.Data.Thickness)
+        Assert.Equal("8", g.tPlateTextBox.Text)
+    End Sub
+
     <Theory>
     <InlineData("1", 1, 1)>
     <InlineData("2", 0, 1)>

@@ -13,28 +13,34 @@ Friend Class FieldRows
     Private ReadOnly CaptionsEN As New List(Of String)
     Private ReadOnly CaptionsGR As New List(Of String)
     Private Filling As Boolean
-    Private ReadOnly Left, Top, ColWidth, LabelWidth As Integer
+    Private ReadOnly Left, Top, ColWidth, LabelWidth, RowHeight As Integer
 
-    Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal colWidth As Integer, ByVal labelWidth As Integer)
+    Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal colWidth As Integer, ByVal labelWidth As Integer, Optional ByVal rowHeight As Integer = 22)
         Me.Left = left
         Me.Top = top
         Me.ColWidth = colWidth
         Me.LabelWidth = labelWidth
+        Me.RowHeight = rowHeight
     End Sub
 
     ''' <summary>
     ''' Places a pair at column col and row row of the grid this instance was made with.
     ''' </summary>
     Public Function Add(ByVal parent As Control, ByVal name As String, ByVal en As String, ByVal gr As String, ByVal col As Integer, ByVal row As Integer) As TextBox
+        Return Add(parent, name, en, gr, New Rectangle(Left + col * ColWidth, Top + row * RowHeight + 3, LabelWidth, 16), New Rectangle(Left + col * ColWidth + LabelWidth, Top + row * RowHeight, ColWidth - LabelWidth - 6, 20))
+    End Function
+
+    ''' <summary>
+    ''' Places a pair off the grid: the label and the box where given.
+    ''' </summary>
+    Public Function Add(ByVal parent As Control, ByVal name As String, ByVal en As String, ByVal gr As String, ByVal labelBounds As Rectangle, ByVal boxBounds As Rectangle) As TextBox
         Dim l As New Label
         l.Text = en
-        l.Location = New Point(Left + col * ColWidth, Top + row * 22 + 3)
-        l.Size = New Size(LabelWidth, 16)
+        l.Bounds = labelBounds
         Dim t As New TextBox
         t.Name = name & "TextBox"
         t.Tag = name
-        t.Location = New Point(Left + col * ColWidth + LabelWidth, Top + row * 22)
-        t.Size = New Size(ColWidth - LabelWidth - 6, 20)
+        t.Bounds = boxBounds
         AddHandler t.TextChanged, AddressOf Box_TextChanged
         parent.Controls.Add(l)
         parent.Controls.Add(t)

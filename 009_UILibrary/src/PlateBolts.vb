@@ -12,17 +12,19 @@ Public Class PlateBolts
     Public Sub New()
         InitializeComponent()
         QualityComboBox.Items.AddRange(FieldRows.SteelGrades)
-        Fields = New FieldRows(8, 44, 166, 96)
+        Fields = New FieldRows(8, 45, 166, 96, 24)
         Fields.Target = values
-        Fields.Add(GroupBox1, "width", "width (mm)", "πλάτος (mm)", 0, 0)
-        Fields.Add(GroupBox1, "height", "height (mm)", "ύψος (mm)", 1, 0)
-        Fields.Add(GroupBox1, "thickness", "thickness (mm)", "πάχος (mm)", 0, 1)
-        Fields.Add(GroupBox1, "Columns", "columns", "στήλες", 0, 2)
-        Fields.Add(GroupBox1, "Rows", "rows", "σειρές", 1, 2)
-        Fields.Add(GroupBox1, "e1", "e1 (mm)", "e1 (mm)", 0, 3)
-        Fields.Add(GroupBox1, "e1tonos", "e1' (mm)", "e1' (mm)", 1, 3)
-        Fields.Add(GroupBox1, "e2", "e2 (mm)", "e2 (mm)", 0, 4)
-        Fields.Add(GroupBox1, "e2tonos", "e2' (mm)", "e2' (mm)", 1, 4)
+        Fields.Add(GroupBox1, "Columns", "columns", "στήλες", 0, 0)
+        Fields.Add(GroupBox1, "Rows", "rows", "σειρές", 1, 0)
+        ' The thickness box (here) and the height box (row 4, 40 wide) lie where 004 lays its own
+        ' read-only boxes over them, at 42,69 and 104,141.
+        Fields.Add(GroupBox1, "thickness", "t (mm)", "t (mm)", New Rectangle(8, 72, 34, 16), New Rectangle(42, 69, 40, 20))
+        Fields.Add(GroupBox1, "e1", "e1 (mm)", "e1 (mm)", 0, 2)
+        Fields.Add(GroupBox1, "e1tonos", "e1' (mm)", "e1' (mm)", 1, 2)
+        Fields.Add(GroupBox1, "e2", "e2 (mm)", "e2 (mm)", 0, 3)
+        Fields.Add(GroupBox1, "e2tonos", "e2' (mm)", "e2' (mm)", 1, 3)
+        Fields.Add(GroupBox1, "height", "height (mm)", "ύψος (mm)", 0, 4).Width = 40
+        Fields.Add(GroupBox1, "width", "width (mm)", "πλάτος (mm)", 1, 4)
         Fields.Add(GroupBox1, "fy", "fy (N/mm²)", "fy (N/mm²)", 0, 5)
         Fields.Add(GroupBox1, "fu", "fu (N/mm²)", "fu (N/mm²)", 1, 5)
     End Sub
