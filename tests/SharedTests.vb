@@ -134,6 +134,24 @@ Public Class SharedTests
         End Try
     End Sub
 
+    ' The 2nd and 3rd views turn a bracing model (7 to 9) as they turn the others: each gives another picture.
+    <Fact>
+    Public Sub TaoFormTurnsBracingModelForSecondAndThirdView()
+        Dim form As New TaoForm
+        Try
+            knot.connection = New EvlaVo.BracingConnection
+            form.Draw(9, False)
+            Dim lit As New List(Of Integer)
+            For Each v As String In {"view1", "view2", "view3"}
+                Run(form, "Execute", v)
+                lit.Add(LitPixels(form))
+            Next
+            Assert.Equal(3, lit.Distinct().Count())
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AboutFormOpensAndCloses()
         Dim about As New AboutForm

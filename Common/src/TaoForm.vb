@@ -50,7 +50,7 @@ Partial Public Class TaoForm
     Dim color_is_black As Boolean = True
     ''' <summary>
     ''' Only connections 0 to 9 build a model; any other value builds nothing. view2 and view3
-    ''' have presets for 0 to 6 only.
+    ''' show 7 to 9 as they show 1.
     ''' </summary>
     Public Sub Draw(ByVal _connection As Integer, ByVal LanguageIsGreek As Boolean)
         connection = _connection
@@ -140,7 +140,7 @@ Partial Public Class TaoForm
                         spin_xcoord = 90
                         spin_ycoord = 0
                         z = 0
-                    Case 1
+                    Case 1, 7, 8, 9
                         trans_xcoord = 0
                         trans_ycoord = 0
                         spin_xcoord = 90
@@ -187,7 +187,7 @@ Partial Public Class TaoForm
                         spin_xcoord = 0
                         spin_ycoord = 90
                         z = 0
-                    Case 1
+                    Case 1, 7, 8, 9
                         trans_xcoord = 0
                         trans_ycoord = 0
                         spin_xcoord = 0
