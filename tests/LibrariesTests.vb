@@ -187,6 +187,9 @@ Public Class LibrariesTests
         Dim o1 As ColumnBasePlateOutputs = c.Outputs(0), o2 As ColumnBasePlateOutputs = c.Outputs(1)
         Assert.True(o1.MomentyStrength > 0 And o1.MomentzStrength > 0)   ' strengths keep the sign of the loads
         Assert.True(o2.MomentyCapacity > 1)
+        ' Anchors in tension at the resistance state carry their whole FtRd = 0.9 fub As / 1.25, so the
+        ' shear-tension ratio is Fv/FvRd + 1/1.4: 8 M20 8.8, FvRd = 0.85 * 0.6 * 0.8 * 245 / 1.25.
+        Assert.Equal(Math.Sqrt(10 ^ 2 + 10 ^ 2) / 8 / (0.51 * 0.8 * 245 / 1.25) + 1 / 1.4, o1.BoltInteractionCapacity, 6)
     End Sub
 
     <Fact>
