@@ -301,6 +301,10 @@ Partial Public Class Form1
                 aPage.AutoScroll = True
             End If
         Next
+        ' Hides the unselected pages, which Mono's TabControl leaves visible after Show.
+        For Each aPage In Me.TabControl1.TabPages
+            If aPage IsNot Me.TabControl1.SelectedTab Then aPage.Hide()
+        Next
 
         ' A new connection starts with one load case, "1", with value 0.
         Connection.LoadCases.Add(New UILibrary.LoadCaseV("1", 0))

@@ -283,6 +283,10 @@ Partial Public Class Form1
                 t.AutoScroll = True
             End If
         Next t
+        ' Hides the unselected pages, which Mono's TabControl leaves visible after Show.
+        For Each t In TabControl1.TabPages
+            If t IsNot TabControl1.SelectedTab Then t.Hide()
+        Next t
 
         PlateBolts1.values.PlateDimsEnabled = True
 

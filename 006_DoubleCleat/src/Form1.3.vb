@@ -274,6 +274,10 @@ Partial Public Class Form1
                 tab.AutoScroll = True
             End If
         Next
+        ' Hides the unselected pages, which Mono's TabControl leaves visible after Show.
+        For Each tab As TabPage In TabControl1.TabPages
+            If tab IsNot TabControl1.SelectedTab Then tab.Hide()
+        Next
 
 
         ' Starts with one load case, "1" with value 0.0, so the load case list is never empty on a

@@ -379,6 +379,10 @@ Partial Public Class Form1
                 tab.AutoScroll = True
             End If
         Next
+        ' Hides the unselected pages, which Mono's TabControl leaves visible after Show.
+        For Each tab In TabControl1.TabPages
+            If tab IsNot TabControl1.SelectedTab Then tab.Hide()
+        Next
         ' A new connection starts with one load case, ID "1", with all three values zero.
         Connection.LoadCases.Add(New UILibrary.LoadCaseMNV("1", 0, 0, 0))
         ' DataChanged is reset after each programmatic load, so closing without user edits does

@@ -349,6 +349,10 @@ Partial Public Class Form1
                 P.AutoScroll = True
             End If
         Next
+        ' Hides the unselected pages, which Mono's TabControl leaves visible after Show.
+        For Each P In TabControl1.TabPages
+            If P IsNot TabControl1.SelectedTab Then P.Hide()
+        Next
         ' Starts with one all-zero load case named "1", so the list is never empty before a file
         ' is opened.
         Connection.LoadCases.Add(New LoadCaseMNV("1", 0, 0, 0))
