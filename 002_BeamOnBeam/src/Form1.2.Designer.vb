@@ -1232,6 +1232,7 @@ Partial Class Form1
         Me.ProjectTextBox.BackColor = System.Drawing.Color.White
         Me.ProjectTextBox.Name = "ProjectTextBox"
         Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ProjectTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'Label2
         '
@@ -1243,6 +1244,7 @@ Partial Class Form1
         '
         Me.ConnectionTextBox.Name = "ConnectionTextBox"
         Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ConnectionTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'SplitContainer1
         '

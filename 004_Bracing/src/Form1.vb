@@ -1737,6 +1737,7 @@ Partial Public Class Form1
         Me.ProjectTextBox.BackColor = System.Drawing.Color.White
         Me.ProjectTextBox.Name = "ProjectTextBox"
         Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ProjectTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'Label2
         '
@@ -1748,6 +1749,7 @@ Partial Public Class Form1
         '
         Me.ConnectionTextBox.Name = "ConnectionTextBox"
         Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ConnectionTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'SplitContainer1
         '

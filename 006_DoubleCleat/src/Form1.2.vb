@@ -386,6 +386,7 @@ Partial Public Class Form1
         Me.ProjectTextBox.BackColor = System.Drawing.Color.White
         Me.ProjectTextBox.Name = "ProjectTextBox"
         Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ProjectTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'Label2
         '
@@ -397,6 +398,7 @@ Partial Public Class Form1
         '
         Me.ConnectionTextBox.Name = "ConnectionTextBox"
         Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ConnectionTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'SplitContainer1
         '

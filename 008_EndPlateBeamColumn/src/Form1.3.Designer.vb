@@ -2615,6 +2615,7 @@ Partial Class Form1
         Me.ProjectTextBox.BackColor = System.Drawing.Color.White
         Me.ProjectTextBox.Name = "ProjectTextBox"
         Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ProjectTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'Label2
         '
@@ -2626,6 +2627,7 @@ Partial Class Form1
         '
         Me.ConnectionTextBox.Name = "ConnectionTextBox"
         Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ConnectionTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'SplitContainer1
         '

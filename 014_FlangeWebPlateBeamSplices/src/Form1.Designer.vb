@@ -1323,6 +1323,7 @@ Partial Class Form1
         Me.ProjectTextBox.BackColor = System.Drawing.Color.White
         Me.ProjectTextBox.Name = "ProjectTextBox"
         Me.ProjectTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ProjectTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'Label2
         '
@@ -1334,6 +1335,7 @@ Partial Class Form1
         '
         Me.ConnectionTextBox.Name = "ConnectionTextBox"
         Me.ConnectionTextBox.Size = New System.Drawing.Size(150, 25)
+        Me.ConnectionTextBox.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'SplitContainer1
         '
