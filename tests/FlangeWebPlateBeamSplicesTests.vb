@@ -103,6 +103,33 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' A connection name typed key by key into the toolbar's box and left there is saved with the
+    ''' project and shown in the box again when the file is opened.
+    ''' </summary>
+    <Fact>
+    Public Sub TypedConnectionNameIsSavedAndOpened()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("lc", 1, 2, 3))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "named014.ecp3j14")
+        IO.File.Delete(file)
+        Dim box As TextBox = CType(Member(f, "ConnectionTextBox"), ToolStripTextBox).TextBox
+        box.SelectAll()
+        For Each key As Char In "Splice S-3"
+            GetType(Control).GetMethod("WndProc", Flags).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+        Next
+        GetType(Control).GetMethod("OnLostFocus", Flags).Invoke(box, {EventArgs.Empty})
+        Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
+            f.ExecuteCommand("SaveFileAs")
+        End Using
+
+        Dim g As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Using a As New DialogAnswerer(file, Member(g, "OpenFileDialog"))
+            a.Answer = DialogResult.No
+            g.ExecuteCommand("OpenFile")
+        End Using
+        Assert.Equal("Splice S-3", Member(g, "ConnectionTextBox").Text)
+    End Sub
+
+    ''' <summary>
     ''' The report asks for results first; after Calculate it offers the load-case choice, tries the
     ''' database export (no Jet template here, so the program's own export error) and opens the
     ''' report window.
