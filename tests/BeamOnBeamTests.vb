@@ -309,4 +309,16 @@ Public Class BeamOnBeamTests
         End Using
     End Sub
 
+    ' The designer's empty Label17 lies over MemberControl1's h box; the control comes in front of it.
+    <Fact> Sub TheSectionBoxesLieInFrontOfThePageLabels()
+        Using f = NewForm()
+            Dim m = Ctl(f, "MemberControl1"), c As Control = Field(m, "h")
+            Dim p As New Point(c.Width \ 2, c.Height \ 2)
+            Do Until c Is m.Parent
+                p.Offset(c.Location) : c = c.Parent
+            Loop
+            Assert.Same(m, m.Parent.GetChildAtPoint(p))
+        End Using
+    End Sub
+
 End Class

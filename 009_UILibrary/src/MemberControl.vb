@@ -26,6 +26,15 @@ Public Class MemberControl
         Fields.Add(GroupBox1, "r_weld", "a (mm)", "a (mm)", 1, 2)
     End Sub
 
+    ''' <summary>
+    ''' The programs' designers add an empty label over the h, tw and r boxes before this control,
+    ''' so the control comes in front of its page's children when it is placed.
+    ''' </summary>
+    Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+        MyBase.OnParentChanged(e)
+        If Parent IsNot Nothing Then BringToFront()
+    End Sub
+
     Public Sub LoadValues(ByVal v As Membervalues)
         v.CopyTo(values)
         Fields.Target = values
