@@ -80,7 +80,7 @@ namespace Biaxial
             ApQqQ[0, 2] = this.Apq("z", "z");
 
             ApQqQ[1, 0] = this.Appq("y", "z");
-            ApQqQ[1, 1] = this.Appq("y", "z");
+            ApQqQ[1, 1] = this.Appq("y", "y");
             ApQqQ[1, 2] = this.Appq("z", "y");
 
             ApQqQ[2, 0] = this.Appq("z", "y");
@@ -99,8 +99,8 @@ namespace Biaxial
             // Strain over the section is taken as a1 + a2*y + a3*z; these terms collect the parts
             // of the quadratic law that are linear in the moments.
             Eps_zero[0] = a1 * (E1 + E2 * a1);
-            Eps_zero[1] = a2 * (E1 + E2 * a1);
-            Eps_zero[2] = a3 * (E1 + E2 * a1);
+            Eps_zero[1] = a2 * (E1 + 2 * E2 * a1);
+            Eps_zero[2] = a3 * (E1 + 2 * E2 * a1);
             double[] Eps2_zero = new double[3];
             // Coefficients of the squared strain terms (y*z, y^2, z^2), combined with the second-
             // and third-order moments in ApQqQ.
@@ -228,12 +228,12 @@ namespace Biaxial
             {
                 if (i == m)
                 {
-                    sum = sum + Phi(i) * (_ps[i - 1] * _ps[i - 1] * (3 * _qs[i - 1] + _qs[0]) + 2 * _ps[i - 1] * _qs[i - 1] * (_qs[i - 1] + _qs[0]) + _ps[0] * _ps[0] * (_qs[i - 1] + 3 * _qs[0]));
+                    sum = sum + Phi(i) * (_ps[i - 1] * _ps[i - 1] * (3 * _qs[i - 1] + _qs[0]) + 2 * _ps[i - 1] * _ps[0] * (_qs[i - 1] + _qs[0]) + _ps[0] * _ps[0] * (_qs[i - 1] + 3 * _qs[0]));
                 }
                 else
                 {
 
-                    sum = sum + Phi(i) * (_ps[i - 1] * _ps[i - 1] * (3 * _qs[i - 1] + _qs[i]) + 2 * _ps[i - 1] * _qs[i - 1] * (_qs[i - 1] + _qs[i]) + _ps[i] * _ps[i] * (_qs[i - 1] + 3 * _qs[i]));
+                    sum = sum + Phi(i) * (_ps[i - 1] * _ps[i - 1] * (3 * _qs[i - 1] + _qs[i]) + 2 * _ps[i - 1] * _ps[i] * (_qs[i - 1] + _qs[i]) + _ps[i] * _ps[i] * (_qs[i - 1] + 3 * _qs[i]));
                 }
             }
             sum = sum / 60;
