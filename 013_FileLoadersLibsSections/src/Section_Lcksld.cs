@@ -149,9 +149,9 @@ namespace FileLoaders.Libs.Sections
                 switch (System.Convert.ToInt32(units))
                 {
                     case 1:
-                        scale = 0; break;
+                        throw new Exception("Unsupported units for Euro.pro file");
                     case 2:
-                        scale = 0; break;
+                        throw new Exception("Unsupported units for Euro.pro file");
                     case 3:
                         scale = 1000; break;
                     case 4:
