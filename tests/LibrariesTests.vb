@@ -423,4 +423,18 @@ Public Class LibraryRulesTests
         Dim wide As New Biaxial.SectionCalculation(0, -1000, 1000, 1, 300, 300, 19, 11, False, False, 20, 0, 1, 1000, 500, 500, 250, 250, 0.02, 100, 100)
         Assert.Equal(250000, wide.CompressionArea, 6)
     End Sub
+
+    <Fact>
+    Public Sub ParabolicStressesOnARectangleGiveTheForceAndMoments()
+        ' 2 x 3 rectangle under strain a1 + a2 y + a3 z: two Gauss points a side integrate these cubics exactly
+        Dim a1 = -0.001, a2 = -0.0002, a3 = 0.0003, bR = 20.0, e = -0.002, want(2) As Double
+        For Each y In {1 - 1 / Math.Sqrt(3), 1 + 1 / Math.Sqrt(3)}
+            For Each z In {2.5 - 1.5 / Math.Sqrt(3), 2.5 + 1.5 / Math.Sqrt(3)}
+                Dim eps = a1 + a2 * y + a3 * z, s = 1.5 * (2 * bR / e * eps - bR / (e * e) * eps * eps)
+                want(0) += s : want(1) += s * y : want(2) += s * z
+            Next
+        Next
+        Dim got = New Biaxial.Beam(New Double() {0, 2, 2, 0}, New Double() {1, 1, 4, 4}, a1, a2, a3, 4, bR).CalculateSp()
+        For k = 0 To 2 : Assert.Equal(want(k), got(k), 9) : Next
+    End Sub
 End Class
