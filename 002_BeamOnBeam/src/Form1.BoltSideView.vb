@@ -22,7 +22,7 @@ Partial Public Class Form1
 			ByVal x1 As Double, ByVal y1 As Double)
 		' These radii are locals set by the matching Case of each Select. An unmatched Type leaves
 		' them at 0, but then nothing reads them.
-		Dim R_names, R_bolt, R_nuts As Double
+		Dim leftArcR, rightArcR, midArcR As Double
 		' a1–a48 hold the thread-end table; they are filled and read only inside the first Select.
 		Dim a1, a2, a3, a4, a5, a6, a7, a8, a9, a10, a11, a12 As Double
 		Dim a13, a14, a15, a16, a17, a18, a19, a20, a21, a22, a23, a24 As Double
@@ -46,25 +46,25 @@ Partial Public Class Form1
 		' either, leaving just the two washers and the shank.
 		Select Case Connection.Data.Bolts.Type
 			Case "M12"
-				' Fixed cap radii for this size: R_names for the two outer hexagon faces and
-				' R_nuts for the middle face. They do not scale with dn_bolt, so the caps meet the
+				' Fixed cap radii for this size: leftArcR for the two outer hexagon faces and
+				' midArcR for the middle face. They do not scale with dn_bolt, so the caps meet the
 				' edge lines only for the nut width these values were set for.
-				R_names = 3.8
-				R_nuts = 13.8
-				' R_bolt is always set equal to R_names, so the right outer face is the exact
+				leftArcR = 3.8
+				midArcR = 13.8
+				' rightArcR is always set equal to leftArcR, so the right outer face is the exact
 				' mirror of the left. Changing only one of them makes the nut drawing lopsided.
-				R_bolt = R_names
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				' The outer-face cap is centred at dn_bolt/(2·√3) + dn_bolt/(4·√3) =
 				' 3·dn_bolt/(4·√3) ≈ 0.433·dn_bolt, midway between the inner and outer edge lines.
-				' Its two ends land on those lines only when R_names·Sin(θ/2) equals the half face
+				' Its two ends land on those lines only when leftArcR·Sin(θ/2) equals the half face
 				' width dn_bolt/(4·√3). For example, 3.8·sin 43° ≈ 2.59, which holds for dn_bolt ≈
 				' 18: the centre is at 7.79 and the ends are at 5.20 and 10.39. Any radius or
 				' angle change for a size needs the same check.
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				Dxf.radius = leftArcR
 				' Arc angles are in degrees, counter-clockwise from the +X axis as in DXF arcs. 47
 				' to 133 is therefore the upper cap of the circle, symmetric about 90°, and its
 				' highest point lies exactly on the nut top y + tw_bolt + tn_bolt.
@@ -73,53 +73,53 @@ Partial Public Class Form1
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
-				' The middle face gets one flatter cap of radius R_nuts, centred on x, spanning
+				' The middle face gets one flatter cap of radius midArcR, centred on x, spanning
 				' 68°–112° (44°). For M12 its ends lie ±13.8·sin 22° ≈ ±5.17 from x and 13.8·(1 -
 				' cos 22°) ≈ 1.00 below the top. That is close to the inner edge lines (±5.20 for
 				' dn_bolt 18) and to the 1.02 drop of the outer caps, so all three caps end at
-				' about the same height. R_nuts and these two angles must change together.
+				' about the same height. midArcR and these two angles must change together.
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				' The lower outer cap is the same circle mirrored to the nut bottom. Its centre is
-				' R_names above y + tw_bolt and its angles are shifted by 180, so the cap hangs
+				' leftArcR above y + tw_bolt and its angles are shifted by 180, so the cap hangs
 				' down and its lowest point touches the washer top.
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				' The lower middle cap is the mirror of the upper one; it touches y + tw_bolt at
 				' x.
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -141,38 +141,38 @@ Partial Public Class Form1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' The fraction Sin(θ) / (Sqrt(2) * Sqrt(1 - Cos(θ))) reduces to Cos(θ/2), because
 				' 1 - Cos θ = 2·Sin²(θ/2) and Sin θ = 2·Sin(θ/2)·Cos(θ/2). This Y is therefore the
-				' nut top minus R_names plus R_names·Cos(θ/2), which is exactly the height where
+				' nut top minus leftArcR plus leftArcR·Cos(θ/2), which is exactly the height where
 				' the 47°–133° outer cap ends. θ must equal endAngle - startAngle of those caps
-				' (133 - 47 = 86). With R_names = 3.8 the cap end, and so the top of this edge
+				' (133 - 47 = 86). With leftArcR = 3.8 the cap end, and so the top of this edge
 				' line, sits 3.8·(1 - cos 43°) ≈ 1.02 below the nut top.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				' This is the mirror of the upper end. The lower caps are centred R_names above
-				' the washer top y + tw_bolt and run 227°–313°, so their ends sit R_names·(1 -
+				' This is the mirror of the upper end. The lower caps are centred leftArcR above
+				' the washer top y + tw_bolt and run 227°–313°, so their ends sit leftArcR·(1 -
 				' Cos(θ/2)) above it and the edge line stops there. For M12 that is about 1.02
 				' above y + tw_bolt, so each edge line spans the nut height minus about 2.04.
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' This is the per-size table for the thread end above the nut. a1–a15 are the
@@ -570,59 +570,59 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
 				vDXF.AddLine(Dxf)
 
-			' M16 uses the same drawing as M12. Only R_names, R_nuts and the table change; the cap
+			' M16 uses the same drawing as M12. Only leftArcR, midArcR and the table change; the cap
 			' angles stay 47°–133° and 68°–112°, so θ below stays 86.
 			Case "M16"
-				R_names = 5.1
-				R_nuts = 18.3
-				R_bolt = R_names
+				leftArcR = 5.1
+				midArcR = 18.3
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -636,30 +636,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				' θ = 86 matches the 47°–133° outer caps of this size.
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M16 table has the same layout. a2 = a4, a7 = a9, a18 = a20 and a23 = a25 are
@@ -989,14 +989,14 @@ Partial Public Class Form1
 			' For M20 the outer caps widen to 48°–132°, so the edge-line term below uses θ = 84.
 			' The middle cap keeps 68°–112°, now with radius 23.2.
 			Case "M20"
-				R_names = 6.4
-				R_nuts = 23.2
-				R_bolt = R_names
+				leftArcR = 6.4
+				midArcR = 23.2
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				Dxf.radius = leftArcR
 				' The angles here must stay in step with the 84 used in the edge-line Y values of
 				' this size.
 				Dxf.startAngle = 48
@@ -1005,42 +1005,42 @@ Partial Public Class Form1
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 48
 				Dxf.endAngle = 132
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 48
 				Dxf.endAngle = 180 + 132
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 48
 				Dxf.endAngle = 180 + 132
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -1054,30 +1054,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 84 = 132 - 48, the span of this size's outer caps.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M20 table has the same layout, with the paired steps at 1.6, a40 = a6 and
@@ -1406,58 +1406,58 @@ Partial Public Class Form1
 			' M22 uses outer caps of 52°–128° (θ = 76) and a middle cap of 70°–110° with radius
 			' 32.2.
 			Case "M22"
-				R_names = 8.8
-				R_nuts = 32.2
-				R_bolt = R_names
+				leftArcR = 8.8
+				midArcR = 32.2
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				' These angles must stay in step with the 76 used in the edge-line Y values of
 				' this size.
 				Dxf.startAngle = 52
 				Dxf.endAngle = 128
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 52
 				Dxf.endAngle = 128
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 52
 				Dxf.endAngle = 180 + 128
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 52
 				Dxf.endAngle = 180 + 128
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -1471,30 +1471,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 76 = 128 - 52.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M22 table has the same layout, with the paired steps at 1.7, a40 = a6 and
@@ -1823,58 +1823,58 @@ Partial Public Class Form1
 			' M24 uses outer caps of 50°–130° (θ = 80) and a middle cap of 70°–110° with radius
 			' 32.1.
 			Case "M24"
-				R_names = 8.8
-				R_nuts = 32.1
-				R_bolt = R_names
+				leftArcR = 8.8
+				midArcR = 32.1
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				' These angles must stay in step with the 80 used in the edge-line Y values of
 				' this size.
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -1888,30 +1888,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M24 table has the same layout, with the paired steps at 1.9, a40 = a6 and
@@ -2240,56 +2240,56 @@ Partial Public Class Form1
 			' M27 uses outer caps of 51°–129° (θ = 78) and a middle cap of 70°–110° with radius
 			' 36.6.
 			Case "M27"
-				R_names = 10
-				R_nuts = 36.6
-				R_bolt = R_names
+				leftArcR = 10
+				midArcR = 36.6
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				Dxf.startAngle = 51
 				Dxf.endAngle = 129
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 51
 				Dxf.endAngle = 129
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 51
 				Dxf.endAngle = 180 + 129
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 51
 				Dxf.endAngle = 180 + 129
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -2303,30 +2303,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 78 = 129 - 51.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M27 table has the same layout, with the paired steps at 2.1, a40 = a6 and
@@ -2655,56 +2655,56 @@ Partial Public Class Form1
 			' M30 uses outer caps of 50°–130° (θ = 80) and a narrower middle cap of 71°–109° with
 			' radius 45.7.
 			Case "M30"
-				R_names = 10.8
-				R_nuts = 45.7
-				R_bolt = R_names
+				leftArcR = 10.8
+				midArcR = 45.7
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 71
 				Dxf.endAngle = 109
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 71
 				Dxf.endAngle = 180 + 109
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -2718,30 +2718,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M30 table has the same layout, with the paired steps at 2.4, a40 = a6 and
@@ -3070,56 +3070,56 @@ Partial Public Class Form1
 			' M36 uses outer caps of 55°–125° (θ = 70) and a middle cap of 72°–108° with radius
 			' 52.9.
 			Case "M36"
-				R_names = 14.2
-				R_nuts = 52.9
-				R_bolt = R_names
+				leftArcR = 14.2
+				midArcR = 52.9
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				Dxf.startAngle = 55
 				Dxf.endAngle = 125
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_nuts
+				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
 				Dxf.startAngle = 72
 				Dxf.endAngle = 108
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_bolt
+				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
 				Dxf.startAngle = 55
 				Dxf.endAngle = 125
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_names
+				Dxf.point.Y = y + tw_bolt + leftArcR
 				Dxf.startAngle = 180 + 55
 				Dxf.endAngle = 180 + 125
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + R_nuts
+				Dxf.point.Y = y + tw_bolt + midArcR
 				Dxf.startAngle = 180 + 72
 				Dxf.endAngle = 180 + 108
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + R_bolt
+				Dxf.point.Y = y + tw_bolt + rightArcR
 				Dxf.startAngle = 180 + 55
 				Dxf.endAngle = 180 + 125
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3133,30 +3133,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 70 = 125 - 55.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
 				' The M36 table has the same layout as the other sizes, and its thread-line slope
@@ -3502,9 +3502,9 @@ Partial Public Class Form1
 			' The radii repeat those of the nut case for this size; a change to one Select needs
 			' the same change in the other.
 			Case "M12"
-				R_names = 3.8
-				R_nuts = 13.8
-				R_bolt = R_names
+				leftArcR = 3.8
+				midArcR = 13.8
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				' The head hexagon uses the same construction as the nut, flipped. The 47°–133°
@@ -3513,56 +3513,56 @@ Partial Public Class Form1
 				' dn_bolt, so head and nut are drawn equally wide; only the heights differ
 				' (th_bolt against tn_bolt).
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				' The upper cap is centred R_names below the washer underside, so its top at 90°
+				' The upper cap is centred leftArcR below the washer underside, so its top at 90°
 				' touches y1 - tw_bolt.
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				' The middle cap is centred R_nuts below the washer underside with the same
+				' The middle cap is centred midArcR below the washer underside with the same
 				' 68°–112° span as the nut's middle cap.
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				' The lower caps are centred R_names (or R_nuts) above the head bottom and shifted
+				' The lower caps are centred leftArcR (or midArcR) above the head bottom and shifted
 				' by 180, so they touch y1 - tw_bolt - th_bolt.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3578,86 +3578,86 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' This uses the same Cos(θ/2) term as the nut side with the signs flipped. The
-				' edge line runs from the lower cap end, R_names·(1 - Cos(θ/2)) above the head
+				' edge line runs from the lower cap end, leftArcR·(1 - Cos(θ/2)) above the head
 				' bottom y1 - tw_bolt - th_bolt, up to the upper cap end the same distance below
 				' y1 - tw_bolt. θ = 86 again matches 133 - 47 of this size's caps.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' The M16 head uses the same cap angles and θ = 86 as M12; only the radii differ.
 			Case "M16"
-				R_names = 5.1
-				R_nuts = 18.3
-				R_bolt = R_names
+				leftArcR = 5.1
+				midArcR = 18.3
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 47
 				Dxf.endAngle = 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 47
 				Dxf.endAngle = 180 + 133
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3670,83 +3670,83 @@ Partial Public Class Form1
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M20 head, the outer caps are 48°–132°, so the edge lines use θ = 84.
 			Case "M20"
-				R_names = 6.4
-				R_nuts = 23.2
-				R_bolt = R_names
+				leftArcR = 6.4
+				midArcR = 23.2
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 48
 				Dxf.endAngle = 132
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 68
 				Dxf.endAngle = 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 48
 				Dxf.endAngle = 132
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 48
 				Dxf.endAngle = 180 + 132
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 68
 				Dxf.endAngle = 180 + 112
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 48
 				Dxf.endAngle = 180 + 132
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3760,83 +3760,83 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 84 = 132 - 48, as on the nut side.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M22 head, the caps are 52°–128° (θ = 76) and the middle cap is 70°–110°.
 			Case "M22"
-				R_names = 8.8
-				R_nuts = 32.2
-				R_bolt = R_names
+				leftArcR = 8.8
+				midArcR = 32.2
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 52
 				Dxf.endAngle = 128
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 52
 				Dxf.endAngle = 128
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 52
 				Dxf.endAngle = 180 + 128
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 52
 				Dxf.endAngle = 180 + 128
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3850,83 +3850,83 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 76 = 128 - 52.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M24 head, the caps are 50°–130° (θ = 80) and the middle cap is 70°–110°.
 			Case "M24"
-				R_names = 8.8
-				R_nuts = 32.1
-				R_bolt = R_names
+				leftArcR = 8.8
+				midArcR = 32.1
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -3940,83 +3940,83 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M27 head, the caps are 51°–129° (θ = 78) and the middle cap is 70°–110°.
 			Case "M27"
-				R_names = 10
-				R_nuts = 36.6
-				R_bolt = R_names
+				leftArcR = 10
+				midArcR = 36.6
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 51
 				Dxf.endAngle = 129
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 70
 				Dxf.endAngle = 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 51
 				Dxf.endAngle = 129
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 51
 				Dxf.endAngle = 180 + 129
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 70
 				Dxf.endAngle = 180 + 110
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 51
 				Dxf.endAngle = 180 + 129
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -4030,83 +4030,83 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 78 = 129 - 51.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M30 head, the caps are 50°–130° (θ = 80) and the middle cap is 71°–109°.
 			Case "M30"
-				R_names = 10.8
-				R_nuts = 45.7
-				R_bolt = R_names
+				leftArcR = 10.8
+				midArcR = 45.7
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 71
 				Dxf.endAngle = 109
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 50
 				Dxf.endAngle = 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 71
 				Dxf.endAngle = 180 + 109
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 50
 				Dxf.endAngle = 180 + 130
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -4120,83 +4120,83 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 			' For the M36 head, the caps are 55°–125° (θ = 70) and the middle cap is 72°–108°.
 			Case "M36"
-				R_names = 14.2
-				R_nuts = 52.9
-				R_bolt = R_names
+				leftArcR = 14.2
+				midArcR = 52.9
+				rightArcR = leftArcR
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_names
-				Dxf.radius = R_names
+				Dxf.point.Y = y1 - tw_bolt - leftArcR
+				Dxf.radius = leftArcR
 				Dxf.startAngle = 55
 				Dxf.endAngle = 125
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - R_nuts
+				Dxf.point.Y = y1 - tw_bolt - midArcR
 				Dxf.startAngle = 72
 				Dxf.endAngle = 108
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - R_bolt
+				Dxf.point.Y = y1 - tw_bolt - rightArcR
 				Dxf.startAngle = 55
 				Dxf.endAngle = 125
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
 				Dxf.startAngle = 180 + 55
 				Dxf.endAngle = 180 + 125
-				Dxf.radius = R_names
+				Dxf.radius = leftArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_nuts
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
 				Dxf.startAngle = 180 + 72
 				Dxf.endAngle = 180 + 108
-				Dxf.radius = R_nuts
+				Dxf.radius = midArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_bolt
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
 				Dxf.startAngle = 180 + 55
 				Dxf.endAngle = 180 + 125
-				Dxf.radius = R_bolt
+				Dxf.radius = rightArcR
 				vDXF.AddArc(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
@@ -4210,30 +4210,30 @@ Partial Public Class Form1
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 70 = 125 - 55.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + R_names - R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - R_names + R_names * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 		End Select
 
