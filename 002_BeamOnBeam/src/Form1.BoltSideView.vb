@@ -23,11 +23,11 @@ Partial Public Class Form1
 		' These radii are locals set by the matching Case of each Select. An unmatched Type leaves
 		' them at 0, but then nothing reads them.
 		Dim leftArcR, rightArcR, midArcR As Double
-		' a1–a48 hold the thread-end table; they are filled and read only inside the first Select.
-		Dim a1, a2, a3, a4, a5, a6, a7, a8, a9, a10, a11, a12 As Double
-		Dim a13, a14, a15, a16, a17, a18, a19, a20, a21, a22, a23, a24 As Double
-		Dim a25, a26, a27, a28, a29, a30, a31, a32, a33, a34, a35, a36 As Double
-		Dim a37, a38, a39, a40, a41, a42, a43, a44, a45, a46, a47, a48 As Double
+		' lRise–helixY5 hold the thread-end table; they are filled and read only inside the first Select.
+		Dim lRise, lDx1, lDy1, lDx2, lDy2, lRise2, lDx3, lDy3, lDx4, lDy4, lRise4, lDx5 As Double
+		Dim lDy5, lDx6, lDy6, a16, rRise, rDx1, rDy1, rDx2, rDy2, rRise2, rDx3, rDy3 As Double
+		Dim rDx4, rDy4, rRise4, rDx5, rDy5, rDx6, rDy6, hatchX, hatchLen, hatchDrop, crestDx2, crestDy2 As Double
+		Dim crestDrop2, crestDx1, crestDy1, crestDrop1, rootDx1, rootDx2, helixDx, helixY1, helixY2, helixY3, helixY4, helixY5 As Double
 		' One DXFData is refilled for every entity. Each block runs Clear, sets the colour, sets
 		' the points and angles, and then passes the object to vDXF, so the values are read at the
 		' moment of each Add call.
@@ -175,63 +175,63 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' This is the per-size table for the thread end above the nut. a1–a15 are the
-				' steps of the left outline and a17–a31 the steps of the right outline; each is
+				' This is the per-size table for the thread end above the nut. lRise–lDy6 are the
+				' steps of the left outline and rRise–rDy6 the steps of the right outline; each is
 				' added to the previous point, starting at the nut top y + tw_bolt + tn_bolt.
-				' a32–a48 size the slanted thread lines and the right-side stubs. The values are
+				' hatchX–helixY5 size the slanted thread lines and the right-side stubs. The values are
 				' absolute drawing lengths, so they do not scale with d_bolt or dn_bolt.
-				a1 = 0.4
-				' a2 = a4 and a7 = a9 (0.9 here), so each left notch steps in and comes straight
-				' back to x - d_bolt/2. The right side keeps a18 = a20 and a23 = a25 for the same
+				lRise = 0.4
+				' lDx1 = lDx2 and lDx3 = lDx4 (0.9 here), so each left notch steps in and comes straight
+				' back to x - d_bolt/2. The right side keeps rDx1 = rDx2 and rDx3 = rDx4 for the same
 				' reason. If one of these pairs differs, the outline drifts off the shank edge and
 				' the shank lines drawn last no longer meet it.
-				a2 = 0.9
-				a3 = 0.7
-				a4 = 0.9
-				a5 = 1.1
-				a6 = 0.5
-				a7 = 0.9
-				a8 = 0.7
-				a9 = 0.9
-				a10 = 1.1
-				a11 = 0.5
-				a12 = 0.9
-				a13 = 0.7
-				a14 = 0.7
-				a15 = 1.2
+				lDx1 = 0.9
+				lDy1 = 0.7
+				lDx2 = 0.9
+				lDy2 = 1.1
+				lRise2 = 0.5
+				lDx3 = 0.9
+				lDy3 = 0.7
+				lDx4 = 0.9
+				lDy4 = 1.1
+				lRise4 = 0.5
+				lDx5 = 0.9
+				lDy5 = 0.7
+				lDx6 = 0.7
+				lDy6 = 1.2
 				a16 = 8.7
-				a17 = 0.2
-				a18 = 0.9
-				a19 = 1.1
-				a20 = 0.9
-				a21 = 0.7
-				a22 = 0.5
-				a23 = 0.9
-				a24 = 1.1
-				a25 = 0.9
-				a26 = 0.7
-				a27 = 0.5
-				a28 = 1
-				a29 = 1.1
-				a30 = 0.6
-				a31 = 1
-				a32 = 4.2
-				a33 = 2.6
-				a34 = 0.5
-				a35 = 7.7
-				a36 = 1.6
-				a37 = 0.5
-				a38 = 7.7
-				a39 = 1.6
-				a40 = 0.5
-				a41 = 1.9
-				a42 = 4.2
-				a43 = 1.8
-				a44 = 0.5
-				a45 = 2.3
-				a46 = 2.8
-				a47 = 4.5
-				a48 = 5
+				rRise = 0.2
+				rDx1 = 0.9
+				rDy1 = 1.1
+				rDx2 = 0.9
+				rDy2 = 0.7
+				rRise2 = 0.5
+				rDx3 = 0.9
+				rDy3 = 1.1
+				rDx4 = 0.9
+				rDy4 = 0.7
+				rRise4 = 0.5
+				rDx5 = 1
+				rDy5 = 1.1
+				rDx6 = 0.6
+				rDy6 = 1
+				hatchX = 4.2
+				hatchLen = 2.6
+				hatchDrop = 0.5
+				crestDx2 = 7.7
+				crestDy2 = 1.6
+				crestDrop2 = 0.5
+				crestDx1 = 7.7
+				crestDy1 = 1.6
+				crestDrop1 = 0.5
+				rootDx1 = 1.9
+				rootDx2 = 4.2
+				helixDx = 1.8
+				helixY1 = 0.5
+				helixY2 = 2.3
+				helixY3 = 2.8
+				helixY4 = 4.5
+				helixY5 = 5
 
 				' The left outline starts on the shank edge at the nut top and climbs as a chain:
 				' each segment starts where the previous one ended, written out as a running sum.
@@ -242,80 +242,80 @@ Partial Public Class Form1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
-				' This is the inward diagonal of the first notch, a2 in and a3 up. The next
-				' segment (a4 back, a5 up) returns to the shank edge, and then a vertical of a6
+				' This is the inward diagonal of the first notch, lDx1 in and lDy1 up. The next
+				' segment (lDx2 back, lDy2 up) returns to the shank edge, and then a vertical of lRise2
 				' follows.
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
-				' The last left segment leans inward by a14 while rising a15, forming the left
+				' The last left segment leans inward by lDx6 while rising lDy6, forming the left
 				' chamfer of the bolt end. For M12 it ends 1.6 inside x - d_bolt/2, 6.9 above the
 				' nut top.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
-				' The right outline is built the same way from x + d_bolt/2 with a17–a31, with the
+				' The right outline is built the same way from x + d_bolt/2 with rRise–rDy6, with the
 				' X steps mirrored. For M12 its vertices lie 0.2, 1.3, 2.0, 2.5, 3.6, 4.3, 4.8,
 				' 5.9 and 6.9 above the nut top.
 				Dxf.Clear()
@@ -323,135 +323,135 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
-				' The last right segment goes a30 in and a31 up, forming the right chamfer. For
+				' The last right segment goes rDx6 in and rDy6 up, forming the right chamfer. For
 				' M12 it ends 1.6 inside x + d_bolt/2, 6.9 above the nut top.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				' This is the bolt end face, joining the last left vertex to the last right
-				' vertex. It is level only when a1+a3+a5+a6+a8+a10+a11+a13+a15 equals
-				' a17+a19+a21+a22+a24+a26+a27+a29+a31; for M12 both give 6.9 above the nut top. It
-				' is centred only when a12+a14 equals a28+a30, both 1.6 for M12. Otherwise the
+				' vertex. It is level only when lRise+lDy1+lDy2+lRise2+lDy3+lDy4+lRise4+lDy5+lDy6 equals
+				' rRise+rDy1+rDy2+rRise2+rDy3+rDy4+rRise4+rDy5+rDy6; for M12 both give 6.9 above the nut top. It
+				' is centred only when lDx5+lDx6 equals rDx5+rDx6, both 1.6 for M12. Otherwise the
 				' face tilts or shifts by the difference.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				' A thread line that would start below the nut top is drawn only from the left
-				' edge, a1 above the nut top, down to the nut top a41 further right. For M12 its
-				' rise over run is 0.4/1.9 ≈ 0.21, the same as a39/a38 = 1.6/7.7 and a36/a35 =
+				' edge, lRise above the nut top, down to the nut top rootDx1 further right. For M12 its
+				' rise over run is 0.4/1.9 ≈ 0.21, the same as crestDy1/crestDx1 = 1.6/7.7 and crestDy2/crestDx2 =
 				' 1.6/7.7, so all clipped and partial thread lines stay parallel. Editing one of
 				' these values without the others breaks that.
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
-				' The line from the first notch point (a2 in, a1 + a3 up) is clipped at the nut
-				' top in the same way. Its end is measured from the shank edge, a41 + a42 = 6.1
-				' for M12, which gives a slope of 1.1/5.2 ≈ 0.21 like the others. a42 equals a32
+				' The line from the first notch point (lDx1 in, lRise + lDy1 up) is clipped at the nut
+				' top in the same way. Its end is measured from the shank edge, rootDx1 + rootDx2 = 6.1
+				' for M12, which gives a slope of 1.1/5.2 ≈ 0.21 like the others. rootDx2 equals hatchX
 				' in every table.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
-				' This is the first of two parallel lines leaving the ends of the a6 vertical step
-				' on the left edge. Each runs a38 to the right and drops a39; for M12 this one
-				' goes from 2.7 to 1.1 above the nut top, ending 7.7 right of the shank edge. a38
-				' equals a35 and a39 equals a36 in every table, so this pair matches the pair
-				' drawn from the a11 step.
+				' This is the first of two parallel lines leaving the ends of the lRise2 vertical step
+				' on the left edge. Each runs crestDx1 to the right and drops crestDy1; for M12 this one
+				' goes from 2.7 to 1.1 above the nut top, ending 7.7 right of the shank edge. crestDx1
+				' equals crestDx2 and crestDy1 equals crestDy2 in every table, so this pair matches the pair
+				' drawn from the lRise4 step.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
-				' The second line starts a6 lower, at the bottom of the step, and also subtracts
-				' a40, so its end stays a6 below the first line's end. The two stay parallel only
-				' because a40 equals a6 in every table (0.5 for M12).
+				' The second line starts lRise2 lower, at the bottom of the step, and also subtracts
+				' crestDrop1, so its end stays lRise2 below the first line's end. The two stay parallel only
+				' because crestDrop1 equals lRise2 in every table (0.5 for M12).
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				' This crest line crosses the shank from the left vertex 3.4 above the nut top to
@@ -460,31 +460,31 @@ Partial Public Class Form1
 				' this line.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
-				' This is the first line of the pair from the a11 step, running a35 right and
-				' dropping a36. For M12 it goes from 5.0 to 3.4 above the nut top.
+				' This is the first line of the pair from the lRise4 step, running crestDx2 right and
+				' dropping crestDy2. For M12 it goes from 5.0 to 3.4 above the nut top.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
-				' The second line of the a11 pair starts a11 lower and subtracts a37. It stays
-				' parallel to the first because a37 equals a11 in every table (0.5 for M12, giving
+				' The second line of the lRise4 pair starts lRise4 lower and subtracts crestDrop2. It stays
+				' parallel to the first because crestDrop2 equals lRise4 in every table (0.5 for M12, giving
 				' ends at 3.4 and 2.9 above the nut top).
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				' This second crest line runs from the left vertex 5.7 to the right vertex 3.6
@@ -492,82 +492,82 @@ Partial Public Class Form1
 				' as long as the two chains advance by the same amounts between them.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
-				' This is the upper edge of a short wedge near the end. Both lines start a32 to
-				' the right of the left notch point at the a13 level: this one stays level for
-				' a33, and the next one drops a34 over the same run. For M12 both start 5.1 right
+				' This is the upper edge of a short wedge near the end. Both lines start hatchX to
+				' the right of the left notch point at the lDy5 level: this one stays level for
+				' hatchLen, and the next one drops hatchDrop over the same run. For M12 both start 5.1 right
 				' of the shank edge, 5.7 above the nut top, and end at 7.7.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				' The lower edge of the wedge starts at the same point as the level line and drops
-				' a34 over the run a33; for M12 that is 0.5 over 2.6.
+				' hatchDrop over the run hatchLen; for M12 that is 0.5 over 2.6.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				' Each right-side stub starts at a right-outline point on the shank edge and ends
-				' a43 inwards. Unlike a1–a31, the end heights a44–a48 are measured straight from
+				' helixDx inwards. Unlike lRise–rDy6, the end heights helixY1–helixY5 are measured straight from
 				' the nut top, not chained. For M12 the stubs start at 0.2, 2.0, 2.5, 4.3 and 4.8
 				' and end at 0.5, 2.3, 2.8, 4.5 and 5.0, all on x + d_bolt/2 - 1.8. Changing a
 				' chain step moves a stub's start but not its end.
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
-				' The start X, x + d_bolt/2 - a18 + a20, lies on the shank edge only because a18
-				' equals a20 in every table. The start height 2.0 (M12) is the right-outline
-				' vertex after a21.
+				' The start X, x + d_bolt/2 - rDx1 + rDx2, lies on the shank edge only because rDx1
+				' equals rDx2 in every table. The start height 2.0 (M12) is the right-outline
+				' vertex after rDy2.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
-				vDXF.AddLine(Dxf)
-
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
-				' The last stub starts at the right vertex after a27 and ends at height a48; for
+				Dxf.Clear()
+				Dxf.color = 1
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(Dxf)
+
+				' The last stub starts at the right vertex after rRise4 and ends at height helixY5; for
 				' M12 that is from 4.8 to 5.0.
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M16 uses the same drawing as M12. Only leftArcR, midArcR and the table change; the cap
@@ -662,128 +662,128 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M16 table has the same layout. a2 = a4, a7 = a9, a18 = a20 and a23 = a25 are
-				' all 1.3; a40 = a6 and a37 = a11 are 0.6; and the thread-line slope a39/a38 =
+				' The M16 table has the same layout. lDx1 = lDx2, lDx3 = lDx4, rDx1 = rDx2 and rDx3 = rDx4 are
+				' all 1.3; crestDrop1 = lRise2 and crestDrop2 = lRise4 are 0.6; and the thread-line slope crestDy1/crestDx1 =
 				' 2.1/10.3 ≈ 0.20.
-				a1 = 0.5
-				a2 = 1.3
-				a3 = 1
-				a4 = 1.3
-				a5 = 1.4
-				a6 = 0.6
-				a7 = 1.3
-				a8 = 1
-				a9 = 1.3
-				a10 = 1.4
-				a11 = 0.6
-				a12 = 1.3
-				a13 = 1
-				a14 = 0.9
-				a15 = 1.6
+				lRise = 0.5
+				lDx1 = 1.3
+				lDy1 = 1
+				lDx2 = 1.3
+				lDy2 = 1.4
+				lRise2 = 0.6
+				lDx3 = 1.3
+				lDy3 = 1
+				lDx4 = 1.3
+				lDy4 = 1.4
+				lRise4 = 0.6
+				lDx5 = 1.3
+				lDy5 = 1
+				lDx6 = 0.9
+				lDy6 = 1.6
 				a16 = 11.7
-				a17 = 0.2
-				a18 = 1.3
-				a19 = 1.4
-				a20 = 1.3
-				a21 = 1
-				a22 = 0.6
-				a23 = 1.3
-				a24 = 1.4
-				a25 = 1.3
-				a26 = 1
-				a27 = 0.6
-				a28 = 1.3
-				a29 = 1.5
-				a30 = 0.8
-				a31 = 1.3
-				a32 = 5.6
-				a33 = 3.4
-				a34 = 0.6
-				a35 = 10.3
-				a36 = 2.1
-				a37 = 0.6
-				a38 = 10.3
-				a39 = 2.1
-				a40 = 0.6
-				a41 = 2.6
-				a42 = 5.6
-				a43 = 2.3
-				a44 = 0.6
-				a45 = 3
-				a46 = 3.7
-				a47 = 6.1
-				a48 = 6.7
+				rRise = 0.2
+				rDx1 = 1.3
+				rDy1 = 1.4
+				rDx2 = 1.3
+				rDy2 = 1
+				rRise2 = 0.6
+				rDx3 = 1.3
+				rDy3 = 1.4
+				rDx4 = 1.3
+				rDy4 = 1
+				rRise4 = 0.6
+				rDx5 = 1.3
+				rDy5 = 1.5
+				rDx6 = 0.8
+				rDy6 = 1.3
+				hatchX = 5.6
+				hatchLen = 3.4
+				hatchDrop = 0.6
+				crestDx2 = 10.3
+				crestDy2 = 2.1
+				crestDrop2 = 0.6
+				crestDx1 = 10.3
+				crestDy1 = 2.1
+				crestDrop1 = 0.6
+				rootDx1 = 2.6
+				rootDx2 = 5.6
+				helixDx = 2.3
+				helixY1 = 0.6
+				helixY2 = 3
+				helixY3 = 3.7
+				helixY4 = 6.1
+				helixY5 = 6.7
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -791,199 +791,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' For M20 the outer caps widen to 48°–132°, so the edge-line term below uses θ = 84.
@@ -1080,127 +1080,127 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M20 table has the same layout, with the paired steps at 1.6, a40 = a6 and
-				' a37 = a11 at 0.8, and slope a39/a38 = 2.6/12.8 ≈ 0.20.
-				a1 = 0.6
-				a2 = 1.6
-				a3 = 1.2
-				a4 = 1.6
-				a5 = 1.8
-				a6 = 0.8
-				a7 = 1.6
-				a8 = 1.2
-				a9 = 1.6
-				a10 = 1.8
-				a11 = 0.8
-				a12 = 1.6
-				a13 = 1.2
-				a14 = 1.1
-				a15 = 2
+				' The M20 table has the same layout, with the paired steps at 1.6, crestDrop1 = lRise2 and
+				' crestDrop2 = lRise4 at 0.8, and slope crestDy1/crestDx1 = 2.6/12.8 ≈ 0.20.
+				lRise = 0.6
+				lDx1 = 1.6
+				lDy1 = 1.2
+				lDx2 = 1.6
+				lDy2 = 1.8
+				lRise2 = 0.8
+				lDx3 = 1.6
+				lDy3 = 1.2
+				lDx4 = 1.6
+				lDy4 = 1.8
+				lRise4 = 0.8
+				lDx5 = 1.6
+				lDy5 = 1.2
+				lDx6 = 1.1
+				lDy6 = 2
 				a16 = 14.6
-				a17 = 0.3
-				a18 = 1.6
-				a19 = 1.8
-				a20 = 1.6
-				a21 = 1.2
-				a22 = 0.8
-				a23 = 1.6
-				a24 = 1.8
-				a25 = 1.6
-				a26 = 1.2
-				a27 = 0.8
-				a28 = 1.7
-				a29 = 1.9
-				a30 = 1
-				a31 = 1.7
-				a32 = 7
-				a33 = 4.3
-				a34 = 0.8
-				a35 = 12.8
-				a36 = 2.6
-				a37 = 0.8
-				a38 = 12.8
-				a39 = 2.6
-				a40 = 0.8
-				a41 = 3.2
-				a42 = 7
-				a43 = 2.9
-				a44 = 0.8
-				a45 = 3.8
-				a46 = 4.6
-				a47 = 7.6
-				a48 = 8.4
+				rRise = 0.3
+				rDx1 = 1.6
+				rDy1 = 1.8
+				rDx2 = 1.6
+				rDy2 = 1.2
+				rRise2 = 0.8
+				rDx3 = 1.6
+				rDy3 = 1.8
+				rDx4 = 1.6
+				rDy4 = 1.2
+				rRise4 = 0.8
+				rDx5 = 1.7
+				rDy5 = 1.9
+				rDx6 = 1
+				rDy6 = 1.7
+				hatchX = 7
+				hatchLen = 4.3
+				hatchDrop = 0.8
+				crestDx2 = 12.8
+				crestDy2 = 2.6
+				crestDrop2 = 0.8
+				crestDx1 = 12.8
+				crestDy1 = 2.6
+				crestDrop1 = 0.8
+				rootDx1 = 3.2
+				rootDx2 = 7
+				helixDx = 2.9
+				helixY1 = 0.8
+				helixY2 = 3.8
+				helixY3 = 4.6
+				helixY4 = 7.6
+				helixY5 = 8.4
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -1208,199 +1208,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M22 uses outer caps of 52°–128° (θ = 76) and a middle cap of 70°–110° with radius
@@ -1497,127 +1497,127 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M22 table has the same layout, with the paired steps at 1.7, a40 = a6 and
-				' a37 = a11 at 0.9, and slope a39/a38 = 2.8/14.1 ≈ 0.20.
-				a1 = 0.7
-				a2 = 1.7
-				a3 = 1.3
-				a4 = 1.7
-				a5 = 2
-				a6 = 0.9
-				a7 = 1.7
-				a8 = 1.3
-				a9 = 1.7
-				a10 = 2
-				a11 = 0.9
-				a12 = 1.7
-				a13 = 1.3
-				a14 = 1.2
-				a15 = 2.2
+				' The M22 table has the same layout, with the paired steps at 1.7, crestDrop1 = lRise2 and
+				' crestDrop2 = lRise4 at 0.9, and slope crestDy1/crestDx1 = 2.8/14.1 ≈ 0.20.
+				lRise = 0.7
+				lDx1 = 1.7
+				lDy1 = 1.3
+				lDx2 = 1.7
+				lDy2 = 2
+				lRise2 = 0.9
+				lDx3 = 1.7
+				lDy3 = 1.3
+				lDx4 = 1.7
+				lDy4 = 2
+				lRise4 = 0.9
+				lDx5 = 1.7
+				lDy5 = 1.3
+				lDx6 = 1.2
+				lDy6 = 2.2
 				a16 = 16.1
-				a17 = 0.3
-				a18 = 1.7
-				a19 = 2
-				a20 = 1.7
-				a21 = 1.3
-				a22 = 0.9
-				a23 = 1.7
-				a24 = 2
-				a25 = 1.7
-				a26 = 1.3
-				a27 = 0.9
-				a28 = 1.8
-				a29 = 2.1
-				a30 = 1.1
-				a31 = 1.9
-				a32 = 7.7
-				a33 = 4.7
-				a34 = 0.9
-				a35 = 14.1
-				a36 = 2.8
-				a37 = 0.9
-				a38 = 14.1
-				a39 = 2.8
-				a40 = 0.9
-				a41 = 3.6
-				a42 = 7.7
-				a43 = 3.2
-				a44 = 0.9
-				a45 = 4.2
-				a46 = 5.1
-				a47 = 8.3
-				a48 = 9.2
+				rRise = 0.3
+				rDx1 = 1.7
+				rDy1 = 2
+				rDx2 = 1.7
+				rDy2 = 1.3
+				rRise2 = 0.9
+				rDx3 = 1.7
+				rDy3 = 2
+				rDx4 = 1.7
+				rDy4 = 1.3
+				rRise4 = 0.9
+				rDx5 = 1.8
+				rDy5 = 2.1
+				rDx6 = 1.1
+				rDy6 = 1.9
+				hatchX = 7.7
+				hatchLen = 4.7
+				hatchDrop = 0.9
+				crestDx2 = 14.1
+				crestDy2 = 2.8
+				crestDrop2 = 0.9
+				crestDx1 = 14.1
+				crestDy1 = 2.8
+				crestDrop1 = 0.9
+				rootDx1 = 3.6
+				rootDx2 = 7.7
+				helixDx = 3.2
+				helixY1 = 0.9
+				helixY2 = 4.2
+				helixY3 = 5.1
+				helixY4 = 8.3
+				helixY5 = 9.2
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -1625,199 +1625,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M24 uses outer caps of 50°–130° (θ = 80) and a middle cap of 70°–110° with radius
@@ -1914,127 +1914,127 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M24 table has the same layout, with the paired steps at 1.9, a40 = a6 and
-				' a37 = a11 at 1, and slope a39/a38 = 3.1/14.1 ≈ 0.22.
-				a1 = 0.7
-				a2 = 1.9
-				a3 = 1.4
-				a4 = 1.9
-				a5 = 2.1
-				a6 = 1
-				a7 = 1.9
-				a8 = 1.4
-				a9 = 1.9
-				a10 = 2.1
-				a11 = 1
-				a12 = 1.9
-				a13 = 1.4
-				a14 = 1.4
-				a15 = 2.4
+				' The M24 table has the same layout, with the paired steps at 1.9, crestDrop1 = lRise2 and
+				' crestDrop2 = lRise4 at 1, and slope crestDy1/crestDx1 = 3.1/14.1 ≈ 0.22.
+				lRise = 0.7
+				lDx1 = 1.9
+				lDy1 = 1.4
+				lDx2 = 1.9
+				lDy2 = 2.1
+				lRise2 = 1
+				lDx3 = 1.9
+				lDy3 = 1.4
+				lDx4 = 1.9
+				lDy4 = 2.1
+				lRise4 = 1
+				lDx5 = 1.9
+				lDy5 = 1.4
+				lDx6 = 1.4
+				lDy6 = 2.4
 				a16 = 17.5
-				a17 = 0.3
-				a18 = 1.9
-				a19 = 2.1
-				a20 = 1.9
-				a21 = 1.4
-				a22 = 1
-				a23 = 1.9
-				a24 = 2.1
-				a25 = 1.9
-				a26 = 1.4
-				a27 = 1
-				a28 = 2
-				a29 = 2.3
-				a30 = 1.2
-				a31 = 2
-				a32 = 8.3
-				a33 = 3.9
-				a34 = 1
-				a35 = 14.1
-				a36 = 3.1
-				a37 = 1
-				a38 = 14.1
-				a39 = 3.1
-				a40 = 1
-				a41 = 3.9
-				a42 = 8.3
-				a43 = 3.5
-				a44 = 1
-				a45 = 4.5
-				a46 = 5.5
-				a47 = 9.1
-				a48 = 10
+				rRise = 0.3
+				rDx1 = 1.9
+				rDy1 = 2.1
+				rDx2 = 1.9
+				rDy2 = 1.4
+				rRise2 = 1
+				rDx3 = 1.9
+				rDy3 = 2.1
+				rDx4 = 1.9
+				rDy4 = 1.4
+				rRise4 = 1
+				rDx5 = 2
+				rDy5 = 2.3
+				rDx6 = 1.2
+				rDy6 = 2
+				hatchX = 8.3
+				hatchLen = 3.9
+				hatchDrop = 1
+				crestDx2 = 14.1
+				crestDy2 = 3.1
+				crestDrop2 = 1
+				crestDx1 = 14.1
+				crestDy1 = 3.1
+				crestDrop1 = 1
+				rootDx1 = 3.9
+				rootDx2 = 8.3
+				helixDx = 3.5
+				helixY1 = 1
+				helixY2 = 4.5
+				helixY3 = 5.5
+				helixY4 = 9.1
+				helixY5 = 10
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -2042,199 +2042,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M27 uses outer caps of 51°–129° (θ = 78) and a middle cap of 70°–110° with radius
@@ -2329,127 +2329,127 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M27 table has the same layout, with the paired steps at 2.1, a40 = a6 and
-				' a37 = a11 at 1.1, and slope a39/a38 = 3.5/17.3 ≈ 0.20.
-				a1 = 0.8
-				a2 = 2.1
-				a3 = 1.6
-				a4 = 2.1
-				a5 = 2.4
-				a6 = 1.1
-				a7 = 2.1
-				a8 = 1.6
-				a9 = 2.1
-				a10 = 2.4
-				a11 = 1.1
-				a12 = 2.1
-				a13 = 1.6
-				a14 = 1.5
-				a15 = 2.7
+				' The M27 table has the same layout, with the paired steps at 2.1, crestDrop1 = lRise2 and
+				' crestDrop2 = lRise4 at 1.1, and slope crestDy1/crestDx1 = 3.5/17.3 ≈ 0.20.
+				lRise = 0.8
+				lDx1 = 2.1
+				lDy1 = 1.6
+				lDx2 = 2.1
+				lDy2 = 2.4
+				lRise2 = 1.1
+				lDx3 = 2.1
+				lDy3 = 1.6
+				lDx4 = 2.1
+				lDy4 = 2.4
+				lRise4 = 1.1
+				lDx5 = 2.1
+				lDy5 = 1.6
+				lDx6 = 1.5
+				lDy6 = 2.7
 				a16 = 19.7
-				a17 = 0.4
-				a18 = 2.1
-				a19 = 2.4
-				a20 = 2.1
-				a21 = 1.6
-				a22 = 1.1
-				a23 = 2.1
-				a24 = 2.4
-				a25 = 2.1
-				a26 = 1.6
-				a27 = 1.1
-				a28 = 2.2
-				a29 = 2.5
-				a30 = 1.4
-				a31 = 2.3
-				a32 = 9.4
-				a33 = 5.8
-				a34 = 1.1
-				a35 = 17.3
-				a36 = 3.5
-				a37 = 1.1
-				a38 = 17.3
-				a39 = 3.5
-				a40 = 1.1
-				a41 = 4.4
-				a42 = 9.4
-				a43 = 3.9
-				a44 = 1.1
-				a45 = 5.1
-				a46 = 6.2
-				a47 = 10.2
-				a48 = 11.3
+				rRise = 0.4
+				rDx1 = 2.1
+				rDy1 = 2.4
+				rDx2 = 2.1
+				rDy2 = 1.6
+				rRise2 = 1.1
+				rDx3 = 2.1
+				rDy3 = 2.4
+				rDx4 = 2.1
+				rDy4 = 1.6
+				rRise4 = 1.1
+				rDx5 = 2.2
+				rDy5 = 2.5
+				rDx6 = 1.4
+				rDy6 = 2.3
+				hatchX = 9.4
+				hatchLen = 5.8
+				hatchDrop = 1.1
+				crestDx2 = 17.3
+				crestDy2 = 3.5
+				crestDrop2 = 1.1
+				crestDx1 = 17.3
+				crestDy1 = 3.5
+				crestDrop1 = 1.1
+				rootDx1 = 4.4
+				rootDx2 = 9.4
+				helixDx = 3.9
+				helixY1 = 1.1
+				helixY2 = 5.1
+				helixY3 = 6.2
+				helixY4 = 10.2
+				helixY5 = 11.3
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -2457,199 +2457,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M30 uses outer caps of 50°–130° (θ = 80) and a narrower middle cap of 71°–109° with
@@ -2744,127 +2744,127 @@ Partial Public Class Form1
 				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
 				vDXF.AddLine(Dxf)
 
-				' The M30 table has the same layout, with the paired steps at 2.4, a40 = a6 and
-				' a37 = a11 at 1.2, and slope a39/a38 = 3.9/19.2 ≈ 0.20.
-				a1 = 0.9
-				a2 = 2.4
-				a3 = 1.8
-				a4 = 2.4
-				a5 = 2.7
-				a6 = 1.2
-				a7 = 2.4
-				a8 = 1.8
-				a9 = 2.4
-				a10 = 2.7
-				a11 = 1.2
-				a12 = 2.4
-				a13 = 1.8
-				a14 = 1.7
-				a15 = 3.1
+				' The M30 table has the same layout, with the paired steps at 2.4, crestDrop1 = lRise2 and
+				' crestDrop2 = lRise4 at 1.2, and slope crestDy1/crestDx1 = 3.9/19.2 ≈ 0.20.
+				lRise = 0.9
+				lDx1 = 2.4
+				lDy1 = 1.8
+				lDx2 = 2.4
+				lDy2 = 2.7
+				lRise2 = 1.2
+				lDx3 = 2.4
+				lDy3 = 1.8
+				lDx4 = 2.4
+				lDy4 = 2.7
+				lRise4 = 1.2
+				lDx5 = 2.4
+				lDy5 = 1.8
+				lDx6 = 1.7
+				lDy6 = 3.1
 				a16 = 21.9
-				a17 = 0.4
-				a18 = 2.4
-				a19 = 2.7
-				a20 = 2.4
-				a21 = 1.8
-				a22 = 1.2
-				a23 = 2.4
-				a24 = 2.7
-				a25 = 2.4
-				a26 = 1.8
-				a27 = 1.2
-				a28 = 2.5
-				a29 = 2.8
-				a30 = 1.6
-				a31 = 2.5
-				a32 = 10.4
-				a33 = 6.4
-				a34 = 1.2
-				a35 = 19.2
-				a36 = 3.9
-				a37 = 1.2
-				a38 = 19.2
-				a39 = 3.9
-				a40 = 1.2
-				a41 = 4.8
-				a42 = 10.4
-				a43 = 4.4
-				a44 = 1.2
-				a45 = 5.7
-				a46 = 6.9
-				a47 = 11.4
-				a48 = 12.6
+				rRise = 0.4
+				rDx1 = 2.4
+				rDy1 = 2.7
+				rDx2 = 2.4
+				rDy2 = 1.8
+				rRise2 = 1.2
+				rDx3 = 2.4
+				rDy3 = 2.7
+				rDx4 = 2.4
+				rDy4 = 1.8
+				rRise4 = 1.2
+				rDx5 = 2.5
+				rDy5 = 2.8
+				rDx6 = 1.6
+				rDy6 = 2.5
+				hatchX = 10.4
+				hatchLen = 6.4
+				hatchDrop = 1.2
+				crestDx2 = 19.2
+				crestDy2 = 3.9
+				crestDrop2 = 1.2
+				crestDx1 = 19.2
+				crestDy1 = 3.9
+				crestDrop1 = 1.2
+				rootDx1 = 4.8
+				rootDx2 = 10.4
+				helixDx = 4.4
+				helixY1 = 1.2
+				helixY2 = 5.7
+				helixY3 = 6.9
+				helixY4 = 11.4
+				helixY5 = 12.6
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -2872,199 +2872,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 			' M36 uses outer caps of 55°–125° (θ = 70) and a middle cap of 72°–108° with radius
@@ -3160,126 +3160,126 @@ Partial Public Class Form1
 				vDXF.AddLine(Dxf)
 
 				' The M36 table has the same layout as the other sizes, and its thread-line slope
-				' a39/a38 = 3.9/19.2 ≈ 0.20.
-				a1 = 0.9
-				a2 = 2.4
-				a3 = 1.8
-				a4 = 2.4
-				a5 = 2.7
-				a6 = 1.2
-				a7 = 2.4
-				a8 = 1.8
-				a9 = 2.4
-				a10 = 2.7
-				a11 = 1.2
-				a12 = 2.4
-				a13 = 1.8
-				a14 = 1.7
-				a15 = 3.1
+				' crestDy1/crestDx1 = 3.9/19.2 ≈ 0.20.
+				lRise = 0.9
+				lDx1 = 2.4
+				lDy1 = 1.8
+				lDx2 = 2.4
+				lDy2 = 2.7
+				lRise2 = 1.2
+				lDx3 = 2.4
+				lDy3 = 1.8
+				lDx4 = 2.4
+				lDy4 = 2.7
+				lRise4 = 1.2
+				lDx5 = 2.4
+				lDy5 = 1.8
+				lDx6 = 1.7
+				lDy6 = 3.1
 				a16 = 21.9
-				a17 = 0.4
-				a18 = 2.4
-				a19 = 2.7
-				a20 = 2.4
-				a21 = 1.8
-				a22 = 1.2
-				a23 = 2.4
-				a24 = 2.7
-				a25 = 2.4
-				a26 = 1.8
-				a27 = 1.2
-				a28 = 2.5
-				a29 = 2.8
-				a30 = 1.6
-				a31 = 2.5
-				a32 = 10.4
-				a33 = 6.4
-				a34 = 1.2
-				a35 = 19.2
-				a36 = 3.9
-				a37 = 1.2
-				a38 = 19.2
-				a39 = 3.9
-				a40 = 1.2
-				a41 = 4.8
-				a42 = 10.4
-				a43 = 4.4
-				a44 = 1.2
-				a45 = 5.7
-				a46 = 6.9
-				a47 = 11.4
-				a48 = 12.6
+				rRise = 0.4
+				rDx1 = 2.4
+				rDy1 = 2.7
+				rDx2 = 2.4
+				rDy2 = 1.8
+				rRise2 = 1.2
+				rDx3 = 2.4
+				rDy3 = 2.7
+				rDx4 = 2.4
+				rDy4 = 1.8
+				rRise4 = 1.2
+				rDx5 = 2.5
+				rDy5 = 2.8
+				rDx6 = 1.6
+				rDy6 = 2.5
+				hatchX = 10.4
+				hatchLen = 6.4
+				hatchDrop = 1.2
+				crestDx2 = 19.2
+				crestDy2 = 3.9
+				crestDrop2 = 1.2
+				crestDx1 = 19.2
+				crestDy1 = 3.9
+				crestDrop1 = 1.2
+				rootDx1 = 4.8
+				rootDx2 = 10.4
+				helixDx = 4.4
+				helixY1 = 1.2
+				helixY2 = 5.7
+				helixY3 = 6.9
+				helixY4 = 11.4
+				helixY5 = 12.6
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + lDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
@@ -3287,199 +3287,199 @@ Partial Public Class Form1
 				Dxf.point.X = x + d_bolt / 2
 				Dxf.point.Y = y + tw_bolt + tn_bolt
 				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
+				Dxf.point.X = x + d_bolt / 2 - rDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a14
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 + a15
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23 + a25 - a28 - a30
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27 + a29 + a31
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1
-				Dxf.point1.X = x - d_bolt / 2 + a41
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3
-				Dxf.point1.X = x - d_bolt / 2 + a41 + a42
+				Dxf.point.X = x - d_bolt / 2 + lDx1
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
 				Dxf.point1.Y = y + tw_bolt + tn_bolt
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a38
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 - a39 - a40
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8
-				Dxf.point1.X = x + d_bolt / 2 - a18
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				Dxf.point1.X = x + d_bolt / 2 - rDx1
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a35
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 - a36 - a37
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x + d_bolt / 2 - a18 + a20 - a23
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13
-				Dxf.point1.X = x - d_bolt / 2 + a2 - a4 + a7 - a9 + a12 + a32 + a33
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a1 + a3 + a5 + a6 + a8 + a10 + a11 + a13 - a34
+				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
 				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a44
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a45
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a46
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a47
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
 				vDXF.AddLine(Dxf)
 
 				Dxf.Clear()
 				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - a18 + a20 - a23 + a25
-				Dxf.point.Y = y + tw_bolt + tn_bolt + a17 + a19 + a21 + a22 + a24 + a26 + a27
-				Dxf.point1.X = x + d_bolt / 2 - a43
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + a48
+				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				Dxf.point1.X = x + d_bolt / 2 - helixDx
+				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
 				vDXF.AddLine(Dxf)
 
 		End Select
