@@ -31,16 +31,16 @@ Partial Public Class Form1
 		' One DXFData is refilled for every entity. Each block runs Clear, sets the colour, sets
 		' the points and angles, and then passes the object to vDXF, so the values are read at the
 		' moment of each Add call.
-		Dim Dxf As New DXF.DXFData
-		Dxf.Clear()
-		Dxf.color = 1
+		Dim shape As New DXF.DXFData
+		shape.Clear()
+		shape.color = 1
 		' The nut-side washer has corners (x - dw_bolt/2, y + tw_bolt) and (x + dw_bolt/2, y). It
 		' stands on y, and every nut and thread coordinate below starts from its top, y + tw_bolt.
-		Dxf.point.X = x - dw_bolt / 2
-		Dxf.point.Y = y + tw_bolt
-		Dxf.point1.X = x + dw_bolt / 2
-		Dxf.point1.Y = y
-		vDXF.AddRectangle(Dxf)
+		shape.point.X = x - dw_bolt / 2
+		shape.point.Y = y + tw_bolt
+		shape.point1.X = x + dw_bolt / 2
+		shape.point1.Y = y
+		vDXF.AddRectangle(shape)
 		' Type selects the per-size radii, cap angles and thread table. There is no Case Else: an
 		' unmatched Type draws no nut and no thread, and the head Select below then draws no head
 		' either, leaving just the two washers and the shank.
@@ -54,126 +54,126 @@ Partial Public Class Form1
 				' rightArcR is always set equal to leftArcR, so the right outer face is the exact
 				' mirror of the left. Changing only one of them makes the nut drawing lopsided.
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.Clear()
+				shape.color = 1
 				' The outer-face cap is centred at dn_bolt/(2·√3) + dn_bolt/(4·√3) =
 				' 3·dn_bolt/(4·√3) ≈ 0.433·dn_bolt, midway between the inner and outer edge lines.
 				' Its two ends land on those lines only when leftArcR·Sin(θ/2) equals the half face
 				' width dn_bolt/(4·√3). For example, 3.8·sin 43° ≈ 2.59, which holds for dn_bolt ≈
 				' 18: the centre is at 7.79 and the ends are at 5.20 and 10.39. Any radius or
 				' angle change for a size needs the same check.
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.radius = leftArcR
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.radius = leftArcR
 				' Arc angles are in degrees, counter-clockwise from the +X axis as in DXF arcs. 47
 				' to 133 is therefore the upper cap of the circle, symmetric about 90°, and its
 				' highest point lies exactly on the nut top y + tw_bolt + tn_bolt.
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.startAngle = 47
+				shape.endAngle = 133
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
 				' The middle face gets one flatter cap of radius midArcR, centred on x, spanning
 				' 68°–112° (44°). For M12 its ends lie ±13.8·sin 22° ≈ ±5.17 from x and 13.8·(1 -
 				' cos 22°) ≈ 1.00 below the top. That is close to the inner edge lines (±5.20 for
 				' dn_bolt 18) and to the 1.02 drop of the outer caps, so all three caps end at
 				' about the same height. midArcR and these two angles must change together.
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
 				' The lower outer cap is the same circle mirrored to the nut bottom. Its centre is
 				' leftArcR above y + tw_bolt and its angles are shifted by 180, so the cap hangs
 				' down and its lowest point touches the washer top.
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
 				' The lower middle cap is the mirror of the upper one; it touches y + tw_bolt at
 				' x.
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
 				' The flat top face runs between the two outer cap centres at ±3·dn_bolt/(4·√3).
 				' Those are the points where the outer caps reach the nut top, and the middle cap
 				' touches this line at x.
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.Clear()
+				shape.color = 1
 				' The four vertical edge lines sit at ±dn_bolt/√3 and ±dn_bolt/(2·√3) from x.
 				' These are the corner positions of a regular hexagon with width across flats
 				' dn_bolt, seen across its corners. The outer pair is the silhouette and the inner
 				' pair bounds the middle face. For dn_bolt = 18 they fall at ±10.39 and ±5.20.
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' The fraction Sin(θ) / (Sqrt(2) * Sqrt(1 - Cos(θ))) reduces to Cos(θ/2), because
 				' 1 - Cos θ = 2·Sin²(θ/2) and Sin θ = 2·Sin(θ/2)·Cos(θ/2). This Y is therefore the
 				' nut top minus leftArcR plus leftArcR·Cos(θ/2), which is exactly the height where
 				' the 47°–133° outer cap ends. θ must equal endAngle - startAngle of those caps
 				' (133 - 47 = 86). With leftArcR = 3.8 the cap end, and so the top of this edge
 				' line, sits 3.8·(1 - cos 43°) ≈ 1.02 below the nut top.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
 				' This is the mirror of the upper end. The lower caps are centred leftArcR above
 				' the washer top y + tw_bolt and run 227°–313°, so their ends sit leftArcR·(1 -
 				' Cos(θ/2)) above it and the edge line stops there. For M12 that is about 1.02
 				' above y + tw_bolt, so each edge line spans the nut height minus about 2.04.
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' This is the per-size table for the thread end above the nut. lRise–lDy6 are the
 				' steps of the left outline and rRise–rDy6 the steps of the right outline; each is
@@ -237,338 +237,338 @@ Partial Public Class Form1
 				' each segment starts where the previous one ended, written out as a running sum.
 				' For M12 the vertices lie 0.4, 1.1, 2.2, 2.7, 3.4, 4.5, 5.0, 5.7 and 6.9 above
 				' the nut top.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
 				' This is the inward diagonal of the first notch, lDx1 in and lDy1 up. The next
 				' segment (lDx2 back, lDy2 up) returns to the shank edge, and then a vertical of lRise2
 				' follows.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
 				' The last left segment leans inward by lDx6 while rising lDy6, forming the left
 				' chamfer of the bolt end. For M12 it ends 1.6 inside x - d_bolt/2, 6.9 above the
 				' nut top.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
 				' The right outline is built the same way from x + d_bolt/2 with rRise–rDy6, with the
 				' X steps mirrored. For M12 its vertices lie 0.2, 1.3, 2.0, 2.5, 3.6, 4.3, 4.8,
 				' 5.9 and 6.9 above the nut top.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
 				' The last right segment goes rDx6 in and rDy6 up, forming the right chamfer. For
 				' M12 it ends 1.6 inside x + d_bolt/2, 6.9 above the nut top.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
 				' This is the bolt end face, joining the last left vertex to the last right
 				' vertex. It is level only when lRise+lDy1+lDy2+lRise2+lDy3+lDy4+lRise4+lDy5+lDy6 equals
 				' rRise+rDy1+rDy2+rRise2+rDy3+rDy4+rRise4+rDy5+rDy6; for M12 both give 6.9 above the nut top. It
 				' is centred only when lDx5+lDx6 equals rDx5+rDx6, both 1.6 for M12. Otherwise the
 				' face tilts or shifts by the difference.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
 				' A thread line that would start below the nut top is drawn only from the left
 				' edge, lRise above the nut top, down to the nut top rootDx1 further right. For M12 its
 				' rise over run is 0.4/1.9 ≈ 0.21, the same as crestDy1/crestDx1 = 1.6/7.7 and crestDy2/crestDx2 =
 				' 1.6/7.7, so all clipped and partial thread lines stay parallel. Editing one of
 				' these values without the others breaks that.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
 				' The line from the first notch point (lDx1 in, lRise + lDy1 up) is clipped at the nut
 				' top in the same way. Its end is measured from the shank edge, rootDx1 + rootDx2 = 6.1
 				' for M12, which gives a slope of 1.1/5.2 ≈ 0.21 like the others. rootDx2 equals hatchX
 				' in every table.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
 				' This is the first of two parallel lines leaving the ends of the lRise2 vertical step
 				' on the left edge. Each runs crestDx1 to the right and drops crestDy1; for M12 this one
 				' goes from 2.7 to 1.1 above the nut top, ending 7.7 right of the shank edge. crestDx1
 				' equals crestDx2 and crestDy1 equals crestDy2 in every table, so this pair matches the pair
 				' drawn from the lRise4 step.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
 				' The second line starts lRise2 lower, at the bottom of the step, and also subtracts
 				' crestDrop1, so its end stays lRise2 below the first line's end. The two stay parallel only
 				' because crestDrop1 equals lRise2 in every table (0.5 for M12).
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
 				' This crest line crosses the shank from the left vertex 3.4 above the nut top to
 				' the right vertex 1.3 above it (M12), so it falls 2.1 from left to right. Both
 				' ends are running sums of the chain steps, so changing any earlier step moves
 				' this line.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
 				' This is the first line of the pair from the lRise4 step, running crestDx2 right and
 				' dropping crestDy2. For M12 it goes from 5.0 to 3.4 above the nut top.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
 				' The second line of the lRise4 pair starts lRise4 lower and subtracts crestDrop2. It stays
 				' parallel to the first because crestDrop2 equals lRise4 in every table (0.5 for M12, giving
 				' ends at 3.4 and 2.9 above the nut top).
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
 				' This second crest line runs from the left vertex 5.7 to the right vertex 3.6
 				' (M12). It is again 2.1 lower on the right, so it stays parallel to the first one
 				' as long as the two chains advance by the same amounts between them.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
 				' This is the upper edge of a short wedge near the end. Both lines start hatchX to
 				' the right of the left notch point at the lDy5 level: this one stays level for
 				' hatchLen, and the next one drops hatchDrop over the same run. For M12 both start 5.1 right
 				' of the shank edge, 5.7 above the nut top, and end at 7.7.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
 				' The lower edge of the wedge starts at the same point as the level line and drops
 				' hatchDrop over the run hatchLen; for M12 that is 0.5 over 2.6.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
 				' Each right-side stub starts at a right-outline point on the shank edge and ends
 				' helixDx inwards. Unlike lRise–rDy6, the end heights helixY1–helixY5 are measured straight from
 				' the nut top, not chained. For M12 the stubs start at 0.2, 2.0, 2.5, 4.3 and 4.8
 				' and end at 0.5, 2.3, 2.8, 4.5 and 5.0, all on x + d_bolt/2 - 1.8. Changing a
 				' chain step moves a stub's start but not its end.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
 				' The start X, x + d_bolt/2 - rDx1 + rDx2, lies on the shank edge only because rDx1
 				' equals rDx2 in every table. The start height 2.0 (M12) is the right-outline
 				' vertex after rDy2.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
 				' The last stub starts at the right vertex after rRise4 and ends at height helixY5; for
 				' M12 that is from 4.8 to 5.0.
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M16 uses the same drawing as M12. Only leftArcR, midArcR and the table change; the cap
 			' angles stay 47°–133° and 68°–112°, so θ below stays 86.
@@ -576,91 +576,91 @@ Partial Public Class Form1
 				leftArcR = 5.1
 				midArcR = 18.3
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.Clear()
+				shape.color = 1
 				' θ = 86 matches the 47°–133° outer caps of this size.
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.X = x - dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M16 table has the same layout. lDx1 = lDx2, lDx3 = lDx4, rDx1 = rDx2 and rDx3 = rDx4 are
 				' all 1.3; crestDrop1 = lRise2 and crestDrop2 = lRise4 are 0.6; and the thread-line slope crestDy1/crestDx1 =
@@ -714,277 +714,277 @@ Partial Public Class Form1
 				helixY4 = 6.1
 				helixY5 = 6.7
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' For M20 the outer caps widen to 48°–132°, so the edge-line term below uses θ = 84.
 			' The middle cap keeps 68°–112°, now with radius 23.2.
@@ -992,93 +992,93 @@ Partial Public Class Form1
 				leftArcR = 6.4
 				midArcR = 23.2
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.radius = leftArcR
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.radius = leftArcR
 				' The angles here must stay in step with the 84 used in the edge-line Y values of
 				' this size.
-				Dxf.startAngle = 48
-				Dxf.endAngle = 132
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 48
-				Dxf.endAngle = 132
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 48
-				Dxf.endAngle = 180 + 132
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 48
-				Dxf.endAngle = 180 + 132
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.startAngle = 48
+				shape.endAngle = 132
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 48
+				shape.endAngle = 132
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 48
+				shape.endAngle = 180 + 132
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 48
+				shape.endAngle = 180 + 132
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 84 = 132 - 48, the span of this size's outer caps.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M20 table has the same layout, with the paired steps at 1.6, crestDrop1 = lRise2 and
 				' crestDrop2 = lRise4 at 0.8, and slope crestDy1/crestDx1 = 2.6/12.8 ≈ 0.20.
@@ -1131,277 +1131,277 @@ Partial Public Class Form1
 				helixY4 = 7.6
 				helixY5 = 8.4
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M22 uses outer caps of 52°–128° (θ = 76) and a middle cap of 70°–110° with radius
 			' 32.2.
@@ -1409,93 +1409,93 @@ Partial Public Class Form1
 				leftArcR = 8.8
 				midArcR = 32.2
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				' These angles must stay in step with the 76 used in the edge-line Y values of
 				' this size.
-				Dxf.startAngle = 52
-				Dxf.endAngle = 128
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 52
-				Dxf.endAngle = 128
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 52
-				Dxf.endAngle = 180 + 128
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 52
-				Dxf.endAngle = 180 + 128
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.startAngle = 52
+				shape.endAngle = 128
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 52
+				shape.endAngle = 128
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 52
+				shape.endAngle = 180 + 128
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 52
+				shape.endAngle = 180 + 128
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 76 = 128 - 52.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M22 table has the same layout, with the paired steps at 1.7, crestDrop1 = lRise2 and
 				' crestDrop2 = lRise4 at 0.9, and slope crestDy1/crestDx1 = 2.8/14.1 ≈ 0.20.
@@ -1548,277 +1548,277 @@ Partial Public Class Form1
 				helixY4 = 8.3
 				helixY5 = 9.2
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M24 uses outer caps of 50°–130° (θ = 80) and a middle cap of 70°–110° with radius
 			' 32.1.
@@ -1826,93 +1826,93 @@ Partial Public Class Form1
 				leftArcR = 8.8
 				midArcR = 32.1
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
 				' These angles must stay in step with the 80 used in the edge-line Y values of
 				' this size.
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M24 table has the same layout, with the paired steps at 1.9, crestDrop1 = lRise2 and
 				' crestDrop2 = lRise4 at 1, and slope crestDy1/crestDx1 = 3.1/14.1 ≈ 0.22.
@@ -1965,277 +1965,277 @@ Partial Public Class Form1
 				helixY4 = 9.1
 				helixY5 = 10
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M27 uses outer caps of 51°–129° (θ = 78) and a middle cap of 70°–110° with radius
 			' 36.6.
@@ -2243,91 +2243,91 @@ Partial Public Class Form1
 				leftArcR = 10
 				midArcR = 36.6
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.startAngle = 51
-				Dxf.endAngle = 129
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 51
-				Dxf.endAngle = 129
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 51
-				Dxf.endAngle = 180 + 129
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 51
-				Dxf.endAngle = 180 + 129
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.startAngle = 51
+				shape.endAngle = 129
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 51
+				shape.endAngle = 129
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 51
+				shape.endAngle = 180 + 129
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 51
+				shape.endAngle = 180 + 129
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 78 = 129 - 51.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M27 table has the same layout, with the paired steps at 2.1, crestDrop1 = lRise2 and
 				' crestDrop2 = lRise4 at 1.1, and slope crestDy1/crestDx1 = 3.5/17.3 ≈ 0.20.
@@ -2380,277 +2380,277 @@ Partial Public Class Form1
 				helixY4 = 10.2
 				helixY5 = 11.3
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M30 uses outer caps of 50°–130° (θ = 80) and a narrower middle cap of 71°–109° with
 			' radius 45.7.
@@ -2658,91 +2658,91 @@ Partial Public Class Form1
 				leftArcR = 10.8
 				midArcR = 45.7
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 71
-				Dxf.endAngle = 109
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 71
-				Dxf.endAngle = 180 + 109
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 71
+				shape.endAngle = 109
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 71
+				shape.endAngle = 180 + 109
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M30 table has the same layout, with the paired steps at 2.4, crestDrop1 = lRise2 and
 				' crestDrop2 = lRise4 at 1.2, and slope crestDy1/crestDx1 = 3.9/19.2 ≈ 0.20.
@@ -2795,277 +2795,277 @@ Partial Public Class Form1
 				helixY4 = 11.4
 				helixY5 = 12.6
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 			' M36 uses outer caps of 55°–125° (θ = 70) and a middle cap of 72°–108° with radius
 			' 52.9.
@@ -3073,91 +3073,91 @@ Partial Public Class Form1
 				leftArcR = 14.2
 				midArcR = 52.9
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR
-				Dxf.startAngle = 55
-				Dxf.endAngle = 125
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + tn_bolt - midArcR
-				Dxf.startAngle = 72
-				Dxf.endAngle = 108
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - rightArcR
-				Dxf.startAngle = 55
-				Dxf.endAngle = 125
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + leftArcR
-				Dxf.startAngle = 180 + 55
-				Dxf.endAngle = 180 + 125
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x
-				Dxf.point.Y = y + tw_bolt + midArcR
-				Dxf.startAngle = 180 + 72
-				Dxf.endAngle = 180 + 108
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + rightArcR
-				Dxf.startAngle = 180 + 55
-				Dxf.endAngle = 180 + 125
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR
+				shape.startAngle = 55
+				shape.endAngle = 125
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + tn_bolt - midArcR
+				shape.startAngle = 72
+				shape.endAngle = 108
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - rightArcR
+				shape.startAngle = 55
+				shape.endAngle = 125
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + leftArcR
+				shape.startAngle = 180 + 55
+				shape.endAngle = 180 + 125
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x
+				shape.point.Y = y + tw_bolt + midArcR
+				shape.startAngle = 180 + 72
+				shape.endAngle = 180 + 108
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + rightArcR
+				shape.startAngle = 180 + 55
+				shape.endAngle = 180 + 125
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / Sqrt(3)
 				' θ = 70 = 125 - 55.
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + dn_bolt / Sqrt(3)
+				shape.point.Y = y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x + dn_bolt / Sqrt(3)
+				shape.point1.Y = y + tw_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
 
 				' The M36 table has the same layout as the other sizes, and its thread-line slope
 				' crestDy1/crestDx1 = 3.9/19.2 ≈ 0.20.
@@ -3210,290 +3210,290 @@ Partial Public Class Form1
 				helixY4 = 11.4
 				helixY5 = 12.6
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x - d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x - d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + lDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + lDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt
-				Dxf.point1.X = x + d_bolt / 2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt
+				shape.point1.X = x + d_bolt / 2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + lDx6
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 + lDy6
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4 - rDx5 - rDx6
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4 + rDy5 + rDy6
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise
+				shape.point1.X = x - d_bolt / 2 + rootDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
-				Dxf.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1
+				shape.point1.X = x - d_bolt / 2 + rootDx1 + rootDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + crestDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 - crestDy1 - crestDrop1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
-				Dxf.point1.X = x + d_bolt / 2 - rDx1
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3
+				shape.point1.X = x + d_bolt / 2 - rDx1
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + crestDx2
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 - crestDy2 - crestDrop2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3
+				shape.point1.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
-				Dxf.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
-				Dxf.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX
+				shape.point.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5
+				shape.point1.X = x - d_bolt / 2 + lDx1 - lDx2 + lDx3 - lDx4 + lDx5 + hatchX + hatchLen
+				shape.point1.Y = y + tw_bolt + tn_bolt + lRise + lDy1 + lDy2 + lRise2 + lDy3 + lDy4 + lRise4 + lDy5 - hatchDrop
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY1
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY1
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY2
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY2
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY3
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY3
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY4
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY4
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
-				Dxf.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
-				Dxf.point1.X = x + d_bolt / 2 - helixDx
-				Dxf.point1.Y = y + tw_bolt + tn_bolt + helixY5
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x + d_bolt / 2 - rDx1 + rDx2 - rDx3 + rDx4
+				shape.point.Y = y + tw_bolt + tn_bolt + rRise + rDy1 + rDy2 + rRise2 + rDy3 + rDy4 + rRise4
+				shape.point1.X = x + d_bolt / 2 - helixDx
+				shape.point1.Y = y + tw_bolt + tn_bolt + helixY5
+				vDXF.AddLine(shape)
 
 		End Select
 
 		' The head-side washer hangs below y1 (from y1 down to y1 - tw_bolt), mirroring the
 		' nut-side washer that stands on y. With y1 below y, both washers lie outside the band
 		' between y1 and y that the shank lines cover.
-		Dxf.Clear()
-		Dxf.color = 1
-		Dxf.point.X = x1 - dw_bolt / 2
-		Dxf.point.Y = y1
-		Dxf.point1.X = x1 + dw_bolt / 2
-		Dxf.point1.Y = y1 - tw_bolt
-		vDXF.AddRectangle(Dxf)
+		shape.Clear()
+		shape.color = 1
+		shape.point.X = x1 - dw_bolt / 2
+		shape.point.Y = y1
+		shape.point1.X = x1 + dw_bolt / 2
+		shape.point1.Y = y1 - tw_bolt
+		vDXF.AddRectangle(shape)
 
 		' This is a second pass over the same Type for the head side; only the hexagon is drawn
 		' here, without a thread. Its list of sizes must match the first Select, or a size will
@@ -3505,758 +3505,758 @@ Partial Public Class Form1
 				leftArcR = 3.8
 				midArcR = 13.8
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.Clear()
+				shape.color = 1
 				' The head hexagon uses the same construction as the nut, flipped. The 47°–133°
 				' caps hang from the washer underside y1 - tw_bolt, and the lower caps and the
 				' flat line sit on the free face y1 - tw_bolt - th_bolt. The width also comes from
 				' dn_bolt, so head and nut are drawn equally wide; only the heights differ
 				' (th_bolt against tn_bolt).
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
 				' The upper cap is centred leftArcR below the washer underside, so its top at 90°
 				' touches y1 - tw_bolt.
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
 				' The middle cap is centred midArcR below the washer underside with the same
 				' 68°–112° span as the nut's middle cap.
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
 				' The lower caps are centred leftArcR (or midArcR) above the head bottom and shifted
 				' by 180, so they touch y1 - tw_bolt - th_bolt.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
 				' The flat face lies on the bottom of the head, the side away from the washer,
 				' just as the nut's flat face lies on its top.
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' This uses the same Cos(θ/2) term as the nut side with the signs flipped. The
 				' edge line runs from the lower cap end, leftArcR·(1 - Cos(θ/2)) above the head
 				' bottom y1 - tw_bolt - th_bolt, up to the upper cap end the same distance below
 				' y1 - tw_bolt. θ = 86 again matches 133 - 47 of this size's caps.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' The M16 head uses the same cap angles and θ = 86 as M12; only the radii differ.
 			Case "M16"
 				leftArcR = 5.1
 				midArcR = 18.3
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 47
-				Dxf.endAngle = 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 47
-				Dxf.endAngle = 180 + 133
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 47
+				shape.endAngle = 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 47
+				shape.endAngle = 180 + 133
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(86 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(86 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M20 head, the outer caps are 48°–132°, so the edge lines use θ = 84.
 			Case "M20"
 				leftArcR = 6.4
 				midArcR = 23.2
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 48
-				Dxf.endAngle = 132
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 68
-				Dxf.endAngle = 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 48
-				Dxf.endAngle = 132
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 48
-				Dxf.endAngle = 180 + 132
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 68
-				Dxf.endAngle = 180 + 112
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 48
-				Dxf.endAngle = 180 + 132
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 48
+				shape.endAngle = 132
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 68
+				shape.endAngle = 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 48
+				shape.endAngle = 132
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 48
+				shape.endAngle = 180 + 132
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 68
+				shape.endAngle = 180 + 112
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 48
+				shape.endAngle = 180 + 132
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 84 = 132 - 48, as on the nut side.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(84 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(84 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M22 head, the caps are 52°–128° (θ = 76) and the middle cap is 70°–110°.
 			Case "M22"
 				leftArcR = 8.8
 				midArcR = 32.2
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 52
-				Dxf.endAngle = 128
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 52
-				Dxf.endAngle = 128
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 52
-				Dxf.endAngle = 180 + 128
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 52
-				Dxf.endAngle = 180 + 128
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 52
+				shape.endAngle = 128
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 52
+				shape.endAngle = 128
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 52
+				shape.endAngle = 180 + 128
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 52
+				shape.endAngle = 180 + 128
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 76 = 128 - 52.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(76 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(76 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M24 head, the caps are 50°–130° (θ = 80) and the middle cap is 70°–110°.
 			Case "M24"
 				leftArcR = 8.8
 				midArcR = 32.1
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M27 head, the caps are 51°–129° (θ = 78) and the middle cap is 70°–110°.
 			Case "M27"
 				leftArcR = 10
 				midArcR = 36.6
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 51
-				Dxf.endAngle = 129
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 70
-				Dxf.endAngle = 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 51
-				Dxf.endAngle = 129
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 51
-				Dxf.endAngle = 180 + 129
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 70
-				Dxf.endAngle = 180 + 110
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 51
-				Dxf.endAngle = 180 + 129
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 51
+				shape.endAngle = 129
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 70
+				shape.endAngle = 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 51
+				shape.endAngle = 129
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 51
+				shape.endAngle = 180 + 129
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 70
+				shape.endAngle = 180 + 110
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 51
+				shape.endAngle = 180 + 129
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 78 = 129 - 51.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(78 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(78 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M30 head, the caps are 50°–130° (θ = 80) and the middle cap is 71°–109°.
 			Case "M30"
 				leftArcR = 10.8
 				midArcR = 45.7
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 71
-				Dxf.endAngle = 109
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 50
-				Dxf.endAngle = 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 71
-				Dxf.endAngle = 180 + 109
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 50
-				Dxf.endAngle = 180 + 130
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 71
+				shape.endAngle = 109
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 50
+				shape.endAngle = 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 71
+				shape.endAngle = 180 + 109
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 50
+				shape.endAngle = 180 + 130
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 80 = 130 - 50.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(80 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(80 / 180 * PI)))
+				vDXF.AddLine(shape)
 			' For the M36 head, the caps are 55°–125° (θ = 70) and the middle cap is 72°–108°.
 			Case "M36"
 				leftArcR = 14.2
 				midArcR = 52.9
 				rightArcR = leftArcR
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - leftArcR
-				Dxf.radius = leftArcR
-				Dxf.startAngle = 55
-				Dxf.endAngle = 125
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - midArcR
-				Dxf.startAngle = 72
-				Dxf.endAngle = 108
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - rightArcR
-				Dxf.startAngle = 55
-				Dxf.endAngle = 125
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR
-				Dxf.startAngle = 180 + 55
-				Dxf.endAngle = 180 + 125
-				Dxf.radius = leftArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + midArcR
-				Dxf.startAngle = 180 + 72
-				Dxf.endAngle = 180 + 108
-				Dxf.radius = midArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + rightArcR
-				Dxf.startAngle = 180 + 55
-				Dxf.endAngle = 180 + 125
-				Dxf.radius = rightArcR
-				vDXF.AddArc(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - th_bolt
-				vDXF.AddLine(Dxf)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - leftArcR
+				shape.radius = leftArcR
+				shape.startAngle = 55
+				shape.endAngle = 125
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - midArcR
+				shape.startAngle = 72
+				shape.endAngle = 108
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - rightArcR
+				shape.startAngle = 55
+				shape.endAngle = 125
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR
+				shape.startAngle = 180 + 55
+				shape.endAngle = 180 + 125
+				shape.radius = leftArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1
+				shape.point.Y = y1 - tw_bolt - th_bolt + midArcR
+				shape.startAngle = 180 + 72
+				shape.endAngle = 180 + 108
+				shape.radius = midArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + rightArcR
+				shape.startAngle = 180 + 55
+				shape.endAngle = 180 + 125
+				shape.radius = rightArcR
+				vDXF.AddArc(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - th_bolt
+				vDXF.AddLine(shape)
 
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / Sqrt(3)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / Sqrt(3)
 				' θ = 70 = 125 - 55.
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
-				Dxf.Clear()
-				Dxf.color = 1
-				Dxf.point.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				Dxf.point1.X = x1 + dn_bolt / Sqrt(3)
-				Dxf.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
-				vDXF.AddLine(Dxf)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x1 - dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / (2 * Sqrt(3))
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
+				shape.Clear()
+				shape.color = 1
+				shape.point.X = x1 + dn_bolt / Sqrt(3)
+				shape.point.Y = y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				shape.point1.X = x1 + dn_bolt / Sqrt(3)
+				shape.point1.Y = y1 - tw_bolt - leftArcR + leftArcR * Sin(70 / 180 * PI) / (Sqrt(2) * Sqrt(1 - Cos(70 / 180 * PI)))
+				vDXF.AddLine(shape)
 		End Select
 
 		' These are the shank outline lines at x ± d_bolt/2, from y to y1. Both ends use x, not
 		' x1, so the head drawn at x1 lines up with the shank only when x1 = x. These two lines
 		' and both washers are drawn for every Type, including one that matches no Case.
-		Dxf.Clear()
-		Dxf.color = 1
-		Dxf.point.X = x - d_bolt / 2
-		Dxf.point.Y = y
-		Dxf.point1.X = x - d_bolt / 2
-		Dxf.point1.Y = y1
-		vDXF.AddLine(Dxf)
+		shape.Clear()
+		shape.color = 1
+		shape.point.X = x - d_bolt / 2
+		shape.point.Y = y
+		shape.point1.X = x - d_bolt / 2
+		shape.point1.Y = y1
+		vDXF.AddLine(shape)
 
 		' This is the right shank line, at the same X on both ends as the left one, so the shank
 		' is drawn straight and vertical whatever x1 is.
-		Dxf.Clear()
-		Dxf.color = 1
-		Dxf.point.X = x + d_bolt / 2
-		Dxf.point.Y = y
-		Dxf.point1.X = x + d_bolt / 2
-		Dxf.point1.Y = y1
-		vDXF.AddLine(Dxf)
+		shape.Clear()
+		shape.color = 1
+		shape.point.X = x + d_bolt / 2
+		shape.point.Y = y
+		shape.point1.X = x + d_bolt / 2
+		shape.point1.Y = y1
+		vDXF.AddLine(shape)
 	End Sub
 #End Region
 End Class
