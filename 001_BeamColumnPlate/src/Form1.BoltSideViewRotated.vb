@@ -86,17 +86,17 @@ Partial Public Class Form1
         ' arcs degenerate, the profile segments collapse onto x ± d_bolt/2 at the nut top, and the
         ' closing line lies flat along the nut top.
         BOLT = Connection.Data.Bolts.Type
-        Dim BOLT_12MM As Double
-        Dim NUT_12MM As Double
-        Dim WASHER_12MM As Double
-        ' In every branch WASHER_12MM copies BOLT_12MM, so both outer arc sets share one radius,
-        ' and NUT_12MM sizes the middle arc. L_DX2, L_DX3, L_DX5, L_DX6 and L_DX8 are equal within
+        Dim leftArcR As Double
+        Dim midArcR As Double
+        Dim rightArcR As Double
+        ' In every branch rightArcR copies leftArcR, so both outer arc sets share one radius,
+        ' and midArcR sizes the middle arc. L_DX2, L_DX3, L_DX5, L_DX6 and L_DX8 are equal within
         ' each branch, and so are the matching R_ steps. This lets the profile zigzag return to
         ' the shank edge after each inward step.
         If BOLT = "M12" Then
-            BOLT_12MM = 3.8
-            NUT_12MM = 13.8
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 3.8
+            midArcR = 13.8
+            rightArcR = leftArcR
             L_DY1 = 0.4
             L_DX2 = 0.9
             L_DY2 = 0.7
@@ -146,9 +146,9 @@ Partial Public Class Form1
             RH_Y4 = 4.5
             RH_Y5 = 5.0
         ElseIf BOLT = "M16" Then
-            BOLT_12MM = 5.1
-            NUT_12MM = 18.3
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 5.1
+            midArcR = 18.3
+            rightArcR = leftArcR
             L_DY1 = 0.5
             L_DX2 = 1.3
             L_DY2 = 1.0
@@ -198,9 +198,9 @@ Partial Public Class Form1
             RH_Y4 = 6.1
             RH_Y5 = 6.7
         ElseIf BOLT = "M20" Then
-            BOLT_12MM = 6.4
-            NUT_12MM = 23.2
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 6.4
+            midArcR = 23.2
+            rightArcR = leftArcR
             L_DY1 = 0.6
             L_DX2 = 1.6
             L_DY2 = 1.2
@@ -250,9 +250,9 @@ Partial Public Class Form1
             RH_Y4 = 7.6
             RH_Y5 = 8.4
         ElseIf BOLT = "M22" Then
-            BOLT_12MM = 8.8
-            NUT_12MM = 32.2
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 8.8
+            midArcR = 32.2
+            rightArcR = leftArcR
             L_DY1 = 0.7
             L_DX2 = 1.7
             L_DY2 = 1.3
@@ -302,9 +302,9 @@ Partial Public Class Form1
             RH_Y4 = 8.3
             RH_Y5 = 9.2
         ElseIf BOLT = "M24" Then
-            BOLT_12MM = 8.8
-            NUT_12MM = 32.1
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 8.8
+            midArcR = 32.1
+            rightArcR = leftArcR
             L_DY1 = 0.7
             L_DX2 = 1.9
             L_DY2 = 1.4
@@ -354,9 +354,9 @@ Partial Public Class Form1
             RH_Y4 = 9.1
             RH_Y5 = 10.0
         ElseIf BOLT = "M27" Then
-            BOLT_12MM = 10.0
-            NUT_12MM = 36.6
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 10.0
+            midArcR = 36.6
+            rightArcR = leftArcR
             L_DY1 = 0.8
             L_DX2 = 2.1
             L_DY2 = 1.6
@@ -406,9 +406,9 @@ Partial Public Class Form1
             RH_Y4 = 10.2
             RH_Y5 = 11.3
         ElseIf BOLT = "M30" Then
-            BOLT_12MM = 10.8
-            NUT_12MM = 45.7
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 10.8
+            midArcR = 45.7
+            rightArcR = leftArcR
             L_DY1 = 0.9
             L_DX2 = 2.4
             L_DY2 = 1.8
@@ -460,9 +460,9 @@ Partial Public Class Form1
         ElseIf BOLT = "M36" Then
             ' Every M36 value repeats the M30 value. They are separate literals, so changing one
             ' size leaves the other unchanged.
-            BOLT_12MM = 14.2
-            NUT_12MM = 52.9
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 14.2
+            midArcR = 52.9
+            rightArcR = leftArcR
             L_DY1 = 0.9
             L_DX2 = 2.4
             L_DY2 = 1.8
@@ -518,11 +518,11 @@ Partial Public Class Form1
         DXFData.color = 1
         ' The outer arcs are centred at x ∓ (dn/(2√3) + dn/(4√3)) = x ∓ 3·dn/(4√3). That is
         ' halfway between the edge lines drawn below at dn/(2√3) and dn/√3. For dn_bolt = 30 the
-        ' edges are at 8.66 and 17.32 and the centre at 12.99. This centre sits BOLT_12MM below
+        ' edges are at 8.66 and 17.32 and the centre at 12.99. This centre sits leftArcR below
         ' the nut top.
-        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - BOLT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - BOLT_12MM, xc, yc)
-        DXFData.radius = BOLT_12MM
+        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        DXFData.radius = leftArcR
         ' 137..223 is an 86° span centred on 180°, so in untransformed coordinates the arc lies on
         ' the -x side of its centre. The edge lines below depend on this same 86° span.
         DXFData.startAngle = 137
@@ -532,57 +532,57 @@ Partial Public Class Form1
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        ' The middle arc is centred on x, NUT_12MM below the nut top. 158..202 is a 44° span about
+        ' The middle arc is centred on x, midArcR below the nut top. 158..202 is a 44° span about
         ' 180°.
-        DXFData.point.X = Transform_x(x, y + tw_bolt + tn_bolt - NUT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x, y + tw_bolt + tn_bolt - NUT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
         DXFData.startAngle = 158
         DXFData.endAngle = 202
-        DXFData.radius = NUT_12MM
+        DXFData.radius = midArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - WASHER_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - WASHER_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
         DXFData.startAngle = 137
         DXFData.endAngle = 223
-        DXFData.radius = WASHER_12MM
+        DXFData.radius = rightArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        ' The lower arc set of the top nut is centred BOLT_12MM above the nut base y + tw_bolt and
+        ' The lower arc set of the top nut is centred leftArcR above the nut base y + tw_bolt and
         ' mirrors the upper set.
-        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + BOLT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + BOLT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
         ' 403 is 43° plus a full turn. Written this way, end − start stays 86, the same span as
         ' 137..223, but centred on 0°, so the arc crosses 0°.
         DXFData.startAngle = 317
         DXFData.endAngle = 403
-        DXFData.radius = BOLT_12MM
+        DXFData.radius = leftArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x, y + tw_bolt + NUT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x, y + tw_bolt + NUT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x, y + tw_bolt + midArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x, y + tw_bolt + midArcR, xc, yc)
         DXFData.startAngle = 338
         DXFData.endAngle = 382
-        DXFData.radius = NUT_12MM
+        DXFData.radius = midArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + WASHER_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + WASHER_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
         DXFData.startAngle = 317
         DXFData.endAngle = 403
-        DXFData.radius = WASHER_12MM
+        DXFData.radius = rightArcR
         vDXF.AddArc(DXFData)
 
         'nut width
@@ -599,14 +599,14 @@ Partial Public Class Form1
         'washer width
         DXFData.Clear()
         DXFData.color = 1
-        ' BOLT_12MM·sin86°/(√2·√(1−cos86°)) reduces to BOLT_12MM·cos43°, since √(2(1−cos θ)) =
+        ' leftArcR·sin86°/(√2·√(1−cos86°)) reduces to leftArcR·cos43°, since √(2(1−cos θ)) =
         ' 2·sin(θ/2) and sin θ = 2·sin(θ/2)·cos(θ/2). For M12 that is 3.8 × 0.731 ≈ 2.78. The line
         ' reaches that far past each arc centre toward the nearer nut face, ending 3.8 − 2.78 ≈
         ' 1.02 inside it. VB's / always returns Double, so 86 / 180 is 0.478 and not 0.
-        DXFData.point.X = Transform_x(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x - dn_bolt / Math.Sqrt(3), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'washer width
@@ -614,30 +614,30 @@ Partial Public Class Form1
         DXFData.color = 1
         ' This is the inner edge at x − dn/(2√3). It uses the same cos43° ends as the outer edge
         ' line.
-        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x - dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'washer width
         DXFData.Clear()
         DXFData.color = 1
         ' This is the inner edge at x + dn/(2√3), mirroring the line before.
-        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x + dn_bolt / (2 * Math.Sqrt(3)), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'washer width
         DXFData.Clear()
         DXFData.color = 1
         ' This is the outer edge at x + dn/√3, mirroring the first edge line.
-        DXFData.point.X = Transform_x(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + BOLT_12MM) - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + tn_bolt) - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x + dn_bolt / Math.Sqrt(3), (y + tw_bolt + leftArcR) - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'group of bolts weld
@@ -990,46 +990,46 @@ Partial Public Class Form1
         ' two lists must stay equal for the top and bottom nuts to match. An unlisted type again
         ' leaves them 0.
         If BOLT = "M12" Then
-            BOLT_12MM = 3.8
-            NUT_12MM = 13.8
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 3.8
+            midArcR = 13.8
+            rightArcR = leftArcR
         ElseIf BOLT = "M16" Then
-            BOLT_12MM = 5.1
-            NUT_12MM = 18.3
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 5.1
+            midArcR = 18.3
+            rightArcR = leftArcR
         ElseIf BOLT = "M20" Then
-            BOLT_12MM = 6.4
-            NUT_12MM = 23.2
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 6.4
+            midArcR = 23.2
+            rightArcR = leftArcR
         ElseIf BOLT = "M22" Then
-            BOLT_12MM = 8.8
-            NUT_12MM = 32.2
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 8.8
+            midArcR = 32.2
+            rightArcR = leftArcR
         ElseIf BOLT = "M24" Then
-            BOLT_12MM = 8.8
-            NUT_12MM = 32.1
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 8.8
+            midArcR = 32.1
+            rightArcR = leftArcR
         ElseIf BOLT = "M27" Then
-            BOLT_12MM = 10.0
-            NUT_12MM = 36.6
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 10.0
+            midArcR = 36.6
+            rightArcR = leftArcR
         ElseIf BOLT = "M30" Then
-            BOLT_12MM = 10.8
-            NUT_12MM = 45.7
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 10.8
+            midArcR = 45.7
+            rightArcR = leftArcR
         ElseIf BOLT = "M36" Then
-            BOLT_12MM = 14.2
-            NUT_12MM = 52.9
-            WASHER_12MM = BOLT_12MM
+            leftArcR = 14.2
+            midArcR = 52.9
+            rightArcR = leftArcR
         End If
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        ' The upper arcs of the bottom nut are centred BOLT_12MM, NUT_12MM and WASHER_12MM below
+        ' The upper arcs of the bottom nut are centred leftArcR, midArcR and rightArcR below
         ' the washer underside y1 − tw_bolt, with the same angles as the top nut.
-        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM, xc, yc)
-        DXFData.radius = BOLT_12MM
+        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR, xc, yc)
+        DXFData.radius = leftArcR
         DXFData.startAngle = 137
         DXFData.endAngle = 223
         vDXF.AddArc(DXFData)
@@ -1037,52 +1037,52 @@ Partial Public Class Form1
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1, y1 - tw_bolt - NUT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1, y1 - tw_bolt - NUT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x1, y1 - tw_bolt - midArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1, y1 - tw_bolt - midArcR, xc, yc)
         DXFData.startAngle = 158
         DXFData.endAngle = 202
-        DXFData.radius = NUT_12MM
+        DXFData.radius = midArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - WASHER_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - WASHER_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - rightArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - rightArcR, xc, yc)
         DXFData.startAngle = 137
         DXFData.endAngle = 223
-        DXFData.radius = WASHER_12MM
+        DXFData.radius = rightArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
         ' The lower arcs are centred above the bottom face y1 − tw_bolt − th_bolt by their radius.
-        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + BOLT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + BOLT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)) - dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
         DXFData.startAngle = 317
         DXFData.endAngle = 403
-        DXFData.radius = BOLT_12MM
+        DXFData.radius = leftArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + NUT_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + NUT_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
         DXFData.startAngle = 338
         DXFData.endAngle = 382
-        DXFData.radius = NUT_12MM
+        DXFData.radius = midArcR
         vDXF.AddArc(DXFData)
 
         'nut hexagon
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + WASHER_12MM, xc, yc)
-        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + WASHER_12MM, xc, yc)
+        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
+        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)) + dn_bolt / (4 * Math.Sqrt(3)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
         DXFData.startAngle = 317
         DXFData.endAngle = 403
-        DXFData.radius = WASHER_12MM
+        DXFData.radius = rightArcR
         vDXF.AddArc(DXFData)
 
         'nut width
@@ -1098,41 +1098,41 @@ Partial Public Class Form1
         'washer width
         DXFData.Clear()
         DXFData.color = 1
-        ' Like the top edge lines, these run from BOLT_12MM·cos43° below the lower arc centre to
-        ' the same distance above the upper arc centre. All four use BOLT_12MM, including the
+        ' Like the top edge lines, these run from leftArcR·cos43° below the lower arc centre to
+        ' the same distance above the upper arc centre. All four use leftArcR, including the
         ' inner edges.
-        DXFData.point.X = Transform_x(x1 - dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x1 - dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x1 - dn_bolt / Math.Sqrt(3), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x1 - dn_bolt / Math.Sqrt(3), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x1 - dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x1 - dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x1 - dn_bolt / Math.Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x1 - dn_bolt / Math.Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'washer width
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x1 - dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x1 - dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'washer width
         DXFData.Clear()
         DXFData.color = 1
-        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x1 + dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x1 + dn_bolt / (2 * Math.Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'outoff bolts
         DXFData.Clear()
         DXFData.color = 1
         ' This is the fourth edge line, at x1 + dn/√3, mirroring the first one at x1 − dn/√3.
-        DXFData.point.X = Transform_x(x1 + dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point.Y = Transform_y(x1 + dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + BOLT_12MM - (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.X = Transform_x(x1 + dn_bolt / Math.Sqrt(3), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
-        DXFData.point1.Y = Transform_y(x1 + dn_bolt / Math.Sqrt(3), y1 - tw_bolt - BOLT_12MM + (BOLT_12MM * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.X = Transform_x(x1 + dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point.Y = Transform_y(x1 + dn_bolt / Math.Sqrt(3), (y1 - tw_bolt - th_bolt) + leftArcR - (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.X = Transform_x(x1 + dn_bolt / Math.Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
+        DXFData.point1.Y = Transform_y(x1 + dn_bolt / Math.Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * (Math.Sin(86 / 180 * Math.PI))) / (Math.Sqrt(2) * Math.Sqrt(1 - Math.Cos(86 / 180 * Math.PI))), xc, yc)
         vDXF.AddLine(DXFData)
 
         'bolt end

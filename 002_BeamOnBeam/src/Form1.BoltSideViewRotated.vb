@@ -29,10 +29,10 @@ Partial Public Class Form1
         ' from the nut's far face, not running sums like lY and rY.
         Dim hX1, hX2, hY2, hX3, hY3, hY4, hX5, hY5, hY6, hX7, hX8, hX9, hY9, hY10, hY11, hY12, hY13 As Double
         Dim hThread As Double
-        ' zY is the radius of the two outer arcs on each hex face and yY the radius of the wider
-        ' middle arc. zYn is set equal to zY in every row, so the right-hand arcs always match the
+        ' leftArcR is the radius of the two outer arcs on each hex face and midArcR the radius of the wider
+        ' middle arc. rightArcR is set equal to leftArcR in every row, so the right-hand arcs always match the
         ' left.
-        Dim zY, yY, zYn As Double
+        Dim leftArcR, midArcR, rightArcR As Double
         Dim key As String
         ' This one DXFData object is reused for every entity, so each block clears it and sets
         ' every field it needs before the Add call.
@@ -54,9 +54,9 @@ Partial Public Class Form1
         ' left side moves in 0.9 + 0.7 = 1.6 and the right 1.0 + 0.6 = 1.6, and both Y sums come
         ' to 6.9, so the end line is level.
         If key = "M12" Then
-            zY = 3.8
-            yY = 13.8
-            zYn = zY
+            leftArcR = 3.8
+            midArcR = 13.8
+            rightArcR = leftArcR
             lY1 = 0.4
             lX2 = 0.9
             lY2 = 0.7
@@ -107,9 +107,9 @@ Partial Public Class Form1
             hY12 = 4.5
             hY13 = 5
         ElseIf key = "M16" Then
-            zY = 5.1
-            yY = 18.3
-            zYn = zY
+            leftArcR = 5.1
+            midArcR = 18.3
+            rightArcR = leftArcR
             lY1 = 0.5
             lX2 = 1.3
             lY2 = 1
@@ -159,9 +159,9 @@ Partial Public Class Form1
             hY12 = 6.1
             hY13 = 6.7
         ElseIf key = "M20" Then
-            zY = 6.4
-            yY = 23.2
-            zYn = zY
+            leftArcR = 6.4
+            midArcR = 23.2
+            rightArcR = leftArcR
             lY1 = 0.6
             lX2 = 1.6
             lY2 = 1.2
@@ -211,9 +211,9 @@ Partial Public Class Form1
             hY12 = 7.6
             hY13 = 8.4
         ElseIf key = "M22" Then
-            zY = 8.8
-            yY = 32.2
-            zYn = zY
+            leftArcR = 8.8
+            midArcR = 32.2
+            rightArcR = leftArcR
             lY1 = 0.7
             lX2 = 1.7
             lY2 = 1.3
@@ -263,9 +263,9 @@ Partial Public Class Form1
             hY12 = 8.3
             hY13 = 9.2
         ElseIf key = "M24" Then
-            zY = 8.8
-            yY = 32.1
-            zYn = zY
+            leftArcR = 8.8
+            midArcR = 32.1
+            rightArcR = leftArcR
             lY1 = 0.7
             lX2 = 1.9
             lY2 = 1.4
@@ -315,9 +315,9 @@ Partial Public Class Form1
             hY12 = 9.1
             hY13 = 10
         ElseIf key = "M27" Then
-            zY = 10
-            yY = 36.6
-            zYn = zY
+            leftArcR = 10
+            midArcR = 36.6
+            rightArcR = leftArcR
             lY1 = 0.8
             lX2 = 2.1
             lY2 = 1.6
@@ -367,9 +367,9 @@ Partial Public Class Form1
             hY12 = 10.2
             hY13 = 11.3
         ElseIf key = "M30" Then
-            zY = 10.8
-            yY = 45.7
-            zYn = zY
+            leftArcR = 10.8
+            midArcR = 45.7
+            rightArcR = leftArcR
             lY1 = 0.9
             lX2 = 2.4
             lY2 = 1.8
@@ -419,9 +419,9 @@ Partial Public Class Form1
             hY12 = 11.4
             hY13 = 12.6
         ElseIf key = "M36" Then
-            zY = 14.2
-            yY = 52.9
-            zYn = zY
+            leftArcR = 14.2
+            midArcR = 52.9
+            rightArcR = leftArcR
             lY1 = 0.9
             lX2 = 2.4
             lY2 = 1.8
@@ -476,10 +476,10 @@ Partial Public Class Form1
         dxfData.Color = 1
         ' Centre x is dn_bolt/(2√3) + dn_bolt/(4√3) = 3·dn_bolt/(4√3), midway between the face
         ' edge at dn_bolt/(2√3) and the corner at dn_bolt/√3. With dn_bolt = 18 these are 7.794,
-        ' 5.196 and 10.392. The centre is set in from the nut's far face by the radius zY.
-        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY, xc, yc)
-        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY, xc, yc)
-        dxfData.Radius = zY
+        ' 5.196 and 10.392. The centre is set in from the nut's far face by the radius leftArcR.
+        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        dxfData.Radius = leftArcR
         ' Angles are used as given; only the centre passes through Transform_x/Transform_y. 137 to
         ' 223 spans 86° centred on 180°.
         dxfData.StartAngle = 137
@@ -488,56 +488,56 @@ Partial Public Class Form1
 
         dxfData.Clear()
         dxfData.Color = 1
-        ' The middle arc sits on the axis with the larger radius yY; for M12 that is 13.8 against
-        ' zY = 3.8. Its centre is set in from the far face by yY.
-        dxfData.Point.X = Transform_x(x, y + tw_bolt + tn_bolt - yY, xc, yc)
-        dxfData.Point.Y = Transform_y(x, y + tw_bolt + tn_bolt - yY, xc, yc)
+        ' The middle arc sits on the axis with the larger radius midArcR; for M12 that is 13.8 against
+        ' leftArcR = 3.8. Its centre is set in from the far face by midArcR.
+        dxfData.Point.X = Transform_x(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
         ' 158 to 202 spans 44° centred on 180°, about half the sweep of the outer arcs.
         dxfData.StartAngle = 158
         dxfData.EndAngle = 202
-        dxfData.Radius = yY
+        dxfData.Radius = midArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        ' Mirror of the left outer arc about x. It uses zYn, which equals zY in every row.
-        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zYn, xc, yc)
-        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zYn, xc, yc)
+        ' Mirror of the left outer arc about x. It uses rightArcR, which equals leftArcR in every row.
+        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
         dxfData.StartAngle = 137
         dxfData.EndAngle = 223
-        dxfData.Radius = zYn
+        dxfData.Radius = rightArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        ' Near-face arcs are centred zY above y + tw_bolt, the top of the washer, rather than
+        ' Near-face arcs are centred leftArcR above y + tw_bolt, the top of the washer, rather than
         ' below the far face.
-        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + zY, xc, yc)
-        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + zY, xc, yc)
+        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + leftArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + leftArcR, xc, yc)
         ' 403 is 43° past a full turn, so this arc spans 86° centred on 0°, opposite the far-face
         ' arcs.
         dxfData.StartAngle = 317
         dxfData.EndAngle = 403
-        dxfData.Radius = zY
+        dxfData.Radius = leftArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x, y + tw_bolt + yY, xc, yc)
-        dxfData.Point.Y = Transform_y(x, y + tw_bolt + yY, xc, yc)
+        dxfData.Point.X = Transform_x(x, y + tw_bolt + midArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x, y + tw_bolt + midArcR, xc, yc)
         ' 382 is 22° past a full turn, giving 44° centred on 0°.
         dxfData.StartAngle = 338
         dxfData.EndAngle = 382
-        dxfData.Radius = yY
+        dxfData.Radius = midArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + zYn, xc, yc)
-        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + zYn, xc, yc)
+        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + rightArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y + tw_bolt + rightArcR, xc, yc)
         dxfData.StartAngle = 317
         dxfData.EndAngle = 403
-        dxfData.Radius = zYn
+        dxfData.Radius = rightArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
@@ -554,37 +554,37 @@ Partial Public Class Form1
         dxfData.Color = 1
         ' ±dn_bolt/√3 is half the across-corners width of a hexagon whose across-flats width is
         ' dn_bolt. Sin(a)/(Sqrt(2)·Sqrt(1 − Cos(a))) equals Cos(a/2) by the half-angle identity,
-        ' so each vertical edge stops zY·(1 − Cos(a/2)) short of both nut faces.
-        dxfData.Point.X = Transform_x(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        ' so each vertical edge stops leftArcR·(1 − Cos(a/2)) short of both nut faces.
+        dxfData.Point.X = Transform_x(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x - dn_bolt / Sqrt(3.0#), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
         ' The inner face edges at ±dn_bolt/(2√3) are shortened by the same amount as the corner
         ' edges.
-        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3.0#)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x + dn_bolt / Sqrt(3.0#), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
@@ -899,37 +899,37 @@ Partial Public Class Form1
         ' These values repeat the table above for every size. Both copies must change together, or
         ' the head and nut outlines will differ.
         If key = "M12" Then
-            zY = 3.8
-            yY = 13.8
-            zYn = zY
+            leftArcR = 3.8
+            midArcR = 13.8
+            rightArcR = leftArcR
         ElseIf key = "M16" Then
-            zY = 5.1
-            yY = 18.3
-            zYn = zY
+            leftArcR = 5.1
+            midArcR = 18.3
+            rightArcR = leftArcR
         ElseIf key = "M20" Then
-            zY = 6.4
-            yY = 23.2
-            zYn = zY
+            leftArcR = 6.4
+            midArcR = 23.2
+            rightArcR = leftArcR
         ElseIf key = "M22" Then
-            zY = 8.8
-            yY = 32.2
-            zYn = zY
+            leftArcR = 8.8
+            midArcR = 32.2
+            rightArcR = leftArcR
         ElseIf key = "M24" Then
-            zY = 8.8
-            yY = 32.1
-            zYn = zY
+            leftArcR = 8.8
+            midArcR = 32.1
+            rightArcR = leftArcR
         ElseIf key = "M27" Then
-            zY = 10
-            yY = 36.6
-            zYn = zY
+            leftArcR = 10
+            midArcR = 36.6
+            rightArcR = leftArcR
         ElseIf key = "M30" Then
-            zY = 10.8
-            yY = 45.7
-            zYn = zY
+            leftArcR = 10.8
+            midArcR = 45.7
+            rightArcR = leftArcR
         ElseIf key = "M36" Then
-            zY = 14.2
-            yY = 52.9
-            zYn = zY
+            leftArcR = 14.2
+            midArcR = 52.9
+            rightArcR = leftArcR
         End If
         'Internal Surface
         dxfData.Clear()
@@ -937,56 +937,56 @@ Partial Public Class Form1
         ' Same layout as the nut. The head's near face is at y1 − tw_bolt and its far face at y1 −
         ' tw_bolt − th_bolt. Arc angles stay the same as on the nut, so the arcs next to the
         ' washer use 137–223 here.
-        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - zY, xc, yc)
-        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - zY, xc, yc)
-        dxfData.Radius = zY
+        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR, xc, yc)
+        dxfData.Radius = leftArcR
         dxfData.StartAngle = 137
         dxfData.EndAngle = 223
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1, y1 - tw_bolt - yY, xc, yc)
-        dxfData.Point.Y = Transform_y(x1, y1 - tw_bolt - yY, xc, yc)
+        dxfData.Point.X = Transform_x(x1, y1 - tw_bolt - midArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1, y1 - tw_bolt - midArcR, xc, yc)
         dxfData.StartAngle = 158
         dxfData.EndAngle = 202
-        dxfData.Radius = yY
+        dxfData.Radius = midArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - zYn, xc, yc)
-        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - zYn, xc, yc)
+        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - rightArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - rightArcR, xc, yc)
         dxfData.StartAngle = 137
         dxfData.EndAngle = 223
-        dxfData.Radius = zYn
+        dxfData.Radius = rightArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY, xc, yc)
-        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY, xc, yc)
+        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)) - dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
         dxfData.StartAngle = 317
         dxfData.EndAngle = 403
-        dxfData.Radius = zY
+        dxfData.Radius = leftArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + yY, xc, yc)
-        dxfData.Point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + yY, xc, yc)
+        dxfData.Point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
         dxfData.StartAngle = 338
         dxfData.EndAngle = 382
-        dxfData.Radius = yY
+        dxfData.Radius = midArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zYn, xc, yc)
-        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zYn, xc, yc)
+        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
+        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)) + dn_bolt / (4 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
         dxfData.StartAngle = 317
         dxfData.EndAngle = 403
-        dxfData.Radius = zYn
+        dxfData.Radius = rightArcR
         vDXF.AddArc(dxfData)
 
         dxfData.Clear()
@@ -1000,36 +1000,36 @@ Partial Public Class Form1
 
         dxfData.Clear()
         dxfData.Color = 1
-        ' The same zY·(1 − Cos(a/2)) set-in as on the nut, measured up from the head's far face
+        ' The same leftArcR·(1 − Cos(a/2)) set-in as on the nut, measured up from the head's far face
         ' and down from its near face.
-        dxfData.Point.X = Transform_x(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x1 - dn_bolt / Sqrt(3.0#), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3.0#)), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
         dxfData.Color = 1
-        dxfData.Point.X = Transform_x(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point.Y = Transform_y(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + zY - zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.X = Transform_x(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dxfData.Point1.Y = Transform_y(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - zY + zY * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.X = Transform_x(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point.Y = Transform_y(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - th_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.X = Transform_x(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dxfData.Point1.Y = Transform_y(x1 + dn_bolt / Sqrt(3.0#), y1 - tw_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dxfData)
 
         dxfData.Clear()
