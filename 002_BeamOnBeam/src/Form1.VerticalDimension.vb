@@ -32,89 +32,89 @@ Partial Public Class Form1
         ' The line, circles, ticks and label go inside this block; the yellow hatches are added
         ' after EndBlock and so sit outside it.
         vDXF.BeginBlock("")
-        Dim str As New DXFData
-        str.color = 2
-        str.point.X = x1
-        str.point.Y = y1
-        str.point1.X = x2
-        str.point1.Y = y2
-        vDXF.AddLine(str)
+        Dim vObj As New DXFData
+        vObj.color = 2
+        vObj.point.X = x1
+        vObj.point.Y = y1
+        vObj.point1.X = x2
+        vObj.point1.Y = y2
+        vDXF.AddLine(vObj)
         ' One DXFData instance carries every entity; it is cleared and its color and points are
         ' set again before each Add call.
-        str.Clear()
-        str.color = 2
-        str.point.X = x1
-        str.point.Y = y1
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x1
+        vObj.point.Y = y1
         ' The circle radius is a, the same radius the hatch fans approximate, so the yellow discs
         ' roughly match these circles.
-        str.radius = a
-        vDXF.AddCircle(str)
-        str.Clear()
-        str.color = 2
-        str.point.X = x2
-        str.point.Y = y2
-        str.radius = a
-        vDXF.AddCircle(str)
-        str.Clear()
+        vObj.radius = a
+        vDXF.AddCircle(vObj)
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x2
+        vObj.point.Y = y2
+        vObj.radius = a
+        vDXF.AddCircle(vObj)
+        vObj.Clear()
         'Засечки
-        str.color = 2
+        vObj.color = 2
         ' At the first end the ticks run left, right and down; at the second end they run up, left
         ' and right. With y1 below y2 the vertical ticks point away from the segment; with y1
         ' above y2 they lie along the dimension line itself.
-        str.point.X = x1
-        str.point.Y = y1
-        str.point1.X = x1 - dist
-        str.point1.Y = y1
-        vDXF.AddLine(str)
-        str.Clear()
-        str.color = 2
-        str.point.X = x1
-        str.point.Y = y1
-        str.point1.X = x1 + dist
-        str.point1.Y = y1
-        vDXF.AddLine(str)
-        str.Clear()
-        str.color = 2
-        str.point.X = x1
-        str.point.Y = y1
-        str.point1.X = x1
-        str.point1.Y = y1 - dist
-        vDXF.AddLine(str)
-        str.Clear()
-        str.color = 2
-        str.point.X = x2
-        str.point.Y = y2
-        str.point1.X = x2
-        str.point1.Y = y2 + dist
-        vDXF.AddLine(str)
-        str.Clear()
-        str.color = 2
-        str.point.X = x2
-        str.point.Y = y2
-        str.point1.X = x2 - dist
-        str.point1.Y = y2
-        vDXF.AddLine(str)
-        str.Clear()
+        vObj.point.X = x1
+        vObj.point.Y = y1
+        vObj.point1.X = x1 - dist
+        vObj.point1.Y = y1
+        vDXF.AddLine(vObj)
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x1
+        vObj.point.Y = y1
+        vObj.point1.X = x1 + dist
+        vObj.point1.Y = y1
+        vDXF.AddLine(vObj)
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x1
+        vObj.point.Y = y1
+        vObj.point1.X = x1
+        vObj.point1.Y = y1 - dist
+        vDXF.AddLine(vObj)
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x2
+        vObj.point.Y = y2
+        vObj.point1.X = x2
+        vObj.point1.Y = y2 + dist
+        vDXF.AddLine(vObj)
+        vObj.Clear()
+        vObj.color = 2
+        vObj.point.X = x2
+        vObj.point.Y = y2
+        vObj.point1.X = x2 - dist
+        vObj.point1.Y = y2
+        vDXF.AddLine(vObj)
+        vObj.Clear()
 
-        str.color = 2
-        str.point.X = x2
-        str.point.Y = y2
-        str.point1.X = x2 + dist
-        str.point1.Y = y2
-        vDXF.AddLine(str)
-        str.Clear()
+        vObj.color = 2
+        vObj.point.X = x2
+        vObj.point.Y = y2
+        vObj.point1.X = x2 + dist
+        vObj.point1.Y = y2
+        vDXF.AddLine(vObj)
+        vObj.Clear()
 
 
-        str.color = 2
+        vObj.color = 2
         ' The label start moves left of the midpoint by 10 plus 10 per character, so for "250" it
         ' starts 10 + 30 = 40 units left of the line. text must not be Nothing, since text.Length
         ' is read here.
-        str.point.X = (x1 + x2) / 2 - 10 - text.Length * 10
-        str.point.Y = (y1 + y2) / 2
-        str.text = text
-        str.height = 12
+        vObj.point.X = (x1 + x2) / 2 - 10 - text.Length * 10
+        vObj.point.Y = (y1 + y2) / 2
+        vObj.text = text
+        vObj.height = 12
 
-        vDXF.AddText(str)
+        vDXF.AddText(vObj)
         vDXF.EndBlock()
 
         'Оформление пределов
@@ -123,13 +123,13 @@ Partial Public Class Form1
         ' After the block, each end point gets a yellow disc made of 16 hatched triangles, four
         ' per quadrant. Each triangle runs from the end point to two points near radius a, giving
         ' 32 triangles in all.
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
         ' Each hatch has a single boundary list of three points with count 1. The list is created
         ' fresh each time, so a list already passed to AddHatch is never appended to.
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         ' Each vertex needs its own New DXFPoint because the list keeps the reference held in b;
         ' reusing one instance would make every vertex the same point.
         b = New DXFPoint
@@ -137,7 +137,7 @@ Partial Public Class Form1
         ' Option Strict Off.
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         ' These vertices are fixed offsets, not derived from a, so they lie near radius 6.1 only
         ' while a is 6.1. (-2, 5.8) is about 6.14 from the centre, (-4, 4.5) about 6.02, (-5.5,
         ' 2.5) about 6.04 and (-6.1, 0) exactly 6.1. Changing a without recomputing them distorts
@@ -145,633 +145,633 @@ Partial Public Class Form1
         b = New DXFPoint
         b.X = x1
         b.Y = y1 + a
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 2
         b.Y = y1 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 2
         b.Y = y1 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 4
         b.Y = y1 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 4
         b.Y = y1 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 5.5
         b.Y = y1 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 5.5
         b.Y = y1 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - a
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
         ' Upper right quarter: the same vertices as the upper left with the x offsets negated.
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1
         b.Y = y1 + a
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 2
         b.Y = y1 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 2
         b.Y = y1 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 4
         b.Y = y1 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 4
         b.Y = y1 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 5.5
         b.Y = y1 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 5.5
         b.Y = y1 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + a
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
 
         ' Lower half: the y offsets change sign, so y1 - a + 0.3 here mirrors y1 + a - 0.3 above.
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1
         b.Y = y1 - a
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 2
         b.Y = y1 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 2
         b.Y = y1 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 4
         b.Y = y1 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 4
         b.Y = y1 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 5.5
         b.Y = y1 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - 5.5
         b.Y = y1 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 - a
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1
         b.Y = y1 - a
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 2
         b.Y = y1 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 2
         b.Y = y1 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 4
         b.Y = y1 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 4
         b.Y = y1 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 5.5
         b.Y = y1 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x1
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + 5.5
         b.Y = y1 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x1 + a
         b.Y = y1
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
         ' The same 16 triangles repeat around the second end point, with x2, y2 in place of x1,
         ' y1.
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2 + a
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 2
-        b.Y = y2 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 2
-        b.Y = y2 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 4
-        b.Y = y2 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 4
-        b.Y = y2 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 5.5
-        b.Y = y2 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - 5.5
-        b.Y = y2 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 - a
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2
         b.Y = y2 + a
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 2
-        b.Y = y2 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 2
-        b.Y = y2 + a - 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 4
-        b.Y = y2 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 4
-        b.Y = y2 + a - 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 5.5
-        b.Y = y2 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + 5.5
-        b.Y = y2 + 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2 + a
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        b = New DXFPoint
-        b.X = x2
-        b.Y = y2 - a
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 2
-        b.Y = y2 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        b.Y = y2 + a - 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 2
-        b.Y = y2 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + a - 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 4
-        b.Y = y2 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        b.Y = y2 + a - 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 4
-        b.Y = y2 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + a - 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 5.5
-        b.Y = y2 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        b.Y = y2 + 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - 5.5
-        b.Y = y2 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 - a
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2
-        b.Y = y2 - a
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + a
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 2
-        b.Y = y2 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        b.Y = y2 + a - 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 2
-        b.Y = y2 - a + 0.3
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + a - 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 4
-        b.Y = y2 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        b.Y = y2 + a - 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 4
-        b.Y = y2 - a + 1.6
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + a - 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 5.5
-        b.Y = y2 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
-        str.Clear()
-        str.color = DXFExport.ColorToDXF(Color.Yellow)
-        str.count = 1
-        str.points = New ArrayList
-        str.points.Add(New ArrayList)
+        b.Y = y2 + 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
         b = New DXFPoint
         b.X = x2
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + 5.5
-        b.Y = y2 - 2.5
-        CType(str.points(0), ArrayList).Add(b)
+        b.Y = y2 + 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
         b = New DXFPoint
         b.X = x2 + a
         b.Y = y2
-        CType(str.points(0), ArrayList).Add(b)
-        str.style = 0
-        vDXF.AddHatch(str)
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2 - a
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 2
+        b.Y = y2 - a + 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 2
+        b.Y = y2 - a + 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 4
+        b.Y = y2 - a + 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 4
+        b.Y = y2 - a + 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 5.5
+        b.Y = y2 - 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - 5.5
+        b.Y = y2 - 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 - a
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2 - a
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 2
+        b.Y = y2 - a + 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 2
+        b.Y = y2 - a + 0.3
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 4
+        b.Y = y2 - a + 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 4
+        b.Y = y2 - a + 1.6
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 5.5
+        b.Y = y2 - 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
+        vObj.Clear()
+        vObj.color = DXFExport.ColorToDXF(Color.Yellow)
+        vObj.count = 1
+        vObj.points = New ArrayList
+        vObj.points.Add(New ArrayList)
+        b = New DXFPoint
+        b.X = x2
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + 5.5
+        b.Y = y2 - 2.5
+        CType(vObj.points(0), ArrayList).Add(b)
+        b = New DXFPoint
+        b.X = x2 + a
+        b.Y = y2
+        CType(vObj.points(0), ArrayList).Add(b)
+        vObj.style = 0
+        vDXF.AddHatch(vObj)
 
 
     End Sub
