@@ -594,7 +594,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub PlateBolts1_Changes() Handles BoltsOnSec.Changes
+    Private Sub BoltsOnSec_Changes() Handles BoltsOnSec.Changes
         If Me.bOpening Then Exit Sub
 
 
@@ -608,7 +608,7 @@ Partial Public Class Form1
         ExecuteCommand("Draw")
     End Sub
 
-    Private Sub PlateBolts2_Changes() Handles BoltsOnMain.Changes
+    Private Sub BoltsOnMain_Changes() Handles BoltsOnMain.Changes
         If Me.bOpening Then Exit Sub
 
 
