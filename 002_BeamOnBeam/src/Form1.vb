@@ -546,7 +546,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MenuItem4_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+    Private Sub MenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         ExecuteCommand("SaveFileAs")
     End Sub
 
@@ -724,7 +724,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub toolstrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles toolbar1.ItemClicked
+    Private Sub toolbar1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles toolbar1.ItemClicked
         ' Each toolbar item's Tag holds the command name passed to ExecuteCommand.
         ExecuteCommand(e.ClickedItem.Tag)
 
