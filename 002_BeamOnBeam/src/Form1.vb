@@ -374,13 +374,13 @@ Partial Public Class Form1
             ' characters.
             If str.StartsWith("-p ") Then
                 bOpening = True
-                Dim dll As New EvlaVo.BeamOnBeamFileLoader
+                Dim loader As New EvlaVo.BeamOnBeamFileLoader
 
                 Try
                     ' Bindings are removed while Connection is replaced and restored in Finally,
                     ' so they come back even when the file fails to load.
                     RemoveDataBindings()
-                    dll.Open(str.Remove(0, 3), Connection)
+                    loader.Open(str.Remove(0, 3), Connection)
                     LoadData()
                     CurrentFile = str.Remove(0, 3)
                     bModelOpened = True
@@ -413,11 +413,11 @@ Partial Public Class Form1
                 OutFolder = OutFolder.Replace(" ", "")
 
                 bOpening = True
-                Dim dll As New EvlaVo.BeamOnBeamFileLoader
+                Dim loader As New EvlaVo.BeamOnBeamFileLoader
 
                 Try
                     RemoveDataBindings()
-                    dll.Open(file, Connection)
+                    loader.Open(file, Connection)
                     LoadData()
                     CurrentFile = file
                     bModelOpened = True
@@ -461,8 +461,8 @@ Partial Public Class Form1
             If System.IO.File.Exists(strFile) Then
                 bOpening = True
                 RemoveDataBindings()
-                Dim fl2 As New EvlaVo.BeamOnBeamFileLoader
-                fl2.Open(strFile, Connection)
+                Dim loader As New EvlaVo.BeamOnBeamFileLoader
+                loader.Open(strFile, Connection)
 
                 knot.connection = Connection
                 LoadData()
