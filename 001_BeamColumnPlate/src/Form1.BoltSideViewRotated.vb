@@ -63,7 +63,7 @@ Partial Public Class Form1
         Dim L_DX5 As Double
         Dim L_DY5 As Double
         Dim L_DX6 As Double
-        Dim BOLT As String
+        Dim boltType As String
         ' One DXFData is reused for every entity. Each block calls Clear() and then sets color and
         ' every field it reads. The blocks share only the size variables, so those must be
         ' assigned before any block that reads them.
@@ -85,7 +85,7 @@ Partial Public Class Form1
         ' (which VB compares as an empty string), matches no branch. Then every radius is 0, the
         ' arcs degenerate, the profile segments collapse onto x ± d_bolt/2 at the nut top, and the
         ' closing line lies flat along the nut top.
-        BOLT = Connection.Data.Bolts.Type
+        boltType = Connection.Data.Bolts.Type
         Dim leftArcR As Double
         Dim midArcR As Double
         Dim rightArcR As Double
@@ -93,7 +93,7 @@ Partial Public Class Form1
         ' and midArcR sizes the middle arc. L_DX2, L_DX3, L_DX5, L_DX6 and L_DX8 are equal within
         ' each branch, and so are the matching R_ steps. This lets the profile zigzag return to
         ' the shank edge after each inward step.
-        If BOLT = "M12" Then
+        If boltType = "M12" Then
             leftArcR = 3.8
             midArcR = 13.8
             rightArcR = leftArcR
@@ -145,7 +145,7 @@ Partial Public Class Form1
             RH_Y3 = 2.8
             RH_Y4 = 4.5
             RH_Y5 = 5.0
-        ElseIf BOLT = "M16" Then
+        ElseIf boltType = "M16" Then
             leftArcR = 5.1
             midArcR = 18.3
             rightArcR = leftArcR
@@ -197,7 +197,7 @@ Partial Public Class Form1
             RH_Y3 = 3.7
             RH_Y4 = 6.1
             RH_Y5 = 6.7
-        ElseIf BOLT = "M20" Then
+        ElseIf boltType = "M20" Then
             leftArcR = 6.4
             midArcR = 23.2
             rightArcR = leftArcR
@@ -249,7 +249,7 @@ Partial Public Class Form1
             RH_Y3 = 4.6
             RH_Y4 = 7.6
             RH_Y5 = 8.4
-        ElseIf BOLT = "M22" Then
+        ElseIf boltType = "M22" Then
             leftArcR = 8.8
             midArcR = 32.2
             rightArcR = leftArcR
@@ -301,7 +301,7 @@ Partial Public Class Form1
             RH_Y3 = 5.1
             RH_Y4 = 8.3
             RH_Y5 = 9.2
-        ElseIf BOLT = "M24" Then
+        ElseIf boltType = "M24" Then
             leftArcR = 8.8
             midArcR = 32.1
             rightArcR = leftArcR
@@ -353,7 +353,7 @@ Partial Public Class Form1
             RH_Y3 = 5.5
             RH_Y4 = 9.1
             RH_Y5 = 10.0
-        ElseIf BOLT = "M27" Then
+        ElseIf boltType = "M27" Then
             leftArcR = 10.0
             midArcR = 36.6
             rightArcR = leftArcR
@@ -405,7 +405,7 @@ Partial Public Class Form1
             RH_Y3 = 6.2
             RH_Y4 = 10.2
             RH_Y5 = 11.3
-        ElseIf BOLT = "M30" Then
+        ElseIf boltType = "M30" Then
             leftArcR = 10.8
             midArcR = 45.7
             rightArcR = leftArcR
@@ -457,7 +457,7 @@ Partial Public Class Form1
             RH_Y3 = 6.9
             RH_Y4 = 11.4
             RH_Y5 = 12.6
-        ElseIf BOLT = "M36" Then
+        ElseIf boltType = "M36" Then
             ' Every M36 value repeats the M30 value. They are separate literals, so changing one
             ' size leaves the other unchanged.
             leftArcR = 14.2
@@ -989,35 +989,35 @@ Partial Public Class Form1
         ' This repeats the radii from the first table, and nothing in between changes them. The
         ' two lists must stay equal for the top and bottom nuts to match. An unlisted type again
         ' leaves them 0.
-        If BOLT = "M12" Then
+        If boltType = "M12" Then
             leftArcR = 3.8
             midArcR = 13.8
             rightArcR = leftArcR
-        ElseIf BOLT = "M16" Then
+        ElseIf boltType = "M16" Then
             leftArcR = 5.1
             midArcR = 18.3
             rightArcR = leftArcR
-        ElseIf BOLT = "M20" Then
+        ElseIf boltType = "M20" Then
             leftArcR = 6.4
             midArcR = 23.2
             rightArcR = leftArcR
-        ElseIf BOLT = "M22" Then
+        ElseIf boltType = "M22" Then
             leftArcR = 8.8
             midArcR = 32.2
             rightArcR = leftArcR
-        ElseIf BOLT = "M24" Then
+        ElseIf boltType = "M24" Then
             leftArcR = 8.8
             midArcR = 32.1
             rightArcR = leftArcR
-        ElseIf BOLT = "M27" Then
+        ElseIf boltType = "M27" Then
             leftArcR = 10.0
             midArcR = 36.6
             rightArcR = leftArcR
-        ElseIf BOLT = "M30" Then
+        ElseIf boltType = "M30" Then
             leftArcR = 10.8
             midArcR = 45.7
             rightArcR = leftArcR
-        ElseIf BOLT = "M36" Then
+        ElseIf boltType = "M36" Then
             leftArcR = 14.2
             midArcR = 52.9
             rightArcR = leftArcR

@@ -33,7 +33,7 @@ Partial Public Class Form1
         ' middle arc. rightArcR is set equal to leftArcR in every row, so the right-hand arcs always match the
         ' left.
         Dim leftArcR, midArcR, rightArcR As Double
-        Dim key As String
+        Dim boltType As String
         ' This one DXFData object is reused for every entity, so each block clears it and sets
         ' every field it needs before the Add call.
         Dim dxfData As New DXF.DXFData()
@@ -48,12 +48,12 @@ Partial Public Class Form1
         dxfData.Point1.Y = Transform_y(x + dw_bolt / 2, y, xc, yc)
         vDXF.AddRectangle(dxfData)
         'Устройство болтов
-        key = Connection.Data.Bolts.Type
+        boltType = Connection.Data.Bolts.Type
         ' In every row lX2 = lX3, lX5 = lX6, rX2 = rX3 and rX5 = rX6, so each profile returns to
         ' the shank edge after each tooth. Only the last two X steps move it inward. For M12 the
         ' left side moves in 0.9 + 0.7 = 1.6 and the right 1.0 + 0.6 = 1.6, and both Y sums come
         ' to 6.9, so the end line is level.
-        If key = "M12" Then
+        If boltType = "M12" Then
             leftArcR = 3.8
             midArcR = 13.8
             rightArcR = leftArcR
@@ -106,7 +106,7 @@ Partial Public Class Form1
             hY11 = 2.8
             hY12 = 4.5
             hY13 = 5
-        ElseIf key = "M16" Then
+        ElseIf boltType = "M16" Then
             leftArcR = 5.1
             midArcR = 18.3
             rightArcR = leftArcR
@@ -158,7 +158,7 @@ Partial Public Class Form1
             hY11 = 3.7
             hY12 = 6.1
             hY13 = 6.7
-        ElseIf key = "M20" Then
+        ElseIf boltType = "M20" Then
             leftArcR = 6.4
             midArcR = 23.2
             rightArcR = leftArcR
@@ -210,7 +210,7 @@ Partial Public Class Form1
             hY11 = 4.6
             hY12 = 7.6
             hY13 = 8.4
-        ElseIf key = "M22" Then
+        ElseIf boltType = "M22" Then
             leftArcR = 8.8
             midArcR = 32.2
             rightArcR = leftArcR
@@ -262,7 +262,7 @@ Partial Public Class Form1
             hY11 = 5.1
             hY12 = 8.3
             hY13 = 9.2
-        ElseIf key = "M24" Then
+        ElseIf boltType = "M24" Then
             leftArcR = 8.8
             midArcR = 32.1
             rightArcR = leftArcR
@@ -314,7 +314,7 @@ Partial Public Class Form1
             hY11 = 5.5
             hY12 = 9.1
             hY13 = 10
-        ElseIf key = "M27" Then
+        ElseIf boltType = "M27" Then
             leftArcR = 10
             midArcR = 36.6
             rightArcR = leftArcR
@@ -366,7 +366,7 @@ Partial Public Class Form1
             hY11 = 6.2
             hY12 = 10.2
             hY13 = 11.3
-        ElseIf key = "M30" Then
+        ElseIf boltType = "M30" Then
             leftArcR = 10.8
             midArcR = 45.7
             rightArcR = leftArcR
@@ -418,7 +418,7 @@ Partial Public Class Form1
             hY11 = 6.9
             hY12 = 11.4
             hY13 = 12.6
-        ElseIf key = "M36" Then
+        ElseIf boltType = "M36" Then
             leftArcR = 14.2
             midArcR = 52.9
             rightArcR = leftArcR
@@ -898,35 +898,35 @@ Partial Public Class Form1
 
         ' These values repeat the table above for every size. Both copies must change together, or
         ' the head and nut outlines will differ.
-        If key = "M12" Then
+        If boltType = "M12" Then
             leftArcR = 3.8
             midArcR = 13.8
             rightArcR = leftArcR
-        ElseIf key = "M16" Then
+        ElseIf boltType = "M16" Then
             leftArcR = 5.1
             midArcR = 18.3
             rightArcR = leftArcR
-        ElseIf key = "M20" Then
+        ElseIf boltType = "M20" Then
             leftArcR = 6.4
             midArcR = 23.2
             rightArcR = leftArcR
-        ElseIf key = "M22" Then
+        ElseIf boltType = "M22" Then
             leftArcR = 8.8
             midArcR = 32.2
             rightArcR = leftArcR
-        ElseIf key = "M24" Then
+        ElseIf boltType = "M24" Then
             leftArcR = 8.8
             midArcR = 32.1
             rightArcR = leftArcR
-        ElseIf key = "M27" Then
+        ElseIf boltType = "M27" Then
             leftArcR = 10
             midArcR = 36.6
             rightArcR = leftArcR
-        ElseIf key = "M30" Then
+        ElseIf boltType = "M30" Then
             leftArcR = 10.8
             midArcR = 45.7
             rightArcR = leftArcR
-        ElseIf key = "M36" Then
+        ElseIf boltType = "M36" Then
             leftArcR = 14.2
             midArcR = 52.9
             rightArcR = leftArcR
