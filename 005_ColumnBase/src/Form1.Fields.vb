@@ -1,5 +1,5 @@
 ''' <summary>
-''' Controls that InitializeComponent (Form1.2.Designer.vb) creates and no other part declares.
+''' Controls that InitializeComponent (Form1.InitializeComponent.Designer.vb) creates and no other part declares.
 ''' </summary>
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
