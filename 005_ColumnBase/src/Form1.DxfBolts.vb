@@ -20,73 +20,73 @@ Partial Public Class Form1
     Private Sub Bolt1(ByRef vDXF As DXF.DXFExport, ByVal d_bolt As Double, ByVal dw_bolt As Double, _
         ByVal dn_bolt As Double, ByVal x As Double, ByVal y As Double)
 
-        Dim mlsqz As New DXF.DXFData
+        Dim dxfData As New DXF.DXFData
 
         ' 画螺栓的圆
-        mlsqz.Clear()
+        dxfData.Clear()
         ' 设置颜色
-        mlsqz.color = 1
-        mlsqz.point.X = x
-        mlsqz.point.Y = y
-        mlsqz.radius = d_bolt / 2
-        vDXF.AddCircle(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x
+        dxfData.point.Y = y
+        dxfData.radius = d_bolt / 2
+        vDXF.AddCircle(dxfData)
 
         ' 画螺栓六边形外线圆
-        mlsqz.Clear()
+        dxfData.Clear()
         ' 设置颜色
-        mlsqz.color = 1
-        mlsqz.point.X = x
-        mlsqz.point.Y = y
-        mlsqz.radius = dw_bolt / 2
-        vDXF.AddCircle(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x
+        dxfData.point.Y = y
+        dxfData.radius = dw_bolt / 2
+        vDXF.AddCircle(dxfData)
 
         '画螺栓六边形
         '首先画上面4条线
-        mlsqz.color = 1
+        dxfData.color = 1
         ' The hexagon's flat sides are horizontal at y ± dn_bolt/2, and its side vertices sit at x
         ' ± dn_bolt/√3. For example, dn_bolt = 30 gives top corners at x ± 8.66 and side vertices
         ' at x ± 17.32. Each edge ends where the next begins, so the outline stays closed.
-        mlsqz.point.X = x - dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point.Y = y - dn_bolt / 2
-        mlsqz.point1.X = x + dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point1.Y = y - dn_bolt / 2
-        vDXF.AddLine(mlsqz)
+        dxfData.point.X = x - dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point.Y = y - dn_bolt / 2
+        dxfData.point1.X = x + dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point1.Y = y - dn_bolt / 2
+        vDXF.AddLine(dxfData)
 
-        mlsqz.color = 1
-        mlsqz.point.X = x + dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point.Y = y - dn_bolt / 2
-        mlsqz.point1.X = x + 2 * (dn_bolt / 2) / Math.Sqrt(3)
-        mlsqz.point1.Y = y
-        vDXF.AddLine(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x + dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point.Y = y - dn_bolt / 2
+        dxfData.point1.X = x + 2 * (dn_bolt / 2) / Math.Sqrt(3)
+        dxfData.point1.Y = y
+        vDXF.AddLine(dxfData)
 
-        mlsqz.color = 1
-        mlsqz.point.X = x + 2 * (dn_bolt / 2) / Math.Sqrt(3)
-        mlsqz.point.Y = y
-        mlsqz.point1.X = x + dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point1.Y = y + dn_bolt / 2
-        vDXF.AddLine(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x + 2 * (dn_bolt / 2) / Math.Sqrt(3)
+        dxfData.point.Y = y
+        dxfData.point1.X = x + dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point1.Y = y + dn_bolt / 2
+        vDXF.AddLine(dxfData)
 
-        mlsqz.color = 1
-        mlsqz.point.X = x + dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point.Y = y + dn_bolt / 2
-        mlsqz.point1.X = x - dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point1.Y = y + dn_bolt / 2
-        vDXF.AddLine(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x + dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point.Y = y + dn_bolt / 2
+        dxfData.point1.X = x - dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point1.Y = y + dn_bolt / 2
+        vDXF.AddLine(dxfData)
 
         '再画下面2条线
-        mlsqz.color = 1
-        mlsqz.point.X = x - dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point.Y = y + dn_bolt / 2
-        mlsqz.point1.X = x - 2 * (dn_bolt / 2) / Math.Sqrt(3)
-        mlsqz.point1.Y = y
-        vDXF.AddLine(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x - dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point.Y = y + dn_bolt / 2
+        dxfData.point1.X = x - 2 * (dn_bolt / 2) / Math.Sqrt(3)
+        dxfData.point1.Y = y
+        vDXF.AddLine(dxfData)
 
-        mlsqz.color = 1
-        mlsqz.point.X = x - 2 * (dn_bolt / 2) / Math.Sqrt(3)
-        mlsqz.point.Y = y
-        mlsqz.point1.X = x - dn_bolt / 2 / Math.Sqrt(3)
-        mlsqz.point1.Y = y - dn_bolt / 2
-        vDXF.AddLine(mlsqz)
+        dxfData.color = 1
+        dxfData.point.X = x - 2 * (dn_bolt / 2) / Math.Sqrt(3)
+        dxfData.point.Y = y
+        dxfData.point1.X = x - dn_bolt / 2 / Math.Sqrt(3)
+        dxfData.point1.Y = y - dn_bolt / 2
+        vDXF.AddLine(dxfData)
 
     End Sub
 
@@ -97,37 +97,37 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Bolt2(ByRef vDXF As DXF.DXFExport, ByVal d_bolt As Double, ByVal t_nut As Double, _
         ByVal t_rodela As Double, ByVal x As Double, ByVal y As Double)
-        Dim mlsqz As New DXF.DXFData
+        Dim dxfData As New DXF.DXFData
 
         ' 画螺帽以上的部分
-        mlsqz.Clear()
-        mlsqz.color = 74
+        dxfData.Clear()
+        dxfData.color = 74
         ' The washer is 17 wider than the bolt and the nut is 8 wider. For example, d_bolt = 24
         ' gives half-widths of 20.5, 16 and 12.
-        mlsqz.point.X = x - (d_bolt + 17) / 2
-        mlsqz.point.Y = y
-        mlsqz.point1.X = x + (d_bolt + 17) / 2
-        mlsqz.point1.Y = y + t_rodela
-        vDXF.AddRectangle(mlsqz)
+        dxfData.point.X = x - (d_bolt + 17) / 2
+        dxfData.point.Y = y
+        dxfData.point1.X = x + (d_bolt + 17) / 2
+        dxfData.point1.Y = y + t_rodela
+        vDXF.AddRectangle(dxfData)
 
         ' 画螺帽
-        mlsqz.Clear()
-        mlsqz.color = 74
-        mlsqz.point.X = x - (d_bolt + 8) / 2
-        mlsqz.point.Y = y + t_rodela
-        mlsqz.point1.X = x + (d_bolt + 8) / 2
-        mlsqz.point1.Y = y + t_rodela + t_nut
-        vDXF.AddRectangle(mlsqz)
+        dxfData.Clear()
+        dxfData.color = 74
+        dxfData.point.X = x - (d_bolt + 8) / 2
+        dxfData.point.Y = y + t_rodela
+        dxfData.point1.X = x + (d_bolt + 8) / 2
+        dxfData.point1.Y = y + t_rodela + t_nut
+        vDXF.AddRectangle(dxfData)
 
 
         ' 画螺栓，30表示露出的长度
-        mlsqz.Clear()
-        mlsqz.color = 74
-        mlsqz.point.X = x - d_bolt / 2
-        mlsqz.point.Y = y + t_rodela + t_nut
-        mlsqz.point1.X = x + d_bolt / 2
-        mlsqz.point1.Y = y + t_rodela + t_nut + 30
-        vDXF.AddRectangle(mlsqz)
+        dxfData.Clear()
+        dxfData.color = 74
+        dxfData.point.X = x - d_bolt / 2
+        dxfData.point.Y = y + t_rodela + t_nut
+        dxfData.point1.X = x + d_bolt / 2
+        dxfData.point1.Y = y + t_rodela + t_nut + 30
+        vDXF.AddRectangle(dxfData)
 
     End Sub
 
@@ -137,35 +137,35 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Bolt5(ByRef vDXF As DXF.DXFExport, ByVal d_bolt As Double, ByVal t_nut As Double, _
         ByVal t_rodela As Double, ByVal x As Double, ByVal y As Double)
-        Dim mlsqz As New DXF.DXFData
+        Dim dxfData As New DXF.DXFData
 
         ' 画螺帽以上的部分
-        mlsqz.Clear()
-        mlsqz.color = 74
-        mlsqz.point.X = x - (d_bolt + 17) / 2
-        mlsqz.point.Y = y
-        mlsqz.point1.X = x + (d_bolt + 17) / 2
-        mlsqz.point1.Y = y - t_rodela
-        vDXF.AddRectangle(mlsqz)
+        dxfData.Clear()
+        dxfData.color = 74
+        dxfData.point.X = x - (d_bolt + 17) / 2
+        dxfData.point.Y = y
+        dxfData.point1.X = x + (d_bolt + 17) / 2
+        dxfData.point1.Y = y - t_rodela
+        vDXF.AddRectangle(dxfData)
 
         ' 画螺帽
-        mlsqz.Clear()
-        mlsqz.color = 74
-        mlsqz.point.X = x - (d_bolt + 8) / 2
-        mlsqz.point.Y = y - t_rodela
-        mlsqz.point1.X = x + (d_bolt + 8) / 2
-        mlsqz.point1.Y = y - t_rodela - t_nut
-        vDXF.AddRectangle(mlsqz)
+        dxfData.Clear()
+        dxfData.color = 74
+        dxfData.point.X = x - (d_bolt + 8) / 2
+        dxfData.point.Y = y - t_rodela
+        dxfData.point1.X = x + (d_bolt + 8) / 2
+        dxfData.point1.Y = y - t_rodela - t_nut
+        vDXF.AddRectangle(dxfData)
 
 
         ' 画螺栓，30表示露出的长度
-        mlsqz.Clear()
-        mlsqz.color = 74
-        mlsqz.point.X = x - d_bolt / 2
-        mlsqz.point.Y = y - t_rodela - t_nut
-        mlsqz.point1.X = x + d_bolt / 2
-        mlsqz.point1.Y = y - t_rodela - t_nut - 30
-        vDXF.AddRectangle(mlsqz)
+        dxfData.Clear()
+        dxfData.color = 74
+        dxfData.point.X = x - d_bolt / 2
+        dxfData.point.Y = y - t_rodela - t_nut
+        dxfData.point1.X = x + d_bolt / 2
+        dxfData.point1.Y = y - t_rodela - t_nut - 30
+        vDXF.AddRectangle(dxfData)
 
     End Sub
 
