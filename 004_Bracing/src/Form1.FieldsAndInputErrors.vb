@@ -32,13 +32,9 @@ Partial Public Class Form1
     ''' yc). With centre (0, 0), the point (1, 0) maps to (0, 1).
     ''' </summary>
     Private Function Transform_x(ByVal xp#, ByVal yp#, ByVal xc#, ByVal yc#) As Double
-        Dim a As Double = xp - xc
         Dim b As Double = yp - yc
         b = -b
-        Dim d As Double = a
-        Dim e As Double = b + xc
-        Dim f As Double = d + yc
-        Return e
+        Return b + xc
     End Function
 
 
@@ -46,13 +42,7 @@ Partial Public Class Form1
     ''' Returns the y of the same quarter-turn rotation as Transform_x, which is yc + (xp - xc).
     ''' </summary>
     Private Function Transform_y(ByVal xp#, ByVal yp#, ByVal xc#, ByVal yc#) As Double
-        Dim a As Double = xp - xc
-        Dim b As Double = yp - yc
-        b = -b
-        Dim d As Double = a
-        Dim e As Double = b + xc
-        Dim f As Double = d + yc
-        Return f
+        Return xp - xc + yc
     End Function
 
 

@@ -71,12 +71,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Function Transform_x(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
 
-        Dim Tmp1, Tmp2 As Double
-
-        Tmp2 = (xp - xc)
-        Tmp1 = -(yp - yc)
-
-        Return Tmp1 + xc
+        Return -(yp - yc) + xc
 
     End Function
     ''' <summary>
@@ -84,11 +79,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Function Transform_y(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
 
-        Dim Tmp1, Tmp2 As Double
-        Tmp2 = xp - xc
-        Tmp1 = -(yp - yc)
-
-        Return Tmp2 + yc
+        Return xp - xc + yc
 
     End Function
 
