@@ -13,7 +13,7 @@ Partial Module knot
 		' earlier contents of list 1 once glEndList is reached. Every glPushMatrix inside is
 		' paired with a glPopMatrix. In the list coordinates the beam runs along +Z from Z = 0,
 		' with its web centred on X = 0 and its mid-depth at Y = 0.
-		glNewList(1, GL_COMPILE)
+		glNewList(KnotDisplayList, GL_COMPILE)
 		Dim Columns2 As Integer
 		Dim Edge2Right, Edge2Left, Edge2Top, Edge2Bottom As Single
 		Dim RowPitch2, RowPos2 As Object

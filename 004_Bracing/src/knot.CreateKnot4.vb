@@ -16,7 +16,7 @@ Partial Module knot
     Public Sub CreateKnot4(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
         ' Reusing name 1 replaces whatever list 1 held before, so every call rebuilds the model
         ' from scratch.
-        GL.glNewList(1, GL.GL_COMPILE)
+        GL.glNewList(KnotDisplayList, GL.GL_COMPILE)
 
         Dim colCountC As Integer
         Dim edgeRightC, edgeLeftC, edgeTopC, edgeBottomC As Single

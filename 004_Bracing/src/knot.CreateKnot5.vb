@@ -12,7 +12,7 @@ Partial Module knot
         ' GL_COMPILE records the commands without executing them, and each call replaces what list
         ' 1 held. The GLU shapes are recorded too, so the quadric is not needed when the list is
         ' replayed.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         Dim BeamWidth_Upper, ColumnWidth As Single
         ' Names declared without As are Object. Their arithmetic and the Single arguments they

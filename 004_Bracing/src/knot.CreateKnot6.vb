@@ -16,7 +16,7 @@ Partial Module knot
     Public Sub CreateKnot6(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
 
         'create a new display list for knot 6
-        gl.glNewList(1, gl.GL_COMPILE)
+        gl.glNewList(KnotDisplayList, gl.GL_COMPILE)
         ' bolt layout
         Dim WebRows As Integer = 2
         ' Bolt counts per plate. Rows are spread over the plate height between the top and bottom
