@@ -30,10 +30,10 @@ Partial Public Class Form1
         If y1 <> y2 Then Return
 
         ' This is the length of each tick half and of the baseline overshoot past each point.
-        Dim temps As Double = 10.2
+        Dim tickLength As Double = 10.2
         ' This is the radius of the end circles, and the axis reach of the filled dots drawn after
         ' the block.
-        Dim ddd As Double = 6.1
+        Dim endRadius As Double = 6.1
 
         vDXF.BeginBlock("")
 
@@ -54,35 +54,35 @@ Partial Public Class Form1
         dxfdata.color = 2
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
-        dxfdata.radius = ddd
+        dxfdata.radius = endRadius
         vDXF.AddCircle(dxfdata)
         dxfdata.Clear()
 
         dxfdata.color = 2
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
-        dxfdata.radius = ddd
+        dxfdata.radius = endRadius
         vDXF.AddCircle(dxfdata)
         dxfdata.Clear()
 
         dxfdata.color = 2
-        ' The line overshoots each point by temps only when x1 < x2. For example, x1 = 0 and x2 =
+        ' The line overshoots each point by tickLength only when x1 < x2. For example, x1 = 0 and x2 =
         ' 100 give a line from -10.2 to 110.2. With x2 < x1, each overshoot falls inside the span
         ' instead.
-        dxfdata.point.X = x1 - temps
+        dxfdata.point.X = x1 - tickLength
         dxfdata.point.Y = y1
-        dxfdata.point1.X = x2 + temps
+        dxfdata.point1.X = x2 + tickLength
         dxfdata.point1.Y = y2
         vDXF.AddLine(dxfdata)
         dxfdata.Clear()
 
         dxfdata.color = 2
-        ' There are four ticks, one up and one down from each end point, each temps long. Each end
+        ' There are four ticks, one up and one down from each end point, each tickLength long. Each end
         ' therefore carries a vertical mark 20.4 tall, centred on the line.
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
         dxfdata.point1.X = x1
-        dxfdata.point1.Y = y1 + temps
+        dxfdata.point1.Y = y1 + tickLength
         vDXF.AddLine(dxfdata)
         dxfdata.Clear()
 
@@ -90,7 +90,7 @@ Partial Public Class Form1
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
         dxfdata.point1.X = x1
-        dxfdata.point1.Y = y1 - temps
+        dxfdata.point1.Y = y1 - tickLength
         vDXF.AddLine(dxfdata)
         dxfdata.Clear()
 
@@ -98,7 +98,7 @@ Partial Public Class Form1
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
         dxfdata.point1.X = x2
-        dxfdata.point1.Y = y2 + temps
+        dxfdata.point1.Y = y2 + tickLength
         vDXF.AddLine(dxfdata)
         dxfdata.Clear()
 
@@ -106,7 +106,7 @@ Partial Public Class Form1
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
         dxfdata.point1.X = x2
-        dxfdata.point1.Y = y2 - temps
+        dxfdata.point1.Y = y2 - tickLength
         vDXF.AddLine(dxfdata)
         dxfdata.Clear()
 
@@ -138,7 +138,7 @@ Partial Public Class Form1
         ' The filled yellow dots start here and run to the end of the method. They are added after
         ' EndBlock, so they are not inside the block that holds the lines, circles and label. Each
         ' end gets sixteen solid triangles that share a vertex on the end point and fan round it,
-        ' four per quadrant, to cover a disc of about radius ddd.
+        ' four per quadrant, to cover a disc of about radius endRadius.
         dxfdata.color = DXF.DXFExport.ColorToDXF(System.Drawing.Color.Yellow)
         ' count is 1 to match the single boundary list added to points. The three vertices of each
         ' triangle go into points(0).
@@ -153,16 +153,16 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1
-        pPt.Y = y1 + ddd
+        pPt.Y = y1 + endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
-        ' The rim vertices are fixed offsets tuned to ddd = 6.1. The points (0, 6.1), (-2, 5.8),
+        ' The rim vertices are fixed offsets tuned to endRadius = 6.1. The points (0, 6.1), (-2, 5.8),
         ' (-4, 4.5), (-5.5, 2.5) and (-6.1, 0) all lie between about 6.02 and 6.14 from the
-        ' centre. Only the points on the axes use ddd, so changing ddd alone distorts the fill
+        ' centre. Only the points on the axes use endRadius, so changing endRadius alone distorts the fill
         ' rather than rescaling it.
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 2
-        pPt.Y = y1 + ddd - 0.3
+        pPt.Y = y1 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         ' The solid style fills each triangle so the sixteen pieces read as one dot.
@@ -182,12 +182,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 2
-        pPt.Y = y1 + ddd - 0.3
+        pPt.Y = y1 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 4
-        pPt.Y = y1 + ddd - 1.6
+        pPt.Y = y1 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -206,7 +206,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 4
-        pPt.Y = y1 + ddd - 1.6
+        pPt.Y = y1 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -234,7 +234,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x1 - ddd
+        pPt.X = x1 - endRadius
         pPt.Y = y1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -256,12 +256,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1
-        pPt.Y = y1 + ddd
+        pPt.Y = y1 + endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 2
-        pPt.Y = y1 + ddd - 0.3
+        pPt.Y = y1 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -280,12 +280,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 2
-        pPt.Y = y1 + ddd - 0.3
+        pPt.Y = y1 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 4
-        pPt.Y = y1 + ddd - 1.6
+        pPt.Y = y1 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -304,7 +304,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 4
-        pPt.Y = y1 + ddd - 1.6
+        pPt.Y = y1 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -332,7 +332,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x1 + ddd
+        pPt.X = x1 + endRadius
         pPt.Y = y1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -341,7 +341,7 @@ Partial Public Class Form1
         dxfdata.Clear()
 
         ' This is the lower-left quarter; the y offsets change sign, so 0.3 and 1.6 are now added
-        ' to -ddd.
+        ' to -endRadius.
         dxfdata.color = DXF.DXFExport.ColorToDXF(System.Drawing.Color.Yellow)
         dxfdata.count = 1
         dxfdata.points = New ArrayList
@@ -354,12 +354,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1
-        pPt.Y = y1 - ddd
+        pPt.Y = y1 - endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 2
-        pPt.Y = y1 - ddd + 0.3
+        pPt.Y = y1 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -378,12 +378,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 2
-        pPt.Y = y1 - ddd + 0.3
+        pPt.Y = y1 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 4
-        pPt.Y = y1 - ddd + 1.6
+        pPt.Y = y1 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -403,7 +403,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 - 4
-        pPt.Y = y1 - ddd + 1.6
+        pPt.Y = y1 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -432,7 +432,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x1 - ddd
+        pPt.X = x1 - endRadius
         pPt.Y = y1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -454,12 +454,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1
-        pPt.Y = y1 - ddd
+        pPt.Y = y1 - endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 2
-        pPt.Y = y1 - ddd + 0.3
+        pPt.Y = y1 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -478,12 +478,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 2
-        pPt.Y = y1 - ddd + 0.3
+        pPt.Y = y1 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 4
-        pPt.Y = y1 - ddd + 1.6
+        pPt.Y = y1 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -502,7 +502,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x1 + 4
-        pPt.Y = y1 - ddd + 1.6
+        pPt.Y = y1 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -531,7 +531,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x1 + ddd
+        pPt.X = x1 + endRadius
         pPt.Y = y1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -554,12 +554,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2
-        pPt.Y = y2 + ddd
+        pPt.Y = y2 + endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 2
-        pPt.Y = y2 + ddd - 0.3
+        pPt.Y = y2 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -578,12 +578,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 2
-        pPt.Y = y2 + ddd - 0.3
+        pPt.Y = y2 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 4
-        pPt.Y = y2 + ddd - 1.6
+        pPt.Y = y2 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -602,7 +602,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 4
-        pPt.Y = y2 + ddd - 1.6
+        pPt.Y = y2 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -630,7 +630,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x2 - ddd
+        pPt.X = x2 - endRadius
         pPt.Y = y2
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -650,12 +650,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2
-        pPt.Y = y2 + ddd
+        pPt.Y = y2 + endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 2
-        pPt.Y = y2 + ddd - 0.3
+        pPt.Y = y2 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -674,12 +674,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 2
-        pPt.Y = y2 + ddd - 0.3
+        pPt.Y = y2 + endRadius - 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 4
-        pPt.Y = y2 + ddd - 1.6
+        pPt.Y = y2 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -698,7 +698,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 4
-        pPt.Y = y2 + ddd - 1.6
+        pPt.Y = y2 + endRadius - 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -726,7 +726,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x2 + ddd
+        pPt.X = x2 + endRadius
         pPt.Y = y2
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -746,12 +746,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2
-        pPt.Y = y2 - ddd
+        pPt.Y = y2 - endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 2
-        pPt.Y = y2 - ddd + 0.3
+        pPt.Y = y2 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -770,12 +770,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 2
-        pPt.Y = y2 - ddd + 0.3
+        pPt.Y = y2 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 4
-        pPt.Y = y2 - ddd + 1.6
+        pPt.Y = y2 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -795,7 +795,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 - 4
-        pPt.Y = y2 - ddd + 1.6
+        pPt.Y = y2 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -824,7 +824,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x2 - ddd
+        pPt.X = x2 - endRadius
         pPt.Y = y2
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
@@ -844,12 +844,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2
-        pPt.Y = y2 - ddd
+        pPt.Y = y2 - endRadius
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 2
-        pPt.Y = y2 - ddd + 0.3
+        pPt.Y = y2 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -868,12 +868,12 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 2
-        pPt.Y = y2 - ddd + 0.3
+        pPt.Y = y2 - endRadius + 0.3
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 4
-        pPt.Y = y2 - ddd + 1.6
+        pPt.Y = y2 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         dxfdata.style = DXF.DXFData.Hatch_Style.SolidHatchStyle
@@ -892,7 +892,7 @@ Partial Public Class Form1
 
         pPt = New DXF.DXFPoint
         pPt.X = x2 + 4
-        pPt.Y = y2 - ddd + 1.6
+        pPt.Y = y2 - endRadius + 1.6
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
@@ -921,7 +921,7 @@ Partial Public Class Form1
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
         pPt = New DXF.DXFPoint
-        pPt.X = x2 + ddd
+        pPt.X = x2 + endRadius
         pPt.Y = y2
         CType(dxfdata.points.Item(0), ArrayList).Add(pPt)
 
