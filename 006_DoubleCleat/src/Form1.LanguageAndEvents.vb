@@ -369,22 +369,22 @@ Partial Public Class Form1
                 bOpening = False
             Else
                 ' Any other argument text is read as "<one char><model file>#<output folder>". For
-                ' example "xC:\j.dat#D:\out " gives carFile "C:\j.dat" and OutFolder "D:\out",
+                ' example "xC:\j.dat#D:\out " gives modelFile "C:\j.dat" and OutFolder "D:\out",
                 ' since every space is stripped from the folder part.
                 Dim tempfile As String = s.Remove(s.IndexOf("#"), s.Length - s.IndexOf("#"))
-                Dim carFile As String = tempfile.Remove(0, 1)
+                Dim modelFile As String = tempfile.Remove(0, 1)
                 OutFolder = s.Substring(s.IndexOf("#"), s.Length - s.IndexOf("#")).Replace("#", "")
                 OutFolder = OutFolder.Replace(" ", "")
                 bOpening = True
                 Dim loader As New BeamColumnDoubleCleatFileLoader
                 Try
                     RemoveDataBindings()
-                    loader.Open(carFile, Connection)
+                    loader.Open(modelFile, Connection)
                     LoadData()
-                    CurrentFile = carFile
+                    CurrentFile = modelFile
                     bModelOpened = True
                     DataChanged = False
-                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + carFile
+                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + modelFile
                 Catch
                     If LanguageIsGreek Then
                         MessageBox.Show("Το αρχείο δεν έίναι έγκυρο.", "Σφάλμα", MessageBoxButtons.OK, MessageBoxIcon.Error)
