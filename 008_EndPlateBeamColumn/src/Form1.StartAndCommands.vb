@@ -90,9 +90,9 @@ Partial Public Class Form1
             ElseIf path.IndexOf("#") >= 0 Then
                 ' "Xfile.ext #C:\out": the text before "#", minus its first character, is the file
                 ' and the text after it is OutFolder.
-                Dim filenamea As String = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
+                Dim fileArgument As String = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
                 OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "").Replace(" ", "")
-                OpenProject(filenamea.Remove(0, 1).Trim())
+                OpenProject(fileArgument.Remove(0, 1).Trim())
             Else
                 OpenProject(path.Trim())
             End If
@@ -105,9 +105,9 @@ Partial Public Class Form1
 
         ' The bundled example is loaded only on a plain start, and as an unsaved project.
         If OutFolder = "" And Args.GetLength(0) = 1 Then
-            Dim filenameC As String = Application.StartupPath & "\example" & FileExtension
-            If File.Exists(filenameC) Then
-                OpenProject(filenameC)
+            Dim exampleFile As String = Application.StartupPath & "\example" & FileExtension
+            If File.Exists(exampleFile) Then
+                OpenProject(exampleFile)
                 bModelOpened = False
                 CurrentFile = Nothing
                 If Connection.Outputs IsNot Nothing Then
