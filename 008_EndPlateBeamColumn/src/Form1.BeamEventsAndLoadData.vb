@@ -251,9 +251,9 @@ Partial Public Class Form1
                 ' The shown haunch height is h − tf for a welded haunch and h − c otherwise,
                 ' rounded to one decimal: h = 450 and tf = 12.7 give 437.3. ToString uses the
                 ' current culture, so the decimal separator follows the user's regional settings.
-                h_haunch_leftTextBox.Text = CDbl(Math.Round(CDbl(Connection.Data.HaunchLeft.h - Connection.Data.HaunchLeft.tf), 1)).ToString
+                h_haunch_leftTextBox.Text = Math.Round(Connection.Data.HaunchLeft.h - Connection.Data.HaunchLeft.tf, 1).ToString
             Else
-                h_haunch_leftTextBox.Text = CDbl(Math.Round(CDbl(Connection.Data.HaunchLeft.h - Connection.Data.HaunchLeft.c), 1)).ToString
+                h_haunch_leftTextBox.Text = Math.Round(Connection.Data.HaunchLeft.h - Connection.Data.HaunchLeft.c, 1).ToString
             End If
         End With
         ' Pushes the text just written into the bound field, since setting Text in code does not
@@ -303,9 +303,9 @@ Partial Public Class Form1
         With Connection.Data
             RightHaunchControl.values.CopyTo(.HaunchRight)
             If .HaunchRight.Welded Then
-                h_haunch_rightTextBox.Text = CDbl(Math.Round(CDbl(Connection.Data.HaunchRight.h - Connection.Data.HaunchRight.tf), 1)).ToString
+                h_haunch_rightTextBox.Text = Math.Round(Connection.Data.HaunchRight.h - Connection.Data.HaunchRight.tf, 1).ToString
             Else
-                h_haunch_rightTextBox.Text = CDbl(Math.Round(CDbl(Connection.Data.HaunchRight.h - Connection.Data.HaunchRight.c), 1)).ToString
+                h_haunch_rightTextBox.Text = Math.Round(Connection.Data.HaunchRight.h - Connection.Data.HaunchRight.c, 1).ToString
             End If
         End With
         ' Same commit as on the left, for the right haunch height.
