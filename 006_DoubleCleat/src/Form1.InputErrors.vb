@@ -99,7 +99,7 @@ Partial Public Class Form1
 
 
         Dim AllErrors1, AllErrors2 As ArrayList
-        Dim TextAdd_Boltedp1, TextAd1_HText2 As String
+        Dim BeamErrorSuffix, ColumnErrorSuffix As String
 
         With Me.Connection.Data
 
@@ -163,23 +163,23 @@ Partial Public Class Form1
             End If
 
             If LanguageIsGreek Then
-                TextAdd_Boltedp1 = "[επί δοκού]"
+                BeamErrorSuffix = "[επί δοκού]"
             Else
-                TextAdd_Boltedp1 = "[on beam]"
+                BeamErrorSuffix = "[on beam]"
 
             End If
 
             If LanguageIsGreek Then
-                TextAd1_HText2 = "[επί υποστυλώματος]"
+                ColumnErrorSuffix = "[επί υποστυλώματος]"
             Else
-                TextAd1_HText2 = "[on column]"
+                ColumnErrorSuffix = "[on column]"
 
             End If
 
             For Each s As String In AllErrors1
 
                 If Me.Connection.BoltedConnectionOnBeam Then
-                    InputErrors1.Lines.Add(s & TextAdd_Boltedp1)
+                    InputErrors1.Lines.Add(s & BeamErrorSuffix)
                 Else
                     ' The weld check may add Nothing to the list, which must not appear as an
                     ' error line.
@@ -195,7 +195,7 @@ Partial Public Class Form1
             Next
 
             For Each s As String In AllErrors2
-                InputErrors1.Lines.Add(s & TextAd1_HText2)
+                InputErrors1.Lines.Add(s & ColumnErrorSuffix)
             Next
 
 
