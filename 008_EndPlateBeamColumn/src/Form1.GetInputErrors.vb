@@ -16,12 +16,12 @@ Partial Public Class Form1
     Private Sub GetInputErrors()
         'έλεγχος δεδομένων...
         Dim e2tonosDist, hBeamInclined, tfBeamInclined, e2Dist, MaxDist, pMax, MaxDistp1, pMin, MinDistp1, MirosKoxliou_e2, MirosKoxliou_e2tonos As Double
-        Dim delta1 As String
-        Dim delta2 As String
-        Dim delta3 As String
-        Dim delta4 As String
-        Dim delta5 As String
-        Dim delta6 As String
+        Dim errorSuffix1 As String
+        Dim errorSuffix2 As String
+        Dim errorSuffix3 As String
+        Dim errorSuffix4 As String
+        Dim errorSuffix5 As String
+        Dim errorSuffix6 As String
         Dim MinWidth, MinHeight, MaxWidth As Double
         Dim a3() As Double
 
@@ -59,15 +59,15 @@ Partial Public Class Form1
 
             'ανάμεσα στο έλασμα του κορμού του υποστυλώματος και στον κορμό
             If LanguageIsGreek Then
-                delta1 = "[μεταξύ κορμού υποστυλώματος και ενισχ. ελάσματος]"
+                errorSuffix1 = "[μεταξύ κορμού υποστυλώματος και ενισχ. ελάσματος]"
             Else
-                delta1 = "[column web-stiffener weld]"
+                errorSuffix1 = "[column web-stiffener weld]"
             End If
             ' The weld size is limited by the thinner of the two parts it joins. The side label in
-            ' delta1 is appended to the text that Check_weld returns.
+            ' errorSuffix1 is appended to the text that Check_weld returns.
             Dim errortext As String = Check_weld(.ast_web_col, Math.Min(.tst, .Column.tw), LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta1)
+                InputErrors1.Lines.Add(errortext & errorSuffix1)
             End If
 
             If .UseOfColumnWebPlates Then
@@ -75,12 +75,12 @@ Partial Public Class Form1
                 'ανάμεσα στις ενισχύσεις του κορμού του υποστυλώματος
                 errortext = Check_weld(.aColumnWebPlates, Math.Min(.ts, .Column.tw), LanguageIsGreek)
                 If LanguageIsGreek Then
-                    delta1 = "[μεταξύ ενισχ. ελάσματος και κορμού υποστυλώματος]"
+                    errorSuffix1 = "[μεταξύ ενισχ. ελάσματος και κορμού υποστυλώματος]"
                 Else
-                    delta1 = "[column web-web stiffener weld]"
+                    errorSuffix1 = "[column web-web stiffener weld]"
                 End If
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta1)
+                    InputErrors1.Lines.Add(errortext & errorSuffix1)
                 End If
 
                 'πλάτος πλάκας
@@ -359,13 +359,13 @@ Partial Public Class Form1
 
             ' These labels are reassigned for each side and appended to the texts returned by the
             ' shared check helpers.
-            If LanguageIsGreek Then : delta1 = "[e2 δεξιά]" : Else : delta1 = "[e2 right]" : End If
-            If LanguageIsGreek Then : delta2 = "[e2' δεξιά]" : Else : delta2 = "[e2' right]" : End If
-            If LanguageIsGreek Then : delta3 = "[μεταξύ κορμού δοκού-μετωπικής πλάκας δεξιά]" : Else : delta3 = "[beam web-endplate weld right]" : End If
-            If LanguageIsGreek Then : delta4 = "[μεταξύ πέλματος δοκού-μετωπικής πλάκας δεξιά]" : Else : delta4 = "[beam flange-endplate weld right]" : End If
-            If LanguageIsGreek Then : delta5 = "[μεταξύ δοκού-υποστηρίγματος δεξιά]" : Else : delta5 = "[beam haunch weld right]" : End If
+            If LanguageIsGreek Then : errorSuffix1 = "[e2 δεξιά]" : Else : errorSuffix1 = "[e2 right]" : End If
+            If LanguageIsGreek Then : errorSuffix2 = "[e2' δεξιά]" : Else : errorSuffix2 = "[e2' right]" : End If
+            If LanguageIsGreek Then : errorSuffix3 = "[μεταξύ κορμού δοκού-μετωπικής πλάκας δεξιά]" : Else : errorSuffix3 = "[beam web-endplate weld right]" : End If
+            If LanguageIsGreek Then : errorSuffix4 = "[μεταξύ πέλματος δοκού-μετωπικής πλάκας δεξιά]" : Else : errorSuffix4 = "[beam flange-endplate weld right]" : End If
+            If LanguageIsGreek Then : errorSuffix5 = "[μεταξύ δοκού-υποστηρίγματος δεξιά]" : Else : errorSuffix5 = "[beam haunch weld right]" : End If
 
-            If LanguageIsGreek Then : delta6 = "[δεξιά]" : Else : delta6 = "[right]" : End If
+            If LanguageIsGreek Then : errorSuffix6 = "[δεξιά]" : Else : errorSuffix6 = "[right]" : End If
 
             ' An inclined beam meets the end plate over a longer vertical length than its section
             ' depth. For example, h = 400 at 10° gives 400 / 0.9848 ≈ 406.2.
@@ -391,7 +391,7 @@ Partial Public Class Form1
             errortext = Check_e1(e2Dist, _
              .EndPlateRight.thickness, .BoltsRight.d0, LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta1)
+                InputErrors1.Lines.Add(errortext & errorSuffix1)
             End If
             ' e2' is taken from the lowest non-empty bolt group, using the same precedence in
             ' reverse.
@@ -406,35 +406,35 @@ Partial Public Class Form1
             errortext = Check_e1(e2tonosDist, _
            .EndPlateRight.thickness, .BoltsRight.d0, LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta2)
+                InputErrors1.Lines.Add(errortext & errorSuffix2)
             End If
 
             ' The beam web weld is limited by the thinner of the beam web and the end plate.
             errortext = Check_weld(.abp1_right, Math.Min(.BeamRight.tw, _
              .EndPlateRight.thickness), LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta3)
+                InputErrors1.Lines.Add(errortext & errorSuffix3)
             End If
             ' At this point .BeamRight.tf still holds the inclined value, so the flange weld limit
             ' uses the flange depth along the end plate.
             errortext = Check_weld(.abp2_right, Math.Min(.BeamRight.tf, _
              .EndPlateRight.thickness), LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta4)
+                InputErrors1.Lines.Add(errortext & errorSuffix4)
             End If
             ' The haunch weld is checked only when a right haunch exists.
             If .Haunch_right Then
                 errortext = Check_weld(.ah_fcol_right, Math.Min(.BeamRight.tf, _
                .HaunchRight.tw), LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta5)
+                    InputErrors1.Lines.Add(errortext & errorSuffix5)
                 End If
             End If
 
             errortext = Check_e2(.EndPlateRight.e1, _
              .EndPlateRight.thickness, .BoltsRight.d0, LanguageIsGreek)
             If Not errortext Is Nothing Then
-                InputErrors1.Lines.Add(errortext & delta6)
+                InputErrors1.Lines.Add(errortext & errorSuffix6)
             End If
 
 
@@ -583,13 +583,13 @@ Partial Public Class Form1
                 End If
 
                 ' These labels mark the left side for the same helper messages.
-                If LanguageIsGreek Then : delta1 = "[e2 αριστερά]" : Else : delta1 = "[e2 left]" : End If
-                If LanguageIsGreek Then : delta2 = "[e2' αριστερά]" : Else : delta2 = "[e2' left]" : End If
-                If LanguageIsGreek Then : delta3 = "[μεταξύ κορμού δοκού-μετωπικής πλάκας αριστερά]" : Else : delta3 = "[beam web-endplate weld left]" : End If
-                If LanguageIsGreek Then : delta4 = "[μεταξύ πέλματος δοκού-μετωπικής πλάκας αριστερά]" : Else : delta4 = "[beam flange-endplate weld left]" : End If
-                If LanguageIsGreek Then : delta5 = "[μεταξύ δοκού-υποστηρίγματος αριστερά]" : Else : delta5 = "[beam haunch weld left]" : End If
+                If LanguageIsGreek Then : errorSuffix1 = "[e2 αριστερά]" : Else : errorSuffix1 = "[e2 left]" : End If
+                If LanguageIsGreek Then : errorSuffix2 = "[e2' αριστερά]" : Else : errorSuffix2 = "[e2' left]" : End If
+                If LanguageIsGreek Then : errorSuffix3 = "[μεταξύ κορμού δοκού-μετωπικής πλάκας αριστερά]" : Else : errorSuffix3 = "[beam web-endplate weld left]" : End If
+                If LanguageIsGreek Then : errorSuffix4 = "[μεταξύ πέλματος δοκού-μετωπικής πλάκας αριστερά]" : Else : errorSuffix4 = "[beam flange-endplate weld left]" : End If
+                If LanguageIsGreek Then : errorSuffix5 = "[μεταξύ δοκού-υποστηρίγματος αριστερά]" : Else : errorSuffix5 = "[beam haunch weld left]" : End If
 
-                If LanguageIsGreek Then : delta6 = "[αριστερά]" : Else : delta6 = "[left]" : End If
+                If LanguageIsGreek Then : errorSuffix6 = "[αριστερά]" : Else : errorSuffix6 = "[left]" : End If
 
                 hBeamInclined = .BeamLeft.h / Math.Cos(Math.PI * .degrees_left / 180)
                 tfBeamInclined = .BeamLeft.tf / Math.Cos(Math.PI * .degrees_left / 180)
@@ -608,7 +608,7 @@ Partial Public Class Form1
                 errortext = Check_e1(e2Dist, _
                  .EndPlateLeft.thickness, .BoltsLeft.d0, LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta1)
+                    InputErrors1.Lines.Add(errortext & errorSuffix1)
                 End If
                 If .EndPlateLeft.RowsBelow >= 1 Then
                     e2tonosDist = .EndPlateLeft.e2tonosbelow
@@ -620,23 +620,23 @@ Partial Public Class Form1
                 errortext = Check_e1(e2tonosDist, _
                .EndPlateLeft.thickness, .BoltsLeft.d0, LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta2)
+                    InputErrors1.Lines.Add(errortext & errorSuffix2)
                 End If
                 errortext = Check_weld(.abp1_left, Math.Min(.BeamLeft.tw, _
                  .EndPlateLeft.thickness), LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta3)
+                    InputErrors1.Lines.Add(errortext & errorSuffix3)
                 End If
                 errortext = Check_weld(.abp2_left, Math.Min(.BeamLeft.tf, _
                  .EndPlateLeft.thickness), LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta4)
+                    InputErrors1.Lines.Add(errortext & errorSuffix4)
                 End If
                 If .Haunch_left Then
                     errortext = Check_weld(.ah_fcol_left, _
                      Math.Min(.BeamLeft.tf, .HaunchLeft.tw), LanguageIsGreek)
                     If Not errortext Is Nothing Then
-                        InputErrors1.Lines.Add(errortext & delta5)
+                        InputErrors1.Lines.Add(errortext & errorSuffix5)
                     End If
                 End If
 
@@ -645,7 +645,7 @@ Partial Public Class Form1
                 errortext = Check_e2(.EndPlateLeft.e1, _
                  .EndPlateLeft.thickness, .BoltsLeft.d0, LanguageIsGreek)
                 If Not errortext Is Nothing Then
-                    InputErrors1.Lines.Add(errortext & delta6)
+                    InputErrors1.Lines.Add(errortext & errorSuffix6)
                 End If
 
 
