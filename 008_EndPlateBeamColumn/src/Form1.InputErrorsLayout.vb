@@ -11,7 +11,7 @@ Partial Public Class Form1
 
 #Region "Form element position"
     Private Sub SetGroupBoxesPosition()
-        Dim GridWidth As Integer
+        Dim GapWidth As Integer
 
         DrawForm.Size = New System.Drawing.Size(Me.SplitContainer1.Panel2.Width - 30, Me.SplitContainer1.Panel2.Height - Me.LoadCasesGrid1.Height - 20)
         ' The drawing view is positioned from this form's own Location, so it has to be
@@ -23,12 +23,12 @@ Partial Public Class Form1
 
         ' The leftover width is always the 130 pixels reserved above, so the gap rounds to 43 (130
         ' / 3 = 43.33).
-        GridWidth = (Me.SplitContainer1.Panel2.Width - Me.LoadCasesGrid1.Width - Me.GroupBox2.Width) / 3
-        If GridWidth < 5 Then GridWidth = 5
+        GapWidth = (Me.SplitContainer1.Panel2.Width - Me.LoadCasesGrid1.Width - Me.GroupBox2.Width) / 3
+        If GapWidth < 5 Then GapWidth = 5
 
-        Me.LoadCasesGrid1.Location = New Point(GridWidth, Me.GroupBox1.Location.Y)
+        Me.LoadCasesGrid1.Location = New Point(GapWidth, Me.GroupBox1.Location.Y)
         ' GroupBox2 sits right of the grid, separated by the same gap and top-aligned with it.
-        Me.GroupBox2.Location = New Point(Me.LoadCasesGrid1.Location.X + Me.LoadCasesGrid1.Width + GridWidth, Me.LoadCasesGrid1.Location.Y)
+        Me.GroupBox2.Location = New Point(Me.LoadCasesGrid1.Location.X + Me.LoadCasesGrid1.Width + GapWidth, Me.LoadCasesGrid1.Location.Y)
 
 
         Me.TabControl2.Location = New Point(Me.Width - Me.SplitContainer1.Panel1.Width - Me.TabControl2.Width, Me.GroupBox2.Location.Y)
