@@ -24,16 +24,16 @@ Partial Public Class Form1
     ''' without adding anything, not even an empty block.
     ''' </summary>
     Private Sub VerDimLine(ByRef vDXF As DXFExport, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal text As String)
-        Dim dx1, dy1 As Double
+        Dim tickLength, endRadius As Double
         Dim data As DXFData
         ' spdata is declared As Object, so with Option Strict Off its X and Y assignments are
         ' late-bound on each DXFPoint.
         Dim spdata As Object
 
-        ' dx1 is the crosshair arm length and dy1 is both the circle radius and the fan radius.
+        ' tickLength is the crosshair arm length and endRadius is both the circle radius and the fan radius.
         ' With 10.2 and 6.1, each arm reaches 4.1 beyond the circle.
-        dx1 = 10.2
-        dy1 = 6.1
+        tickLength = 10.2
+        endRadius = 6.1
         ' This is an exact Double comparison. Two x values computed by different arithmetic can
         ' differ in the last bit, and then the whole dimension is silently skipped.
         If x1 = x2 Then
@@ -54,15 +54,15 @@ Partial Public Class Form1
             data.color = 2
             data.point.X = x1
             data.point.Y = y1
-            ' Both circles use dy1, the same radius as the yellow fan, so each outline surrounds
+            ' Both circles use endRadius, the same radius as the yellow fan, so each outline surrounds
             ' its filled disc.
-            data.radius = dy1
+            data.radius = endRadius
             vDXF.AddCircle(data)
             data.Clear()
             data.color = 2
             data.point.X = x2
             data.point.Y = y2
-            data.radius = dy1
+            data.radius = endRadius
             vDXF.AddCircle(data)
 
             ' Crosshair arms at the first point go left, right and down only. No separate up arm
@@ -71,7 +71,7 @@ Partial Public Class Form1
             data.color = 2
             data.point.X = x1
             data.point.Y = y1
-            data.point1.X = x1 - dx1
+            data.point1.X = x1 - tickLength
             data.point1.Y = y1
             vDXF.AddLine(data)
 
@@ -79,7 +79,7 @@ Partial Public Class Form1
             data.color = 2
             data.point.X = x1
             data.point.Y = y1
-            data.point1.X = x1 + dx1
+            data.point1.X = x1 + tickLength
             data.point1.Y = y1
             vDXF.AddLine(data)
 
@@ -88,7 +88,7 @@ Partial Public Class Form1
             data.point.X = x1
             data.point.Y = y1
             data.point1.X = x1
-            data.point1.Y = y1 - dx1
+            data.point1.Y = y1 - tickLength
             vDXF.AddLine(data)
 
             ' At the second point the arms go up, left and right, mirroring the first point. The
@@ -98,14 +98,14 @@ Partial Public Class Form1
             data.point.X = x2
             data.point.Y = y2
             data.point1.X = x2
-            data.point1.Y = y2 + dx1
+            data.point1.Y = y2 + tickLength
             vDXF.AddLine(data)
 
             data.Clear()
             data.color = 2
             data.point.X = x2
             data.point.Y = y2
-            data.point1.X = x2 - dx1
+            data.point1.X = x2 - tickLength
             data.point1.Y = y2
             vDXF.AddLine(data)
 
@@ -113,7 +113,7 @@ Partial Public Class Form1
             data.color = 2
             data.point.X = x2
             data.point.Y = y2
-            data.point1.X = x2 + dx1
+            data.point1.X = x2 + tickLength
             data.point1.Y = y2
             vDXF.AddLine(data)
 
@@ -155,15 +155,15 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1
-            spdata.Y = y1 + dy1
+            spdata.Y = y1 + endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            ' Only the Y values that use dy1 follow it. The X offsets (2, 4, 5.5) and the fixed
-            ' 2.5 are tuned for dy1 = 6.1, so the fan vertices sit within about 0.1 of that
-            ' circle: (-2, 5.8) is at radius 6.13 and (-5.5, 2.5) at 6.04. Changing dy1 alone
+            ' Only the Y values that use endRadius follow it. The X offsets (2, 4, 5.5) and the fixed
+            ' 2.5 are tuned for endRadius = 6.1, so the fan vertices sit within about 0.1 of that
+            ' circle: (-2, 5.8) is at radius 6.13 and (-5.5, 2.5) at 6.04. Changing endRadius alone
             ' leaves the fan no longer matching the circle.
             spdata.X = x1 - 2
-            spdata.Y = y1 + dy1 - 0.3
+            spdata.Y = y1 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -179,11 +179,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 2
-            spdata.Y = y1 + dy1 - 0.3
+            spdata.Y = y1 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 4
-            spdata.Y = y1 + dy1 - 1.6
+            spdata.Y = y1 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -199,7 +199,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 4
-            spdata.Y = y1 + dy1 - 1.6
+            spdata.Y = y1 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 5.5
@@ -222,7 +222,7 @@ Partial Public Class Form1
             spdata.Y = y1 + 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x1 - dy1
+            spdata.X = x1 - endRadius
             spdata.Y = y1
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -241,11 +241,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1
-            spdata.Y = y1 + dy1
+            spdata.Y = y1 + endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 2
-            spdata.Y = y1 + dy1 - 0.3
+            spdata.Y = y1 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -261,11 +261,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 2
-            spdata.Y = y1 + dy1 - 0.3
+            spdata.Y = y1 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 4
-            spdata.Y = y1 + dy1 - 1.6
+            spdata.Y = y1 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -281,7 +281,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 4
-            spdata.Y = y1 + dy1 - 1.6
+            spdata.Y = y1 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 5.5
@@ -304,7 +304,7 @@ Partial Public Class Form1
             spdata.Y = y1 + 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x1 + dy1
+            spdata.X = x1 + endRadius
             spdata.Y = y1
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -323,11 +323,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1
-            spdata.Y = y1 - dy1
+            spdata.Y = y1 - endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 2
-            spdata.Y = y1 - dy1 + 0.3
+            spdata.Y = y1 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -343,11 +343,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 2
-            spdata.Y = y1 - dy1 + 0.3
+            spdata.Y = y1 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 4
-            spdata.Y = y1 - dy1 + 1.6
+            spdata.Y = y1 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -363,7 +363,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 4
-            spdata.Y = y1 - dy1 + 1.6
+            spdata.Y = y1 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 - 5.5
@@ -386,7 +386,7 @@ Partial Public Class Form1
             spdata.Y = y1 - 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x1 - dy1
+            spdata.X = x1 - endRadius
             spdata.Y = y1
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -404,11 +404,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1
-            spdata.Y = y1 - dy1
+            spdata.Y = y1 - endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 2
-            spdata.Y = y1 - dy1 + 0.3
+            spdata.Y = y1 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -424,11 +424,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 2
-            spdata.Y = y1 - dy1 + 0.3
+            spdata.Y = y1 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 4
-            spdata.Y = y1 - dy1 + 1.6
+            spdata.Y = y1 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -444,7 +444,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 4
-            spdata.Y = y1 - dy1 + 1.6
+            spdata.Y = y1 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x1 + 5.5
@@ -467,7 +467,7 @@ Partial Public Class Form1
             spdata.Y = y1 - 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x1 + dy1
+            spdata.X = x1 + endRadius
             spdata.Y = y1
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -486,11 +486,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2
-            spdata.Y = y2 + dy1
+            spdata.Y = y2 + endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 2
-            spdata.Y = y2 + dy1 - 0.3
+            spdata.Y = y2 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -506,11 +506,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 2
-            spdata.Y = y2 + dy1 - 0.3
+            spdata.Y = y2 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 4
-            spdata.Y = y2 + dy1 - 1.6
+            spdata.Y = y2 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -526,7 +526,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 4
-            spdata.Y = y2 + dy1 - 1.6
+            spdata.Y = y2 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 5.5
@@ -549,7 +549,7 @@ Partial Public Class Form1
             spdata.Y = y2 + 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x2 - dy1
+            spdata.X = x2 - endRadius
             spdata.Y = y2
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -566,11 +566,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2
-            spdata.Y = y2 + dy1
+            spdata.Y = y2 + endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 2
-            spdata.Y = y2 + dy1 - 0.3
+            spdata.Y = y2 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -586,11 +586,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 2
-            spdata.Y = y2 + dy1 - 0.3
+            spdata.Y = y2 + endRadius - 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 4
-            spdata.Y = y2 + dy1 - 1.6
+            spdata.Y = y2 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -606,7 +606,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 4
-            spdata.Y = y2 + dy1 - 1.6
+            spdata.Y = y2 + endRadius - 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 5.5
@@ -629,7 +629,7 @@ Partial Public Class Form1
             spdata.Y = y2 + 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x2 + dy1
+            spdata.X = x2 + endRadius
             spdata.Y = y2
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -646,11 +646,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2
-            spdata.Y = y2 - dy1
+            spdata.Y = y2 - endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 2
-            spdata.Y = y2 - dy1 + 0.3
+            spdata.Y = y2 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -666,11 +666,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 2
-            spdata.Y = y2 - dy1 + 0.3
+            spdata.Y = y2 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 4
-            spdata.Y = y2 - dy1 + 1.6
+            spdata.Y = y2 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -686,7 +686,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 4
-            spdata.Y = y2 - dy1 + 1.6
+            spdata.Y = y2 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 - 5.5
@@ -709,7 +709,7 @@ Partial Public Class Form1
             spdata.Y = y2 - 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x2 - dy1
+            spdata.X = x2 - endRadius
             spdata.Y = y2
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
@@ -726,11 +726,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2
-            spdata.Y = y2 - dy1
+            spdata.Y = y2 - endRadius
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 2
-            spdata.Y = y2 - dy1 + 0.3
+            spdata.Y = y2 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -746,11 +746,11 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 2
-            spdata.Y = y2 - dy1 + 0.3
+            spdata.Y = y2 - endRadius + 0.3
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 4
-            spdata.Y = y2 - dy1 + 1.6
+            spdata.Y = y2 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
             vDXF.AddHatch(data)
@@ -766,7 +766,7 @@ Partial Public Class Form1
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 4
-            spdata.Y = y2 - dy1 + 1.6
+            spdata.Y = y2 - endRadius + 1.6
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
             spdata.X = x2 + 5.5
@@ -789,7 +789,7 @@ Partial Public Class Form1
             spdata.Y = y2 - 2.5
             CType(data.points(0), ArrayList).Add(spdata)
             spdata = New DXFPoint
-            spdata.X = x2 + dy1
+            spdata.X = x2 + endRadius
             spdata.Y = y2
             CType(data.points(0), ArrayList).Add(spdata)
             data.style = 0
