@@ -171,14 +171,14 @@ Partial Public Class Form1
             Exit Sub
         End If
         LoadCasesGrid1.SelectRow(SelectedLoadCaseRow)
-        Dim AllCombosPass As Boolean = False
+        Dim AnyComboFails As Boolean = False
         For Each output As EvlaVo.EndPlateBeamSplicesOutputs In Connection.Outputs
             If output.ComboFails = True Then
-                AllCombosPass = True
+                AnyComboFails = True
                 Exit For
             End If
         Next
-        FailureLabel.Visible = Not (AllCombosPass)
+        FailureLabel.Visible = Not (AnyComboFails)
 
         Dim SelectedOutput As EvlaVo.EndPlateBeamSplicesOutputs
         ' An out-of-range row ends the method silently. The boxes and the selected-case label then
