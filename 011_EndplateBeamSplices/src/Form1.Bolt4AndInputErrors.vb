@@ -378,8 +378,8 @@ Partial Public Class Form1
 
     Private Sub HideInputErrors()
         ShowErrors = False
-        ' Hiding starts Timer1 with time at 340, while ShowInputErrors starts it at 0.
-        time = 340
+        ' Hiding starts Timer1 with errorPanelWidth at 340, while ShowInputErrors starts it at 0.
+        errorPanelWidth = 340
         Timer1.Start()
         If LanguageIsGreek Then
             Me.TabControl2.TabPages(0).Text = "Σφάλματα"
@@ -392,7 +392,7 @@ Partial Public Class Form1
 
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Timer1.Start()
         ' While errors are shown, the tab label reads "X" in place of the error caption.
         Me.TabControl2.TabPages(0).Text = "X"

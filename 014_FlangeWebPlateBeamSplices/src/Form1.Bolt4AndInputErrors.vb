@@ -219,7 +219,7 @@ Partial Public Class Form1
     Private Sub HideInputErrors()
         ShowErrors = False
         ' Hiding starts the timer from 340 and showing starts it from 0.
-        time = 340
+        errorPanelWidth = 340
         Timer1.Start()
         If LanguageIsGreek = True Then
             TabControl2.TabPages.Item(0).Text = "Σφάλματα"
@@ -232,7 +232,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Timer1.Start()
         ' While the errors are shown, the tab caption becomes "X". The caption is set back to the
         ' language-specific title on hide.

@@ -19,7 +19,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Current width in px of the sliding errors tab, from 30 to 340.
     ''' </summary>
-    Private time As Integer
+    Private errorPanelWidth As Integer
     Private ShowErrors As Boolean
     Private HaspOK As Boolean = True
     Private DEMO As Boolean
@@ -667,21 +667,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If ShowErrors = True Then
-            time = time + 40
-            If time > 340 Then
-                time = 340
+            errorPanelWidth = errorPanelWidth + 40
+            If errorPanelWidth > 340 Then
+                errorPanelWidth = 340
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New System.Drawing.Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New System.Drawing.Size(errorPanelWidth, 160)
         Else
-            time = time - 40
-            If time < 30 Then
-                time = 30
+            errorPanelWidth = errorPanelWidth - 40
+            If errorPanelWidth < 30 Then
+                errorPanelWidth = 30
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New System.Drawing.Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New System.Drawing.Size(errorPanelWidth, 160)
         End If
     End Sub
 
