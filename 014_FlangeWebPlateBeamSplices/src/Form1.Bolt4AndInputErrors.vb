@@ -81,10 +81,10 @@ Partial Public Class Form1
         Dim label_flange As String
         Dim label_web As String
 
-        Dim s_col_str_flange As Double
-        Dim s_row_str_flange As Double
         Dim s_col_str_web As Double
         Dim s_row_str_web As Double
+        Dim s_col_str_flange As Double
+        Dim s_row_str_flange As Double
         Dim s As String
 
         Dim d As EvlaVo.FlangeWebPlatesBeamsData = CType(Connection.Data, EvlaVo.FlangeWebPlatesBeamsData)
@@ -95,41 +95,41 @@ Partial Public Class Form1
         If d.WebPlate.Columns > 1 Then
             ' Bolt pitch is the width left after both edge distances, split over Columns - 1 gaps.
             ' Example: width 200, e1 40, e1tonos 40, 3 columns gives 60.
-            s_col_str_flange = (d.WebPlate.width - d.WebPlate.e1 - d.WebPlate.e1tonos) / (d.WebPlate.Columns - 1)
+            s_col_str_web = (d.WebPlate.width - d.WebPlate.e1 - d.WebPlate.e1tonos) / (d.WebPlate.Columns - 1)
         Else
             ' With a single column, or none, there is no pitch, so a huge value keeps any spacing
             ' check from failing. The Columns > 1 flag passed below also tells the check.
-            s_col_str_flange = 10000000000.0
-        End If
-
-        If d.WebPlate.Rows > 1 Then
-            s_row_str_flange = (d.WebPlate.height - d.WebPlate.e2 - d.WebPlate.e2tonos) / (d.WebPlate.Rows - 1)
-        Else
-            s_row_str_flange = 10000000000.0
-        End If
-
-
-        If d.FlangePlate.Columns > 1 Then
-            s_col_str_web = (d.FlangePlate.width - d.FlangePlate.e1 - d.FlangePlate.e1tonos) / (d.FlangePlate.Columns - 1)
-        Else
             s_col_str_web = 10000000000.0
         End If
 
-        If d.FlangePlate.Rows > 1 Then
-            s_row_str_web = (d.FlangePlate.height - d.FlangePlate.e2 - d.FlangePlate.e2tonos) / (d.FlangePlate.Rows - 1)
+        If d.WebPlate.Rows > 1 Then
+            s_row_str_web = (d.WebPlate.height - d.WebPlate.e2 - d.WebPlate.e2tonos) / (d.WebPlate.Rows - 1)
         Else
             s_row_str_web = 10000000000.0
         End If
 
+
+        If d.FlangePlate.Columns > 1 Then
+            s_col_str_flange = (d.FlangePlate.width - d.FlangePlate.e1 - d.FlangePlate.e1tonos) / (d.FlangePlate.Columns - 1)
+        Else
+            s_col_str_flange = 10000000000.0
+        End If
+
+        If d.FlangePlate.Rows > 1 Then
+            s_row_str_flange = (d.FlangePlate.height - d.FlangePlate.e2 - d.FlangePlate.e2tonos) / (d.FlangePlate.Rows - 1)
+        Else
+            s_row_str_flange = 10000000000.0
+        End If
+
         ' Half the gap between the beams is added to e1tonos before the edge distance is checked.
         s_errorsWeb = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(d.WebPlate.e1, d.WebPlate.e1tonos + d.gap / 2, d.WebPlate.e2, d.WebPlate.e2tonos,
-                                                        s_col_str_flange, s_row_str_flange,
+                                                        s_col_str_web, s_row_str_web,
                                                         d.WebBolts.d, d.WebBolts.d0,
                                                         d.WebPlate.thickness, LanguageIsGreek,
                                                         d.WebPlate.Columns > 1, d.WebPlate.Rows > 1, True)
 
         s_errorsFlange = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(d.FlangePlate.e1, d.FlangePlate.e1tonos + d.gap / 2, d.FlangePlate.e2, d.FlangePlate.e2tonos,
-                                                        s_col_str_web, s_row_str_web,
+                                                        s_col_str_flange, s_row_str_flange,
                                                         d.FlangeBolts.d, d.FlangeBolts.d0,
                                                         d.FlangePlate.thickness, LanguageIsGreek,
                                                         d.FlangePlate.Columns > 1, d.FlangePlate.Rows > 1, True)
