@@ -87,7 +87,7 @@ Partial Public Class Form1
         Dim s_row_str_flange As Double
         Dim s As String
 
-        Dim d As EvlaVo.FlangeWebPlatesBeamsData = CType(Connection.Data, EvlaVo.FlangeWebPlatesBeamsData)
+        Dim d As EvlaVo.FlangeWebPlatesBeamsData = Connection.Data
 
         InputErrors1.Lines = New ArrayList
         InputErrors1.Lines.Clear()
