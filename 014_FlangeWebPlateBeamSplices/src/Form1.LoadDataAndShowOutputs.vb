@@ -96,15 +96,15 @@ Partial Public Class Form1
         LoadCasesGrid1.SelectRow(SelectedLoadCaseRow)
 
         ' FailureLabel is visible only when no output row fails.
-        Dim b As Boolean = False
+        Dim anyComboFails As Boolean = False
         Dim row As FlangeWebPlatesBeamsOutputs
         For Each row In Connection.Outputs
             If row.ComboFails Then
-                b = True
+                anyComboFails = True
                 Exit For
             End If
         Next
-        FailureLabel.Visible = Not b
+        FailureLabel.Visible = Not anyComboFails
 
         ' Any exception while fetching the row, such as a row number of 0 or one past the end of
         ' Outputs, ends the method. The boxes then keep whatever they showed before.
