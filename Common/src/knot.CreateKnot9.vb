@@ -24,7 +24,7 @@ Partial Module knot
         Dim cylo As Glu.GLUquadric
         Dim f1, f2, f3, f4, G, G2, delta, s As Object
         Dim m1, m2, m3, m4 As Single
-        Dim LRHS, LCHS, LTUBE, LTHICK, LU As Boolean
+        Dim LRHS, LANGLE, LTUBE, LTHICK, LU As Boolean
 
         ' The cast runs before glNewList, so a connection of another type throws
         ' InvalidCastException without leaving a list open.
@@ -83,10 +83,10 @@ Partial Module knot
             BraceTF = .Brace.tf / 1000
             ThreadLength = .t / 1000
             Width = .Plate.width / 1000
-            ' LCHS is set for either angle flag and LU for either channel flag. Each block tests
+            ' LANGLE is set for either angle flag and LU for either channel flag. Each block tests
             ' these flags in its own fixed order. When none is set, that block draws nothing but
             ' still applies its own translations.
-            LCHS = (.Brace.L Or .Brace.L2)
+            LANGLE = (.Brace.L Or .Brace.L2)
             LU = (.Brace.U Or .Brace.U2)
             LRHS = .Brace.RHS
             LTUBE = .Brace.CHS
@@ -123,9 +123,9 @@ Partial Module knot
             Gl.glTranslatef(Thickness / 2, 0, 0)
 
             ' Each branch draws the upper members, steps CB down z and draws the lower members.
-            ' For LCHS and LU one member goes on each side, Thickness apart. The hollow sections
+            ' For LANGLE and LU one member goes on each side, Thickness apart. The hollow sections
             ' are drawn once per level, moved to one side by their own half width.
-            If LCHS Then
+            If LANGLE Then
                 ' These members are passed BraceLen − 0.01, while the braces below are passed the
                 ' full BraceLen.
                 Lsec1(BraceLen - 0.01, BraceBF, BraceT, CB)
@@ -184,7 +184,7 @@ Partial Module knot
                 ' The second member sits BraceLen·tan|AngleA| + CB + BraceLen/cos|AngleA| further
                 ' down z from the first. BraceLen/cos|AngleA| is the depth BraceLen measured along
                 ' the slanted plane. With BraceLen 0.2, AngleA 30 and CB 0.3 that is 0.1155 + 0.3
-                ' + 0.2309 = 0.6464. The LCHS, LRHS and LTUBE branches repeat this same
+                ' + 0.2309 = 0.6464. The LANGLE, LRHS and LTUBE branches repeat this same
                 ' expression, and the load arrow below is placed from it. A change here has to be
                 ' made in all of them or the members drift apart.
                 Gl.glTranslatef(0, 0, -(2 * (BraceLen / 2) * Math.Sin(Math.Abs(AngleA) * Math.PI / 180) / Math.Cos(Math.Abs(AngleA) * Math.PI / 180) + CB + BraceLen / Math.Cos(Math.Abs(AngleA) * Math.PI / 180)))
@@ -192,7 +192,7 @@ Partial Module knot
                 Gl.glTranslatef(Thickness, 0, 0)
                 Usec1(BraceLen, BraceBF, BraceTF, BraceTW, CB)
 
-            ElseIf LCHS Then
+            ElseIf LANGLE Then
 
                 Gl.glRotatef(AngleA, 1, 0, 0)
                 Gl.glTranslatef(Thickness / 2, 0, BraceLen / 2 * Math.Sin(Math.Abs(AngleA) * Math.PI / 180) / Math.Cos(Math.Abs(AngleA) * Math.PI / 180))
@@ -208,7 +208,7 @@ Partial Module knot
             ElseIf LRHS Then
 
                 Gl.glRotatef(AngleA, 1, 0, 0)
-                ' The hollow sections get no x shift here. The LU and LCHS branches instead start
+                ' The hollow sections get no x shift here. The LU and LANGLE branches instead start
                 ' at +Thickness/2 and step −Thickness to reach the other side.
                 Gl.glTranslatef(0, 0, BraceLen / 2 * Math.Sin(Math.Abs(AngleA) * Math.PI / 180) / Math.Cos(Math.Abs(AngleA) * Math.PI / 180))
                 tubo(BraceLen, BraceBF, BraceTF, BraceTW, CB)
@@ -267,7 +267,7 @@ Partial Module knot
             'Weld in plane 1
             Gl.glPushMatrix()
             ' The weld frame repeats the brace frame's half-depth move, rotation and tan shift. It
-            ' takes the LU/LCHS x offset of Thickness/2 for every section type, so the box spans x
+            ' takes the LU/LANGLE x offset of Thickness/2 for every section type, so the box spans x
             ' from Thickness/2 to −Thickness/2.
             Gl.glTranslatef(0, 0, BraceLen / 2)
             Gl.glRotatef(AngleA, 1, 0, 0)
@@ -343,7 +343,7 @@ Partial Module knot
             ' drawn. If no section flag is set, delta keeps whatever value it had, which on the
             ' first plane is Nothing.
             If (L > 1) Then
-                If (LCHS) Then
+                If (LANGLE) Then
                     ' Each section leaves a different clear depth for the bolt rows. The angle
                     ' removes one BraceT, channels and RHS remove two BraceTF, and CHS removes two
                     ' BraceT. Both end distances m3 and m4 come off as well. Example: BraceLen
@@ -364,12 +364,12 @@ Partial Module knot
                 ' the loop on the first pass, before any matrix is pushed.
                 If .WeldedConnection Then Exit For
                 Gl.glPushMatrix()
-                ' Rows run from the −y side toward +y. For LCHS the first row is m3 in from
+                ' Rows run from the −y side toward +y. For LANGLE the first row is m3 in from
                 ' −BraceLen/2, and the last lands at BraceLen/2 − BraceT − m4. With the example
                 ' values the rows are at −0.07, −0.005 and 0.06. The LU and LRHS rows use D2 and
                 ' the LTUBE rows use D1, which makes them symmetric: with BraceTF 0.01 they fall
                 ' at −0.06, 0 and 0.06.
-                If (LCHS) Then
+                If (LANGLE) Then
                     Gl.glTranslatef(-m1, -((BraceLen / 2 - m3) - s), -DC - BraceT)  'Apo panw os kato se kathe stadio prostithete to delta
                 ElseIf (LU) Then
                     Gl.glTranslatef(-m1, -((D2 - m3) - s), -DC - BraceTW)  'Apo panw os kato se kathe stadio prostithete to delta
@@ -385,7 +385,7 @@ Partial Module knot
                 Gl.glColor3f((0.6), (0.6), (0.7))
                 ' The shank runs through every ply plus DC on each side. The ply stack is the full
                 ' diameter for LTUBE, BraceBF for LRHS, and two flange or leg thicknesses plus the
-                ' plate for LU and LCHS. With BraceT 0.01, Thickness 0.01 and DC 0.04, an LCHS
+                ' plate for LU and LANGLE. With BraceT 0.01, Thickness 0.01 and DC 0.04, an LANGLE
                 ' shank is 0.11 long.
                 If (LTUBE) Then
                     Glu.gluCylinder(cylo, f2, f2, BraceLen + 2 * DC, 32, 32)
@@ -393,7 +393,7 @@ Partial Module knot
                     Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                 ElseIf (LU) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                 End If
                 ' Step back from the ply face by the nut and washer thickness, so that both finish
@@ -415,7 +415,7 @@ Partial Module knot
                 Glu.gluDisk(cylo, f2, DD1, 32, 32)                 'Washer
                 ' Skip the washer and the whole ply stack to reach the far ply face. This step has
                 ' to match the ply thickness used for the shank length above, or the far washer
-                ' and nut end up off the shank. In the LCHS example the far washer spans 0.070 to
+                ' and nut end up off the shank. In the LANGLE example the far washer spans 0.070 to
                 ' 0.073 and the far nut 0.073 to 0.083.
                 If (LTUBE) Then
                     Gl.glTranslatef(0, 0, TW + BraceLen)
@@ -423,7 +423,7 @@ Partial Module knot
                     Gl.glTranslatef(0, 0, TW + BraceBF)
                 ElseIf (LU) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                 End If
                 Gl.glColor3f((0.5), (0.5), (0.5))
@@ -445,7 +445,7 @@ Partial Module knot
 
                 'Bolt number 2
                 Gl.glPushMatrix()
-                If (LCHS) Then
+                If (LANGLE) Then
                     ' Bolt 2 is the column at the far edge, m2 in from −Width, while bolt 1 is m1
                     ' in from 0.
                     Gl.glTranslatef(-Width + m2, -((BraceLen / 2 - m3) - s), -DC - BraceT)
@@ -465,7 +465,7 @@ Partial Module knot
                     Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                 ElseIf (LU) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                 End If
                 Gl.glTranslatef(0, 0, DC - TW - TN)
@@ -484,7 +484,7 @@ Partial Module knot
                     Gl.glTranslatef(0, 0, TW + BraceBF)
                 ElseIf (LU) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                 End If
                 Gl.glColor3f((0.5), (0.5), (0.5))
@@ -520,7 +520,7 @@ Partial Module knot
                     Gl.glPushMatrix()
 
                     'Intermediate bolts
-                    If (LCHS) Then
+                    If (LANGLE) Then
                         Gl.glTranslatef(-m1 - f3, -((BraceLen / 2 - m3) - s), -DC - BraceT)
                     ElseIf (LU) Then
                         Gl.glTranslatef(-m1 - f3, -((D2 - m3) - s), -DC - BraceTF)
@@ -538,7 +538,7 @@ Partial Module knot
                         Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                     ElseIf (LU) Then
                         Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                    ElseIf (LCHS) Then
+                    ElseIf (LANGLE) Then
                         Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                     End If
                     Gl.glTranslatef(0, 0, DC - TW - TN)
@@ -557,7 +557,7 @@ Partial Module knot
                         Gl.glTranslatef(0, 0, TW + BraceBF)
                     ElseIf (LU) Then
                         Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                    ElseIf (LCHS) Then
+                    ElseIf (LANGLE) Then
                         Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                     End If
                     Gl.glColor3f((0.5), (0.5), (0.5))
@@ -591,7 +591,7 @@ Partial Module knot
             Gl.glTranslatef(2 * (BraceLen / 2) * Math.Sin(Math.Abs(AngleA) * Math.PI / 180) / Math.Cos(Math.Abs(AngleA) * Math.PI / 180) + BraceLen / Math.Cos(Math.Abs(AngleA) * Math.PI / 180), 0, 0)
 
             If (L > 1) Then
-                If (LCHS) Then
+                If (LANGLE) Then
                     delta = (BraceLen - BraceT - m3 - m4) / (L - 1)
                 ElseIf (LU Or LRHS) Then
                     delta = (BraceLen - 2 * BraceTF - m3 - m4) / (L - 1)
@@ -605,7 +605,7 @@ Partial Module knot
             For i = 1 To L
                 If .WeldedConnection Then Exit For
                 Gl.glPushMatrix()
-                If (LCHS) Then
+                If (LANGLE) Then
                     ' In this plane the column x positions are mirrored: bolt 1 is at +m1, bolt 2
                     ' at Width − m2, and the intermediate columns at m1 + f4.
                     Gl.glTranslatef(m1, -((BraceLen / 2 - m3) - s), -DC - BraceT)  'Apo panw os kato se kathe stadio prostithete to delta
@@ -625,7 +625,7 @@ Partial Module knot
                     Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                 ElseIf (LU) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                 End If
                 Gl.glTranslatef(0, 0, DC - TW - TN)
@@ -644,7 +644,7 @@ Partial Module knot
                     Gl.glTranslatef(0, 0, TW + BraceBF)
                 ElseIf (LU) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                 End If
                 Gl.glColor3f((0.5), (0.5), (0.5))
@@ -664,7 +664,7 @@ Partial Module knot
 
                 'Bolt number 2
                 Gl.glPushMatrix()
-                If (LCHS) Then
+                If (LANGLE) Then
                     Gl.glTranslatef(Width - m2, -((BraceLen / 2 - m3) - s), -DC - BraceT)
                 ElseIf (LU) Then
                     Gl.glTranslatef(Width - m2, -((D2 - m3) - s), -DC - BraceTW)
@@ -682,7 +682,7 @@ Partial Module knot
                     Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                 ElseIf (LU) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                 End If
                 Gl.glTranslatef(0, 0, DC - TW - TN)
@@ -701,7 +701,7 @@ Partial Module knot
                     Gl.glTranslatef(0, 0, TW + BraceBF)
                 ElseIf (LU) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                ElseIf (LCHS) Then
+                ElseIf (LANGLE) Then
                     Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                 End If
                 Gl.glColor3f((0.5), (0.5), (0.5))
@@ -731,7 +731,7 @@ Partial Module knot
                     Gl.glPushMatrix()
 
                     'Intermediate bolts
-                    If (LCHS) Then
+                    If (LANGLE) Then
                         Gl.glTranslatef(m1 + f4, -((BraceLen / 2 - m3) - s), -DC - BraceT)
                     ElseIf (LU) Then
                         Gl.glTranslatef(m1 + f4, -((D2 - m3) - s), -DC - BraceTF)
@@ -749,7 +749,7 @@ Partial Module knot
                         Glu.gluCylinder(cylo, f2, f2, BraceBF + 2 * DC, 32, 32)
                     ElseIf (LU) Then
                         Glu.gluCylinder(cylo, f2, f2, 2 * BraceTW + 2 * DC + Thickness, 32, 32)
-                    ElseIf (LCHS) Then
+                    ElseIf (LANGLE) Then
                         Glu.gluCylinder(cylo, f2, f2, 2 * BraceT + 2 * DC + Thickness, 32, 32)
                     End If
                     Gl.glTranslatef(0, 0, DC - TW - TN)
@@ -768,7 +768,7 @@ Partial Module knot
                         Gl.glTranslatef(0, 0, TW + BraceBF)
                     ElseIf (LU) Then
                         Gl.glTranslatef(0, 0, TW + 2 * BraceTW + Thickness)
-                    ElseIf (LCHS) Then
+                    ElseIf (LANGLE) Then
                         Gl.glTranslatef(0, 0, TW + 2 * BraceT + Thickness)
                     End If
                     Gl.glColor3f((0.5), (0.5), (0.5))
@@ -1095,7 +1095,7 @@ Partial Module knot
                 End If
             End If
 
-            If (LCHS) Then
+            If (LANGLE) Then
                 If AngleA > 0 Then
                     Gl.glPushMatrix()
                     ' The angle wedges follow the channel ones, with BraceT in place of BraceTW
@@ -1328,7 +1328,7 @@ Partial Module knot
                 End If
             End If
 
-            ' Only the LU, LCHS and LRHS sections get end wedges here. The hollow section is
+            ' Only the LU, LANGLE and LRHS sections get end wedges here. The hollow section is
             ' shifted by −BraceBF/2 so it is centred on x = 0. Its wedges are drawn once per end,
             ' on four walls at x = 0, BraceTW, BraceBF − BraceTW and BraceBF, with no repeated set
             ' at −Thickness.
