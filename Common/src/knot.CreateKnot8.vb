@@ -39,7 +39,7 @@ Partial Module knot
         Dim tangertoedge As Single
         Dim plate_thickness As Single
         Dim LinearOffset, Plate_width As Single
-        Dim loilianga As Integer
+        Dim brace_angle As Integer
         Dim Ulips, Rhs, Chs As Boolean
         Dim Lips As Boolean
         Dim Lips2 As Boolean
@@ -122,7 +122,7 @@ Partial Module knot
         ' If Angle carries a fraction, this Integer assignment rounds it to nearest, with halves
         ' going to even. The gusset cut, LinearOffset and both brace rotations use this
         ' whole-degree value, while beam_tangent above uses the exact angle.
-        loilianga = ConnData.Angle
+        brace_angle = ConnData.Angle
         brace_depth = ConnData.Brace.t / 1000.0
 
         '-------------------------------------
@@ -445,11 +445,11 @@ Partial Module knot
 
         ' Shift along the brace axis, applied to both braces and, through them, to every bolt. The
         ' formula is √(T1² + (T2 − H·cos a)² − H²/4) − Plate_width, with T1 = beam_tangent1, T2 =
-        ' beam_tangent2, H = brace_height + 2c and a = loilianga. For example, T1 0.4, T2 0.4, H
+        ' beam_tangent2, H = brace_height + 2c and a = brace_angle. For example, T1 0.4, T2 0.4, H
         ' 0.22, a 45 and plate width 0.2 give √(0.16 + 0.0597 − 0.0121) − 0.2 ≈ 0.256. If the
         ' argument of the root goes negative, the result is NaN, and so is every position built on
         ' it.
-        LinearOffset = Math.Sqrt(beam_tangent1 ^ 2 + (beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)) ^ 2 - (brace_height + 2 * c) ^ 2 / 4) - Plate_width
+        LinearOffset = Math.Sqrt(beam_tangent1 ^ 2 + (beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)) ^ 2 - (brace_height + 2 * c) ^ 2 / 4) - Plate_width
 
         ' Moves onto the underside of the bottom flange and centres the plate on the web plane.
         ' With faces drawn at x = 0 and x = −plate_thickness, the plate spans ±plate_thickness/2
@@ -465,8 +465,8 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(0, 0, 0)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(0, 0, -beam_tangent1)
         Gl.glEnd()
 
@@ -474,38 +474,38 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(-plate_thickness, 0, 0)
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, -beam_tangent1)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.5, 0.6)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, 0, -beam_tangent1)
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, -beam_tangent1)
         Gl.glEnd()
 
-        ' The first side leans by −loilianga about x and the second side by +loilianga, mirroring
+        ' The first side leans by −brace_angle about x and the second side by +brace_angle, mirroring
         ' the braces about z = 0.
-        Gl.glRotatef(-loilianga, 1, 0, 0)
+        Gl.glRotatef(-brace_angle, 1, 0, 0)
 
         ' Angles and channels hang off the plate faces. The optional first section is drawn on the
         ' x = 0 face, then the origin steps to the x = −plate_thickness face for the section that
@@ -874,8 +874,8 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(0, 0, 0)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(0, 0, beam_tangent1)
         Gl.glEnd()
 
@@ -883,36 +883,36 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(-plate_thickness, 0, 0)
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, beam_tangent1)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.5, 0.6)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, 0, beam_tangent1)
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, beam_tangent1)
         Gl.glEnd()
 
-        Gl.glRotatef(loilianga, 1, 0, 0)
+        Gl.glRotatef(brace_angle, 1, 0, 0)
 
         If Lips Then
             Gl.glTranslatef(0, 0, LinearOffset)
