@@ -23,7 +23,7 @@ Partial Module knot
 
         Dim radangle, tanangle, cosangle, sinangle As Double
         Dim beam_D, beam_tangent As Double
-        Dim nuts2note, c As Single
+        Dim bolt_projection, c As Single
 
         Dim column_flange_thickness, beam_flange_thickness, brace_flange_thickness As Single
         Dim beam_height, column_height As Single
@@ -116,7 +116,7 @@ Partial Module knot
         column_nut_thickness = ConnData.Bolts.dn / 1000.0
         ' Fixed 0.04 m added on each side of the clamped thickness. The first washer sits this far
         ' out and the sleeve is lengthened by twice this.
-        nuts2note = 0.04
+        bolt_projection = 0.04
         column_nut_diameter = ConnData.Bolts.dn / 1000.0
         column_bolt_thickness = ConnData.Bolts.tn / 1000.0
         ' If Angle carries a fraction, this Integer assignment rounds it to nearest, with halves
@@ -588,39 +588,39 @@ Partial Module knot
                 ' The −tangertoedge cancels the extra −tangertoedge in this side's brace
                 ' translation. After the 90° turn this bolt therefore sits at −(LinearOffset + e1)
                 ' along the brace axis, mirroring +(LinearOffset + e1) on the second side.
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
             ' A washer disk marks the start of the assembly. A sleeve of washer radius then covers
-            ' the clamped thickness plus nuts2note on each side. That thickness is the full tube
+            ' the clamped thickness plus bolt_projection on each side. That thickness is the full tube
             ' depth for CHS and RHS, and both section thicknesses plus the plate for channels and
             ' angles.
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            ' From the first washer, the moves below are nuts2note − L − tn, +tn, +L + gap, +L,
-            ' +tn and nuts2note − L − tn, for a net of gap + 2·nuts2note. Here L is bolt_length,
+            ' From the first washer, the moves below are bolt_projection − L − tn, +tn, +L + gap, +L,
+            ' +tn and bolt_projection − L − tn, for a net of gap + 2·bolt_projection. Here L is bolt_length,
             ' tn is the nut height and gap is the per-section advance further down. The closing
             ' washer lands at the far end of the sleeve when that net equals the sleeve length;
             ' for a 0.2 m CHS both are 0.2 + 0.08 = 0.28 m.
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             ' Six slices make the nut and its cap hexagonal.
@@ -671,7 +671,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -684,13 +684,13 @@ Partial Module knot
             ' The last bolt sits e1tonos in from the far end of the plate width, measured from the
             ' same origin as the first bolt.
             If Lips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -698,16 +698,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -752,7 +752,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -778,13 +778,13 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If Lips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_flange_thickness)
+                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
                 ElseIf Rhs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_height / 2)
+                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
                 End If
 
                 Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -792,16 +792,16 @@ Partial Module knot
 
                 Gl.glColor3f(0.6, 0.6, 0.7)
                 If Chs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
                 ElseIf Rhs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
                 ElseIf Ulips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 ElseIf Lips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
                 Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -846,7 +846,7 @@ Partial Module knot
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -973,13 +973,13 @@ Partial Module knot
             If Lips Then
                 ' There is no tangertoedge term here because this side's brace was shifted by
                 ' LinearOffset alone; the position mirrors the first side's first bolt.
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -987,16 +987,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1041,7 +1041,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1053,13 +1053,13 @@ Partial Module knot
             If Lips Then
                 ' Mirror of the first side's last bolt: −(Plate_width − e1tonos) here against
                 ' −tangertoedge + Plate_width − e1tonos there.
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -1067,16 +1067,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1121,7 +1121,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1144,13 +1144,13 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If Lips Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_flange_thickness)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
                 ElseIf Rhs Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_height / 2)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
                 End If
 
                 Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -1158,16 +1158,16 @@ Partial Module knot
 
                 Gl.glColor3f(0.6, 0.6, 0.7)
                 If Chs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
                 ElseIf Rhs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
                 ElseIf Ulips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 ElseIf Lips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
                 Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1212,7 +1212,7 @@ Partial Module knot
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
