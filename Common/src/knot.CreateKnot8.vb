@@ -36,7 +36,7 @@ Partial Module knot
         Dim bolt_rows, bolt_columns As Integer
         Dim column_nut_thickness, column_nut_diameter As Single
         Dim brace_height, brace_width, brace_depth As Single
-        Dim tangertoedge As Single
+        Dim brace_length As Single
         Dim plate_thickness As Single
         Dim LinearOffset, Plate_width As Single
         Dim brace_angle As Integer
@@ -142,7 +142,7 @@ Partial Module knot
         brace_width = ConnData.Brace.b / 1000.0
         ' Fixed 0.3 m passed to every section routine. The first side's brace is shifted by it in
         ' addition to LinearOffset, and that side's bolt positions subtract it back out.
-        tangertoedge = 0.3
+        brace_length = 0.3
         brace_web_thickness = ConnData.Brace.tw / 1000.0
         brace_flange_thickness = ConnData.Brace.tf / 1000.0
         ' Pads the brace depth on each side in the gusset cut and LinearOffset, giving H =
@@ -511,25 +511,25 @@ Partial Module knot
         ' x = 0 face, then the origin steps to the x = −plate_thickness face for the section that
         ' is always drawn. Tubes are centred on the plate mid-plane instead.
         If Lips Then
-            Gl.glTranslatef(0, 0, -tangertoedge - LinearOffset)
+            Gl.glTranslatef(0, 0, -brace_length - LinearOffset)
             If Lips2 Then
-                Lsec1(brace_height, brace_width, brace_depth, tangertoedge)
+                Lsec1(brace_height, brace_width, brace_depth, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Lsec2(brace_height, brace_width, brace_depth, tangertoedge)
+            Lsec2(brace_height, brace_width, brace_depth, brace_length)
         ElseIf Rhs Then
-            Gl.glTranslatef(-plate_thickness / 2, 0, -tangertoedge - LinearOffset)
-            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Gl.glTranslatef(-plate_thickness / 2, 0, -brace_length - LinearOffset)
+            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         ElseIf Chs Then
-            Gl.glTranslatef(-plate_thickness / 2, 0, -tangertoedge - LinearOffset)
-            Osec(brace_height / 2, brace_depth, tangertoedge, q)
+            Gl.glTranslatef(-plate_thickness / 2, 0, -brace_length - LinearOffset)
+            Osec(brace_height / 2, brace_depth, brace_length, q)
         ElseIf Ulips Then
-            Gl.glTranslatef(0, 0, -tangertoedge - LinearOffset)
+            Gl.glTranslatef(0, 0, -brace_length - LinearOffset)
             If Lips2 Then
-                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         End If
 
         'load arrow
@@ -585,16 +585,16 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If Lips Then
-                ' The −tangertoedge cancels the extra −tangertoedge in this side's brace
+                ' The −brace_length cancels the extra −brace_length in this side's brace
                 ' translation. After the 90° turn this bolt therefore sits at −(LinearOffset + e1)
                 ' along the brace axis, mirroring +(LinearOffset + e1) on the second side.
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -684,13 +684,13 @@ Partial Module knot
             ' The last bolt sits e1tonos in from the far end of the plate width, measured from the
             ' same origin as the first bolt.
             If Lips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -778,13 +778,13 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If Lips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
                 ElseIf Rhs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
                 End If
 
                 Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -917,31 +917,31 @@ Partial Module knot
         If Lips Then
             Gl.glTranslatef(0, 0, LinearOffset)
             If Lips2 Then
-                Lsec1(brace_height, brace_width, brace_depth, tangertoedge)
+                Lsec1(brace_height, brace_width, brace_depth, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Lsec2(brace_height, brace_width, brace_depth, tangertoedge)
+            Lsec2(brace_height, brace_width, brace_depth, brace_length)
         ElseIf Rhs Then
             Gl.glTranslatef(-plate_thickness / 2, 0, LinearOffset)
-            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         ElseIf Chs Then
             Gl.glTranslatef(-plate_thickness / 2, 0, LinearOffset)
-            Osec(brace_height / 2, brace_depth, tangertoedge, q)
+            Osec(brace_height / 2, brace_depth, brace_length, q)
         ElseIf Ulips Then
             Gl.glTranslatef(0, 0, LinearOffset)
             If Lips2 Then
-                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         End If
 
         'load arrow
         If loads Then
             Gl.glPushMatrix()
-            ' Mirror of the first arrow. The shaft runs from tangertoedge + 0.05 over 0.2, then
+            ' Mirror of the first arrow. The shaft runs from brace_length + 0.05 over 0.2, then
             ' the cone narrows from 0.03 to a tip 0.05 further out.
-            Gl.glTranslatef(0, 0, tangertoedge + 0.05)
+            Gl.glTranslatef(0, 0, brace_length + 0.05)
             Gl.glColor3f(0, 1, 0)
             Glu.gluCylinder(q, 0.01, 0.01, 0.2, 32, 32)
             Gl.glTranslatef(0, 0, 0.2)
@@ -971,7 +971,7 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If Lips Then
-                ' There is no tangertoedge term here because this side's brace was shifted by
+                ' There is no brace_length term here because this side's brace was shifted by
                 ' LinearOffset alone; the position mirrors the first side's first bolt.
                 Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
@@ -1052,7 +1052,7 @@ Partial Module knot
 
             If Lips Then
                 ' Mirror of the first side's last bolt: −(Plate_width − e1tonos) here against
-                ' −tangertoedge + Plate_width − e1tonos there.
+                ' −brace_length + Plate_width − e1tonos there.
                 Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
                 Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
