@@ -23,7 +23,7 @@ Partial Module knot
         Dim u, v As Single
         Dim h_c, h_w, b1, b2, h1cop As Single
         Dim t_c, col_flange, h_beamtotal, h_coltotal As Single
-        Dim g3, p2, tw, col_width As Single
+        Dim g3, p2, tw, col_web As Single
         Dim r3, dv, dn, r1, r2, boltLength As Single
         Dim TwoSides, boltedOnBeam As Boolean
         Dim quad1 As Glu.GLUquadric
@@ -58,7 +58,7 @@ Partial Module knot
         g3 = 0.6
         p2 = 0.8
         tw = CSng(bcd.Beam.tw / 1000)
-        col_width = CSng(bcd.Column.tw / 1000)
+        col_web = CSng(bcd.Column.tw / 1000)
         u = CSng(bcd.Beam.b / 1000)
         v = CSng(bcd.Column.b / 1000)
         ' Beam bolt edge distances as used below: BoltDistX from the cleat toe, x1 from its heel,
@@ -101,7 +101,7 @@ Partial Module knot
         tw2 = tw / 2
         ' v1 is half the column web thickness (Column.tw), v2 is half the beam width and b2col is
         ' half the column width.
-        v1 = col_width / 2
+        v1 = col_web / 2
         v2 = u / 2
         b2col = v / 2
         ' headRadius is half of Bolts.dw.
@@ -1212,10 +1212,10 @@ Partial Module knot
             Gl.glPushMatrix()
 
             ' When the beam meets the column web, the back bolts sit behind the web, so the depth
-            ' becomes col_width instead of the flange thickness. Once set, col_flange keeps this
+            ' becomes col_web instead of the flange thickness. Once set, col_flange keeps this
             ' value for all later bolts; the column itself was drawn earlier from the data value.
             If TwoSides Then
-                col_flange = col_width
+                col_flange = col_web
             End If
 
             Gl.glTranslatef(h1col, CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
@@ -1261,7 +1261,7 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If TwoSides Then
-                col_flange = col_width
+                col_flange = col_web
             End If
 
             Gl.glTranslatef(b2 - b1col, CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
@@ -1307,7 +1307,7 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If TwoSides Then
-                col_flange = col_width
+                col_flange = col_web
             End If
 
             Gl.glTranslatef(-(b2 + tw + 2 * h_c - b1col), CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
@@ -1353,7 +1353,7 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If TwoSides Then
-                col_flange = col_width
+                col_flange = col_web
             End If
 
             Gl.glTranslatef(-(tw + h1col + 2 * h_c), CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
@@ -1414,7 +1414,7 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If TwoSides Then
-                    col_flange = col_width
+                    col_flange = col_web
                 End If
 
                 Gl.glTranslatef(CSng(h1col + colOffsetCol), CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
@@ -1459,7 +1459,7 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If TwoSides Then
-                    col_flange = col_width
+                    col_flange = col_web
                 End If
 
                 Gl.glTranslatef(CSng(-(2 * h_c + tw + h1col + colOffsetCol)), CSng(cleatHalfL - e2nos - rowOffsetCol), -col_flange)
