@@ -342,7 +342,7 @@ Partial Public Class TaoForm
         Gl.glRotatef(z, 0.0F, 0.0F, 1.0F)
         ' Only display list 1 is drawn, so each model builder has to compile its geometry under
         ' that id.
-        Gl.glCallList(1)
+        Gl.glCallList(KnotDisplayList)
         Gl.glFlush()
 
     End Sub

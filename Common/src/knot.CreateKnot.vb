@@ -13,7 +13,7 @@ Partial Module knot
     ''' run along +z (second beam) and -z (first beam), falling away from the plates at degrees.
     ''' </summary>
     Public Sub CreateKnot(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         Dim Data As EndPlateBeamSplicesData = CType(connection, EndPlateBeamSplicesConnection).Data
 

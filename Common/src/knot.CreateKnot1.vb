@@ -12,7 +12,7 @@ Partial Module knot
     ''' </summary>
     Public Sub CreateKnot1(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
 
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         With CType(connection, EvlaVo.ColumnBasePlateConnection).Data
 

@@ -14,7 +14,7 @@ Partial Module knot
         ' GL_COMPILE records the GL calls below without executing them, and reusing id 1
         ' replaces whatever list 1 held before. The GLU quadric object is created immediately;
         ' only the GL commands the GLU calls emit are recorded.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         ' CType throws an InvalidCastException if connection is not a BeamOnBeamConnection, so
         ' this routine serves only that connection type.

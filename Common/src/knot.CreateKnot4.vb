@@ -12,7 +12,7 @@ Partial Module knot
         ' GL_COMPILE records the calls below without drawing them and replaces whatever list 1
         ' held, so nothing reaches the screen until glCallList(1). Every push below is popped
         ' before glEndList, so calling the list leaves the caller's matrix as it found it.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         Dim k, k1 As Integer
         ' The t counts are rows and the n counts are bolts per row, as read from Rows and Columns

@@ -52,7 +52,7 @@ Partial Module knot
 
         ' GL_COMPILE records the commands below without running them. List 1 is replaced on each
         ' call and is shown later by calling that list.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
         ' connection must hold a BeamColumnPlateConnection; CType throws InvalidCastException
         ' otherwise.
         D = CType(connection, BeamColumnPlateConnection).Data

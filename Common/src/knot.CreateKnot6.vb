@@ -14,7 +14,7 @@ Partial Module knot
     Public Sub CreateKnot6(ByVal ScalingFactor1 As Integer, ByVal ScalingFactor2 As Integer, ByVal Radius1 As Single, ByVal Radius2 As Single, ByVal Radius3 As Single)
         ' Compiles into list 1 without executing it, so each call replaces whatever list 1 held
         ' before. Everything drawn up to glEndList belongs to that list.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         Dim i, j As Integer
         Dim rowsProjSag, colsProjSag As Integer

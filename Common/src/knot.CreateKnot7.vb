@@ -19,7 +19,7 @@ Partial Module knot
         Dim Data As EvlaVo.BracingData = CType(connection, EvlaVo.BracingConnection).Data
         ' Everything up to glEndList is recorded into display list 1, not drawn now. Compiling
         ' again replaces what list 1 held. Quadric calls are stored as the geometry they generate.
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
         'parameters [m]
 

@@ -18,7 +18,7 @@ Partial Module knot
         Dim ConnData As BracingData = CType(connection, BracingConnection).Data
 
         '--------------------------
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
         '--------------------------
 
         Dim radangle, tanangle, cosangle, sinangle As Double

@@ -35,7 +35,7 @@ Partial Module knot
             ' replaces any earlier list 1 and draws nothing now. An exception thrown before
             ' glEndList leaves compilation open, and the next glNewList then raises
             ' GL_INVALID_OPERATION.
-            Gl.glNewList(1, Gl.GL_COMPILE)
+            Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
 
             ' L is the number of bolt rows along y and c the number of columns across the plate
             ' width. Zero rows draws no bolts.
