@@ -38,10 +38,10 @@ Partial Module knot
 
         ' CType throws InvalidCastException if connection holds any other connection type.
         bcd = CType(connection, EvlaVo.BeamColumnDoubleCleatConnection).Data
-        tBoltsOnBeam = CInt(bcd.BoltsOnBeam.Rows)
-        nBoltsOnBeam = CInt(bcd.BoltsOnBeam.Columns)
-        tBoltsOnColumn = CInt(bcd.BoltsOnColumn.Rows)
-        nBoltsOnColumn = CInt(bcd.BoltsOnColumn.Columns)
+        tBoltsOnBeam = bcd.BoltsOnBeam.Rows
+        nBoltsOnBeam = bcd.BoltsOnBeam.Columns
+        tBoltsOnColumn = bcd.BoltsOnColumn.Rows
+        nBoltsOnColumn = bcd.BoltsOnColumn.Columns
         ' h_c and h_w both come from LegChannel.t, so both legs get the same thickness. b1 is the
         ' beam-side leg width, b2 the column-side one, and h1cop the cleat height.
         h_c = CSng(bcd.LegChannel.t / 1000)
