@@ -48,15 +48,9 @@ Partial Module knot
         Dim K, I1, R1, R2, R3, Q2, P2, R4x, half_web
         Dim nut_radius
 
-        '-------------------------------------
-        ' MODIFIED APPLICATION START 3
-        '-------------------------------------
         Dim i, col As Integer
         Dim yspacing, yoffset
         Dim xspacing, xoffset, xspacing2, xoffset2
-        '-------------------------------------
-        ' MODIFIED APPLICATION END 3
-        '-------------------------------------
 
         '********************************************************************************************************************************
         'Connection
@@ -125,9 +119,6 @@ Partial Module knot
         brace_angle = ConnData.Angle
         brace_depth = ConnData.Brace.t / 1000.0
 
-        '-------------------------------------
-        ' MODIFIED APPLICATION START 3
-        '-------------------------------------
         If ConnData.Brace.CHS Then
             brace_height = ConnData.Brace.d / 1000.0
         ElseIf ConnData.Brace.U Or ConnData.Brace.U2 Or ConnData.Brace.L Or ConnData.Brace.L2 Then
@@ -135,9 +126,6 @@ Partial Module knot
         Else
             brace_height = ConnData.Brace.h / 1000.0
         End If
-        '-------------------------------------
-        ' MODIFIED APPLICATION END 3
-        '-------------------------------------
 
         brace_width = ConnData.Brace.b / 1000.0
         ' Fixed 0.3 m passed to every section routine. The first side's brace is shifted by it in
