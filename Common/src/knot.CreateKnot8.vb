@@ -18,12 +18,12 @@ Partial Module knot
         Dim ConnData As BracingData = CType(connection, BracingConnection).Data
 
         '--------------------------
-        Gl.glNewList(1, Gl.GL_COMPILE)
+        Gl.glNewList(KnotDisplayList, Gl.GL_COMPILE)
         '--------------------------
 
         Dim radangle, tanangle, cosangle, sinangle As Double
         Dim beam_D, beam_tangent As Double
-        Dim nuts2note, c As Single
+        Dim bolt_projection, c As Single
 
         Dim column_flange_thickness, beam_flange_thickness, brace_flange_thickness As Single
         Dim beam_height, column_height As Single
@@ -36,10 +36,10 @@ Partial Module knot
         Dim bolt_rows, bolt_columns As Integer
         Dim column_nut_thickness, column_nut_diameter As Single
         Dim brace_height, brace_width, brace_depth As Single
-        Dim tangertoedge As Single
+        Dim brace_length As Single
         Dim plate_thickness As Single
         Dim LinearOffset, Plate_width As Single
-        Dim loilianga As Integer
+        Dim brace_angle As Integer
         Dim Ulips, Rhs, Chs As Boolean
         Dim Lips As Boolean
         Dim Lips2 As Boolean
@@ -48,15 +48,9 @@ Partial Module knot
         Dim K, I1, R1, R2, R3, Q2, P2, R4x, half_web
         Dim nut_radius
 
-        '-------------------------------------
-        ' MODIFIED APPLICATION START 3
-        '-------------------------------------
         Dim i, col As Integer
         Dim yspacing, yoffset
         Dim xspacing, xoffset, xspacing2, xoffset2
-        '-------------------------------------
-        ' MODIFIED APPLICATION END 3
-        '-------------------------------------
 
         '********************************************************************************************************************************
         'Connection
@@ -116,18 +110,15 @@ Partial Module knot
         column_nut_thickness = ConnData.Bolts.dn / 1000.0
         ' Fixed 0.04 m added on each side of the clamped thickness. The first washer sits this far
         ' out and the sleeve is lengthened by twice this.
-        nuts2note = 0.04
+        bolt_projection = 0.04
         column_nut_diameter = ConnData.Bolts.dn / 1000.0
         column_bolt_thickness = ConnData.Bolts.tn / 1000.0
         ' If Angle carries a fraction, this Integer assignment rounds it to nearest, with halves
         ' going to even. The gusset cut, LinearOffset and both brace rotations use this
         ' whole-degree value, while beam_tangent above uses the exact angle.
-        loilianga = ConnData.Angle
+        brace_angle = ConnData.Angle
         brace_depth = ConnData.Brace.t / 1000.0
 
-        '-------------------------------------
-        ' MODIFIED APPLICATION START 3
-        '-------------------------------------
         If ConnData.Brace.CHS Then
             brace_height = ConnData.Brace.d / 1000.0
         ElseIf ConnData.Brace.U Or ConnData.Brace.U2 Or ConnData.Brace.L Or ConnData.Brace.L2 Then
@@ -135,14 +126,11 @@ Partial Module knot
         Else
             brace_height = ConnData.Brace.h / 1000.0
         End If
-        '-------------------------------------
-        ' MODIFIED APPLICATION END 3
-        '-------------------------------------
 
         brace_width = ConnData.Brace.b / 1000.0
         ' Fixed 0.3 m passed to every section routine. The first side's brace is shifted by it in
         ' addition to LinearOffset, and that side's bolt positions subtract it back out.
-        tangertoedge = 0.3
+        brace_length = 0.3
         brace_web_thickness = ConnData.Brace.tw / 1000.0
         brace_flange_thickness = ConnData.Brace.tf / 1000.0
         ' Pads the brace depth on each side in the gusset cut and LinearOffset, giving H =
@@ -445,11 +433,11 @@ Partial Module knot
 
         ' Shift along the brace axis, applied to both braces and, through them, to every bolt. The
         ' formula is √(T1² + (T2 − H·cos a)² − H²/4) − Plate_width, with T1 = beam_tangent1, T2 =
-        ' beam_tangent2, H = brace_height + 2c and a = loilianga. For example, T1 0.4, T2 0.4, H
+        ' beam_tangent2, H = brace_height + 2c and a = brace_angle. For example, T1 0.4, T2 0.4, H
         ' 0.22, a 45 and plate width 0.2 give √(0.16 + 0.0597 − 0.0121) − 0.2 ≈ 0.256. If the
         ' argument of the root goes negative, the result is NaN, and so is every position built on
         ' it.
-        LinearOffset = Math.Sqrt(beam_tangent1 ^ 2 + (beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)) ^ 2 - (brace_height + 2 * c) ^ 2 / 4) - Plate_width
+        LinearOffset = Math.Sqrt(beam_tangent1 ^ 2 + (beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)) ^ 2 - (brace_height + 2 * c) ^ 2 / 4) - Plate_width
 
         ' Moves onto the underside of the bottom flange and centres the plate on the web plane.
         ' With faces drawn at x = 0 and x = −plate_thickness, the plate spans ±plate_thickness/2
@@ -465,8 +453,8 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(0, 0, 0)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(0, 0, -beam_tangent1)
         Gl.glEnd()
 
@@ -474,62 +462,62 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(-plate_thickness, 0, 0)
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, -beam_tangent1)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.5, 0.6)
-        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, -(beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0)))
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, 0, -beam_tangent1)
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), -beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, -beam_tangent1)
         Gl.glEnd()
 
-        ' The first side leans by −loilianga about x and the second side by +loilianga, mirroring
+        ' The first side leans by −brace_angle about x and the second side by +brace_angle, mirroring
         ' the braces about z = 0.
-        Gl.glRotatef(-loilianga, 1, 0, 0)
+        Gl.glRotatef(-brace_angle, 1, 0, 0)
 
         ' Angles and channels hang off the plate faces. The optional first section is drawn on the
         ' x = 0 face, then the origin steps to the x = −plate_thickness face for the section that
         ' is always drawn. Tubes are centred on the plate mid-plane instead.
         If Lips Then
-            Gl.glTranslatef(0, 0, -tangertoedge - LinearOffset)
+            Gl.glTranslatef(0, 0, -brace_length - LinearOffset)
             If Lips2 Then
-                Lsec1(brace_height, brace_width, brace_depth, tangertoedge)
+                Lsec1(brace_height, brace_width, brace_depth, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Lsec2(brace_height, brace_width, brace_depth, tangertoedge)
+            Lsec2(brace_height, brace_width, brace_depth, brace_length)
         ElseIf Rhs Then
-            Gl.glTranslatef(-plate_thickness / 2, 0, -tangertoedge - LinearOffset)
-            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Gl.glTranslatef(-plate_thickness / 2, 0, -brace_length - LinearOffset)
+            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         ElseIf Chs Then
-            Gl.glTranslatef(-plate_thickness / 2, 0, -tangertoedge - LinearOffset)
-            Osec(brace_height / 2, brace_depth, tangertoedge, q)
+            Gl.glTranslatef(-plate_thickness / 2, 0, -brace_length - LinearOffset)
+            Osec(brace_height / 2, brace_depth, brace_length, q)
         ElseIf Ulips Then
-            Gl.glTranslatef(0, 0, -tangertoedge - LinearOffset)
+            Gl.glTranslatef(0, 0, -brace_length - LinearOffset)
             If Lips2 Then
-                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         End If
 
         'load arrow
@@ -585,42 +573,42 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If Lips Then
-                ' The −tangertoedge cancels the extra −tangertoedge in this side's brace
+                ' The −brace_length cancels the extra −brace_length in this side's brace
                 ' translation. After the 90° turn this bolt therefore sits at −(LinearOffset + e1)
                 ' along the brace axis, mirroring +(LinearOffset + e1) on the second side.
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-brace_length + plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
             ' A washer disk marks the start of the assembly. A sleeve of washer radius then covers
-            ' the clamped thickness plus nuts2note on each side. That thickness is the full tube
+            ' the clamped thickness plus bolt_projection on each side. That thickness is the full tube
             ' depth for CHS and RHS, and both section thicknesses plus the plate for channels and
             ' angles.
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            ' From the first washer, the moves below are nuts2note − L − tn, +tn, +L + gap, +L,
-            ' +tn and nuts2note − L − tn, for a net of gap + 2·nuts2note. Here L is bolt_length,
+            ' From the first washer, the moves below are bolt_projection − L − tn, +tn, +L + gap, +L,
+            ' +tn and bolt_projection − L − tn, for a net of gap + 2·bolt_projection. Here L is bolt_length,
             ' tn is the nut height and gap is the per-section advance further down. The closing
             ' washer lands at the far end of the sleeve when that net equals the sleeve length;
             ' for a 0.2 m CHS both are 0.2 + 0.08 = 0.28 m.
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             ' Six slices make the nut and its cap hexagonal.
@@ -671,7 +659,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -684,13 +672,13 @@ Partial Module knot
             ' The last bolt sits e1tonos in from the far end of the plate width, measured from the
             ' same origin as the first bolt.
             If Lips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-tangertoedge + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-brace_length + Plate_width - plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -698,16 +686,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -752,7 +740,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -778,13 +766,13 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If Lips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_flange_thickness)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
                 ElseIf Rhs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
-                    Gl.glTranslatef(-tangertoedge + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_height / 2)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
                 End If
 
                 Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -792,16 +780,16 @@ Partial Module knot
 
                 Gl.glColor3f(0.6, 0.6, 0.7)
                 If Chs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
                 ElseIf Rhs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
                 ElseIf Ulips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 ElseIf Lips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
                 Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -846,7 +834,7 @@ Partial Module knot
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -874,8 +862,8 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(0, 0, 0)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(0, 0, beam_tangent1)
         Gl.glEnd()
 
@@ -883,65 +871,65 @@ Partial Module knot
         Gl.glColor3f(0, 0.3, 0.4)
         Gl.glVertex3f(-plate_thickness, 0, 0)
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, beam_tangent1)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, -beam_tangent2, 0)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
         Gl.glVertex3f(-plate_thickness, -beam_tangent2, 0)
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.5, 0.6)
-        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(loilianga * Math.PI / 180.0))
+        Gl.glVertex3f(0, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -beam_tangent2, beam_tangent1 - (brace_height + 2 * c) * Math.Sin(brace_angle * Math.PI / 180.0))
         Gl.glEnd()
 
         Gl.glBegin(Gl.GL_POLYGON)
         Gl.glColor3f(0, 0.4, 0.5)
         Gl.glVertex3f(0, 0, beam_tangent1)
-        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
-        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(loilianga * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(0, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
+        Gl.glVertex3f(-plate_thickness, -(beam_tangent2 - (brace_height + 2 * c) * Math.Cos(brace_angle * Math.PI / 180.0)), beam_tangent1)
         Gl.glVertex3f(-plate_thickness, 0, beam_tangent1)
         Gl.glEnd()
 
-        Gl.glRotatef(loilianga, 1, 0, 0)
+        Gl.glRotatef(brace_angle, 1, 0, 0)
 
         If Lips Then
             Gl.glTranslatef(0, 0, LinearOffset)
             If Lips2 Then
-                Lsec1(brace_height, brace_width, brace_depth, tangertoedge)
+                Lsec1(brace_height, brace_width, brace_depth, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Lsec2(brace_height, brace_width, brace_depth, tangertoedge)
+            Lsec2(brace_height, brace_width, brace_depth, brace_length)
         ElseIf Rhs Then
             Gl.glTranslatef(-plate_thickness / 2, 0, LinearOffset)
-            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            tubo(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         ElseIf Chs Then
             Gl.glTranslatef(-plate_thickness / 2, 0, LinearOffset)
-            Osec(brace_height / 2, brace_depth, tangertoedge, q)
+            Osec(brace_height / 2, brace_depth, brace_length, q)
         ElseIf Ulips Then
             Gl.glTranslatef(0, 0, LinearOffset)
             If Lips2 Then
-                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+                Usec1(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
             End If
             Gl.glTranslatef(-plate_thickness, 0, 0)
-            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, tangertoedge)
+            Usec2(brace_height, brace_width, brace_flange_thickness, brace_web_thickness, brace_length)
         End If
 
         'load arrow
         If loads Then
             Gl.glPushMatrix()
-            ' Mirror of the first arrow. The shaft runs from tangertoedge + 0.05 over 0.2, then
+            ' Mirror of the first arrow. The shaft runs from brace_length + 0.05 over 0.2, then
             ' the cone narrows from 0.03 to a tip 0.05 further out.
-            Gl.glTranslatef(0, 0, tangertoedge + 0.05)
+            Gl.glTranslatef(0, 0, brace_length + 0.05)
             Gl.glColor3f(0, 1, 0)
             Glu.gluCylinder(q, 0.01, 0.01, 0.2, 32, 32)
             Gl.glTranslatef(0, 0, 0.2)
@@ -971,15 +959,15 @@ Partial Module knot
             Gl.glPushMatrix()
 
             If Lips Then
-                ' There is no tangertoedge term here because this side's brace was shifted by
+                ' There is no brace_length term here because this side's brace was shifted by
                 ' LinearOffset alone; the position mirrors the first side's first bolt.
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-plate_to_column_edge_distance, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -987,16 +975,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1041,7 +1029,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1052,14 +1040,14 @@ Partial Module knot
 
             If Lips Then
                 ' Mirror of the first side's last bolt: −(Plate_width − e1tonos) here against
-                ' −tangertoedge + Plate_width − e1tonos there.
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                ' −brace_length + Plate_width − e1tonos there.
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
             ElseIf Ulips Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_web_thickness)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
             ElseIf Rhs Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
             ElseIf Chs Then
-                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - nuts2note)
+                Gl.glTranslatef(-Plate_width + plate_to_column_edge_distance_notched, -(R3 - plate_to_beam_edge_distance - yoffset), -brace_height / 2 - bolt_projection)
             End If
 
             Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -1067,16 +1055,16 @@ Partial Module knot
 
             Gl.glColor3f(0.6, 0.6, 0.7)
             If Chs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
             ElseIf Rhs Then
-                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
             ElseIf Ulips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             ElseIf Lips Then
-                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1121,7 +1109,7 @@ Partial Module knot
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1144,13 +1132,13 @@ Partial Module knot
                 Gl.glPushMatrix()
 
                 If Lips Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_depth)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_flange_thickness)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
                 ElseIf Rhs Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - nuts2note)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -nuts2note - brace_height / 2)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_height / 2)
                 End If
 
                 Gl.glColor3f(0.7, 0.7, 0.8) 'washer
@@ -1158,16 +1146,16 @@ Partial Module knot
 
                 Gl.glColor3f(0.6, 0.6, 0.7)
                 If Chs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_height + 2 * bolt_projection, 32, 32)
                 ElseIf Rhs Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * nuts2note, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_width + 2 * bolt_projection, 32, 32)
                 ElseIf Ulips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_web_thickness * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 ElseIf Lips Then
-                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * nuts2note + plate_thickness, 32, 32)
+                    Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
                 Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
@@ -1212,7 +1200,7 @@ Partial Module knot
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, nuts2note - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
