@@ -428,23 +428,23 @@ Public Class BracingMDB_Exporter
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).BraceTensionCapacity
                         ' Weld strengths are stored multiplied by 100, while their capacities are
                         ' stored as they are. A strength of 0.85 is written to the table as 85.
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_col * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_col * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_1_col
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_col * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_col * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_1_col
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_beam * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_beam * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_1_beam
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_beam * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_beam * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_1_beam
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_2 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_2 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_2
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_2 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_2 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_2
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_3 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_3 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_3
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_3 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_3 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_3
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).WeldStrength_nobolts * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).WeldStrength_nobolts * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).WeldCapacity_nobolts
                         ' ComboFails is written to the [Fails] column.
                         .Add("", OleDbType.Boolean).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).ComboFails
@@ -477,23 +477,23 @@ Public Class BracingMDB_Exporter
                         .Add("", OleDbType.Boolean).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).DuctileBoltsFailure
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).BraceTensionStrength
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).BraceTensionCapacity
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_col * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_col * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_1_col
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_col * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_col * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_1_col
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_beam * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_1_beam * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_1_beam
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_beam * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_1_beam * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_1_beam
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_2 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_2 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_2
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_2 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_2 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_2
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_3 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldStrength_3 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).EqualStressWeldCapacity_3
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_3 * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldStrength_3 * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).NormalStressWeldCapacity_3
-                        .Add("", OleDbType.Double).Value = CDbl(DirectCast(values.Outputs.Item(i), BracingOutputs).WeldStrength_nobolts * 100)
+                        .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).WeldStrength_nobolts * 100
                         .Add("", OleDbType.Double).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).WeldCapacity_nobolts
                         .Add("", OleDbType.Boolean).Value = DirectCast(values.Outputs.Item(i), BracingOutputs).ComboFails
                     End With
