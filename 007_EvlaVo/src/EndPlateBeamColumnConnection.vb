@@ -321,17 +321,15 @@ Imports UILibrary
                     so = .Stiffener_over
                     sb = .Stiffener_below
                     If NegativeMoment_left Then
-                        ' CInt(True) is -1 and CBool(-1) is True, so passing the flag through an
-                        ' Integer keeps its value.
-                        Dim temp4 As Integer = CInt(.Stiffener_over)
+                        Dim temp4 As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = CBool(temp4)
+                        .Stiffener_below = temp4
                     End If
                     SolveleftConnection()
                     If NegativeMoment_left Then
-                        Dim temp4 As Integer = CInt(.Stiffener_over)
+                        Dim temp4 As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = CBool(temp4)
+                        .Stiffener_below = temp4
                     End If
                     'Now that the solveleft is ended, return .dist_st_fbeam to its original value.
                     .dist_st_fbeam = tempdist_st_fbeam
