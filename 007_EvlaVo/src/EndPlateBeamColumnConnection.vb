@@ -321,15 +321,15 @@ Imports UILibrary
                     so = .Stiffener_over
                     sb = .Stiffener_below
                     If NegativeMoment_left Then
-                        Dim temp4 As Boolean = .Stiffener_over
+                        Dim exchb As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = temp4
+                        .Stiffener_below = exchb
                     End If
                     SolveleftConnection()
                     If NegativeMoment_left Then
-                        Dim temp4 As Boolean = .Stiffener_over
+                        Dim exchb As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = temp4
+                        .Stiffener_below = exchb
                     End If
                     'Now that the solveleft is ended, return .dist_st_fbeam to its original value.
                     .dist_st_fbeam = tempdist_st_fbeam
