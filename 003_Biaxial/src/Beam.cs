@@ -259,8 +259,7 @@ namespace Biaxial
             }
             double z3 = z[i - 1];
             double y3 = y[i - 1];
-            double val = y3 * z2 - z3 * y2;
-            return val;
+            return y3 * z2 - z3 * y2;
         }
     }
 }

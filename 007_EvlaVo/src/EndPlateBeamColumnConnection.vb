@@ -3016,10 +3016,8 @@ Imports UILibrary
         If row = 1 Then
             Return distances(1) - distances(0)
         End If
-        Dim pLast As Double
         If row = totalRows Then
-            pLast = (distances(row - 1) - distances(row - 2)) / 2
-            Return pLast
+            Return (distances(row - 1) - distances(row - 2)) / 2
         End If
         Dim pBelow As Double = (distances(row) - distances(row - 1)) / 2
         Dim pAbove As Double = (distances(row - 1) - distances(row - 2)) / 2

@@ -162,8 +162,7 @@ namespace FileLoaders.Libs.Sections
                         throw new Exception("Unsupported units for Euro.pro file");
                 }
 
-                int loopTo = CountShape;
-                for (Index = 1; Index <= loopTo; Index++)
+                for (Index = 1; Index <= CountShape; Index++)
                 {
                     ShapeItem = new SectionType();
                     
