@@ -1792,8 +1792,8 @@ Public Class ColumnBasePlateConnection
             B_Nw1 = VForWeldNz / (2 * hx * aw)
             B_Vw1 = VForWeldNy / (2 * bash * aflange)
             ' Combined weld stress; the utilisation is this value over Welds_Strength.
-            Dim etwtr As Double = Math.Sqrt(B_M_pw1 ^ 2 + 3 * (B_Nw1 ^ 2 + B_Vw1 ^ 2))
-            Out.WeldsBetweenPlateAndColumn_Capacity = Math.Abs(etwtr / Out.Welds_Strength)
+            Dim combinedWeldStress As Double = Math.Sqrt(B_M_pw1 ^ 2 + 3 * (B_Nw1 ^ 2 + B_Vw1 ^ 2))
+            Out.WeldsBetweenPlateAndColumn_Capacity = Math.Abs(combinedWeldStress / Out.Welds_Strength)
 
             If .UseOfStiffeners_yy Then
                 B_M_pw1 = Math.Abs(MomentForWeldNyStiffeners / Slepidazz) + Math.Abs(MomentForWeldNzStiffeneryyPart / Ilepidaforvedy) + _
