@@ -152,16 +152,13 @@ Public Class Form1
             Next
 
             If (bDrawNMy) Then
-                Dim tmpPointF As PointF
-
                 Dim polyline As New Drawing2D.GraphicsPath
                 Dim ik As Integer = 1
                 Dim tempPointF As PointF
                 For Each tempPointF In Curve1
-                    tmpPointF = tempPointF
                     ' ik is one ahead of the tested point's index, so each tested point opens a
                     ' segment to the next one. The last point opens none.
-                    If IsNumeric(tmpPointF.X) And IsNumeric(tmpPointF.Y) And Not Double.IsInfinity(tmpPointF.X) And Not Double.IsInfinity(tmpPointF.Y) And Not Double.IsNaN(tmpPointF.X) And Not Double.IsNaN(tmpPointF.Y) Then
+                    If IsNumeric(tempPointF.X) And IsNumeric(tempPointF.Y) And Not Double.IsInfinity(tempPointF.X) And Not Double.IsInfinity(tempPointF.Y) And Not Double.IsNaN(tempPointF.X) And Not Double.IsNaN(tempPointF.Y) Then
                         If ik < Curve1.Count() Then
                             polyline.AddLine(CType(Curve1(ik - 1), PointF), CType(Curve1(ik), PointF))
                         End If
@@ -173,14 +170,11 @@ Public Class Form1
                 polyline.Transform(World)
                 G.DrawPath(drawPen, polyline)
             Else
-                Dim tmpPointF As PointF
-
                 Dim polyline As New Drawing2D.GraphicsPath
                 Dim ik As Integer = 1
                 Dim tempPointF As PointF
                 For Each tempPointF In Curve2
-                    tmpPointF = tempPointF
-                    If IsNumeric(tmpPointF.X) And IsNumeric(tmpPointF.Y) And Not Double.IsInfinity(tmpPointF.X) And Not Double.IsInfinity(tmpPointF.Y) And Not Double.IsNaN(tmpPointF.X) And Not Double.IsNaN(tmpPointF.Y) Then
+                    If IsNumeric(tempPointF.X) And IsNumeric(tempPointF.Y) And Not Double.IsInfinity(tempPointF.X) And Not Double.IsInfinity(tempPointF.Y) And Not Double.IsNaN(tempPointF.X) And Not Double.IsNaN(tempPointF.Y) Then
                         If ik < Curve2.Count Then
                             polyline.AddLine(CType(Curve2(ik - 1), PointF), CType(Curve2(ik), PointF))
                         End If
