@@ -1780,11 +1780,8 @@ Public Class ColumnBasePlateConnection
                 mplia1 = 0.9
             End If
 
-            Dim BMp1 As Double
             ' fu 0.36, factor 0.8 and gamaM2 1.25 give 0.36 / (1.732 × 0.8 × 1.25) ≈ 0.208.
-            BMp1 = tta2 / (Math.Sqrt(3) * mplia1 * .gamaM2)
-
-            Out.Welds_Strength = BMp1
+            Out.Welds_Strength = tta2 / (Math.Sqrt(3) * mplia1 * .gamaM2)
 
             Dim B_M_pw1, B_Nw1, B_Vw1 As Double
             B_M_pw1 = Math.Abs(MomentForWeldNy / AnPartxlepidasjslFromNd) + Math.Abs(MomentForWeldNz / AnPartzigomasjslFromNd) + _

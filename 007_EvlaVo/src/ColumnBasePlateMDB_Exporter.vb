@@ -54,11 +54,9 @@ Public Class ColumnBasePlateMDB_Exporter
             targetDb = OutputDir & "\" & FileName
         End If
 
-        Dim srcExists As Boolean
-        srcExists = System.IO.File.Exists(srcDb)
         ' The check runs before any copy, so a missing template leaves the output folder
         ' untouched and the exporter unusable.
-        If Not srcExists Then Throw New System.ApplicationException(srcDb & " template file was not found in application directory.")
+        If Not System.IO.File.Exists(srcDb) Then Throw New System.ApplicationException(srcDb & " template file was not found in application directory.")
 
 
         ' The overwrite flag is True, so an existing file at the target path is replaced
