@@ -321,17 +321,15 @@ Imports UILibrary
                     so = .Stiffener_over
                     sb = .Stiffener_below
                     If NegativeMoment_left Then
-                        ' CInt(True) is -1 and CBool(-1) is True, so passing the flag through an
-                        ' Integer keeps its value.
-                        Dim temp4 As Integer = CInt(.Stiffener_over)
+                        Dim exchb As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = CBool(temp4)
+                        .Stiffener_below = exchb
                     End If
                     SolveleftConnection()
                     If NegativeMoment_left Then
-                        Dim temp4 As Integer = CInt(.Stiffener_over)
+                        Dim exchb As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
-                        .Stiffener_below = CBool(temp4)
+                        .Stiffener_below = exchb
                     End If
                     'Now that the solveleft is ended, return .dist_st_fbeam to its original value.
                     .dist_st_fbeam = tempdist_st_fbeam
@@ -3018,10 +3016,8 @@ Imports UILibrary
         If row = 1 Then
             Return distances(1) - distances(0)
         End If
-        Dim pLast As Double
         If row = totalRows Then
-            pLast = (distances(row - 1) - distances(row - 2)) / 2
-            Return pLast
+            Return (distances(row - 1) - distances(row - 2)) / 2
         End If
         Dim pBelow As Double = (distances(row) - distances(row - 1)) / 2
         Dim pAbove As Double = (distances(row - 1) - distances(row - 2)) / 2
