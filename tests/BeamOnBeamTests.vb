@@ -199,6 +199,18 @@ Public Class BeamOnBeamTests
         End Using
     End Sub
 
+    ' Block tearing of the secondary beam's web (EN 1993-1-8 3.10.2(3)), IPE300 S235 (tw 7.1), bolts
+    ' 2 x 2 in 13 mm holes on a 90 x 160 cleat leg, e1 20, e2 60, c 90, u 40; 100 kN:
+    '  Ant = (90 - 20 - 2 * 13) * 7.1 = 312.4, Anv = (160 - 60 - 2 * 13 + 90 - 40) * 7.1 = 880.4 mm2;
+    '  Veff,2,Rd = 0.5 * 360 * 312.4 / 1.25 + 235 * 880.4 / sqrt(3) = 44.99 + 119.45 = 164.44 kN: 0.608.
+    <Fact> Sub CalculateTearsTheSecondaryBeamWebBlockInItsOwnWeb()
+        Using f = NewForm(), a As New DialogAnswerer("")
+            DirectCast(Member(Member(f, "LoadCasesGrid1"), "DataGridView1"), DataGridView).Rows(0).Cells(1).Value = 100.0
+            f.ExecuteCommand("Calculate")
+            Assert.Equal(0.608, CDbl(Ctl(f, "TextBox13").Text), 3)
+        End Using
+    End Sub
+
     ' The report: before calculating the program says so; afterwards the LoadCases dialog, the MDB
     ' export and the report form. No BeamOnBeam.mdb template can be had here, so the exporter stops
     ' before Jet, the program shows its message for a failed export and the report form says the

@@ -204,7 +204,7 @@ Public Class BeamOnBeamConnection
                 out.ShearAngleCapacity = System.Math.Abs(VedRestrained / out.ShearStrengthAngle)
 
                 'DIVULSION not included for Shear CHECK
-                A1 = (.BoltsOnSec.width - .BoltsOnSec.e1tonos - .BoltsOnSec.Columns * .Bolts.d0) * .BoltsOnSec.thickness
+                A1 = (.BoltsOnSec.width - .BoltsOnSec.e1tonos - .BoltsOnSec.Columns * .Bolts.d0) * .SecBeam.tw
                 ' The sign of Vb selects which edge distances bound the tear-out: e2tonos for
                 ' positive shear, e2 otherwise. Vb of zero takes the second branch.
                 If Vb > 0 Then
