@@ -48,6 +48,19 @@ Public Class DoubleCleatTests
         Assert.Equal(20 / 376.32, CDbl(f.TextBox5.Text), 2)
     End Sub
 
+    ' Cleats welded to the beam (the start's setting, a = 3), L90X10 x 250 on an IPE300 S235; 100 kN
+    ' shared by the two welds, each of legs 90, 250, 90 (kN, mm):
+    '  e = (90^2 + 250 * 90) / (2 * 90 + 250) = 71.163; I + I2 = 12343750 + 1000256 for one weld;
+    '  tau_h = 100 * e * 125 / (2 * 13344006) = 0.03333; tau_v = 100 / (2 * 430 * 3) + 100 * e^2 / (2 * 13344006)
+    '  = 0.03876 + 0.01898; sqrt(tau_h^2 + tau_v^2) = 0.06667 over 360 / (sqrt(3) * 0.8 * 1.25) / 1000 = 0.20785: 0.321.
+    <Fact>
+    Public Sub WeldedCleatsShareTheShearBetweenTheirTwoWelds()
+        Dim f As Form1 = NewForm(New LoadCaseV("lc1", 100))
+        f.InputErrors1.Lines = New ArrayList
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(0.321, CDbl(f.TextBox31.Text), 3)
+    End Sub
+
     <Fact>
     Public Sub BoltedCleatIsSavedAndOpenedAgain()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))

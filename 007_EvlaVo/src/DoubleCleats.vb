@@ -254,7 +254,7 @@ Public Class BeamColumnDoubleCleatConnection
                     ' This is the stress at the far weld corner, with height/2 and ealpha as the
                     ' two lever components. They are combined as a vector sum below.
                     Stressweldbend = Md * (.BoltsOnBeam.height / 2) / (2 * (I + I2))
-                    Stressweldshear = Ved / ((.BoltsOnBeam.width * 2 + .BoltsOnBeam.height) * a) + Md * ealpha / (2 * (I + I2))
+                    Stressweldshear = Ved / (2 * (.BoltsOnBeam.width * 2 + .BoltsOnBeam.height) * a) + Md * ealpha / (2 * (I + I2))
                     StressWeld = Math.Sqrt(Stressweldbend ^ 2 + Stressweldshear ^ 2)
                     'Yield strength for weld from table 23 of IS 800.this value is applied as per IS 813-1987
                     If Math.Abs(.Beam.fy - 0.235) < 0.0001 Then
