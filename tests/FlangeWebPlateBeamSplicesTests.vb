@@ -76,6 +76,23 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' Web bolts' bearing with 3 mm S235 web plates beside S355 flange plates: 2 × 3 × 360 < 7.1 ×
+    ''' 360, so the two web plates govern (t 6, fu 360). Turned group: k1 = min(2.8 × 50 / 22 − 1.7,
+    ''' 2.5) = 2.5; αb 40 / 66 (end row), 65 / 66 − 0.25 (other row); 2 bolts a row: 2 × 2.5 × 360 ×
+    ''' 20 × 6 / 1.25 × (40 / 66 + 65 / 66 − 0.25) = 231.709 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub WebBearingUsesTheWebPlatesGrade()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 100, 0))
+        With f.Connection.Data
+            .tplate_web = 3 : .WebPlate.thickness = 3
+            .FlangePlate.fy = 355 : .FlangePlate.fu = 510
+        End With
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(231.709, CDbl(Member(f, "TextBox15").Text), 3)
+    End Sub
+
+    ''' <summary>
     ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
     ''' in the title.
     ''' </summary>

@@ -282,7 +282,7 @@
                 PBValues.height = .WebPlate.width
                 PBValues.width = .WebPlate.height
 
-                Outs.WebBearingStrength = GeneralMethods.BearingStrengthBoltGroup(PBValues, .WebBolts, resultantweb, 1.25, 2 * .WebPlate.thickness, .Beam.tw, .FlangePlate.fu, .Beam.fu)
+                Outs.WebBearingStrength = GeneralMethods.BearingStrengthBoltGroup(PBValues, .WebBolts, resultantweb, 1.25, 2 * .WebPlate.thickness, .Beam.tw, .WebPlate.fu, .Beam.fu)
                 Outs.WebBearingCapacity = System.Math.Abs(resultantweb / Outs.WebBearingStrength)
 
                 ' With no welds, both weld ratios stay 0 and cannot trip the failure flag.
