@@ -93,6 +93,18 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' Axis in the flange (N −600 kN, M 100 kNm; fy 235): the tension area balances N, A,t = (A +
+    ''' N / fy) / 2 = (5381 − 600000 / 235) / 2 = 1413.90 mm², i.e. a depth of 9.43 ≤ tf times b.
+    ''' </summary>
+    <Fact>
+    Public Sub PlasticNeutralAxisInTheFlangeGivesItsTensionArea()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Dim area As Double
+        Assert.Equal(9.426, GeneralMethods.GetPlasticNeutralAxis(f.Connection.Data.Beam, 100000000.0, -600000.0, 1, area), 3)
+        Assert.Equal(1413.9, area, 1)
+    End Sub
+
+    ''' <summary>
     ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
     ''' in the title.
     ''' </summary>

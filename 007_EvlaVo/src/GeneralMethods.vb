@@ -1039,7 +1039,7 @@ Public Class GeneralMethods
         Dim anPlas As Double = (N + section.Area * section.fy / gamaM0) / (2 * section.b * section.fy / gamaM0)
 
         If anPlas <= section.tf Then
-            TensionArea = anPlas * section.tf
+            TensionArea = anPlas * section.b
             Return anPlas
 
         Else
