@@ -318,7 +318,7 @@
                     Dim Imyaso As Double = .bplate_web * .aw * Zpieweb ^ 2 + 1 / 6 * .aw * (.aplate_web / 2) ^ 3 + 2 * .aplate_web / 2 * .aw * (.aplate_web / 4 - Zpieweb) ^ 2
 
                     Dim forcewy As Double = forcex + Ved * (.aplate_web / 2 - Zpieweb)
-                    Dim dxweld As Double = forcewy * (.aplate_web / 2 - Zpieweb) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
+                    Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
                     Dim dyweld As Double = (Ved) / ((.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
                     Dim result As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
