@@ -76,6 +76,51 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' Web bolts' bearing with 3 mm S235 web plates beside S355 flange plates: 2 × 3 × 360 < 7.1 ×
+    ''' 360, so the two web plates govern (t 6, fu 360). Turned group: k1 = min(2.8 × 50 / 22 − 1.7,
+    ''' 2.5) = 2.5; αb 40 / 66 (end row), 65 / 66 − 0.25 (other row); 2 bolts a row: 2 × 2.5 × 360 ×
+    ''' 20 × 6 / 1.25 × (40 / 66 + 65 / 66 − 0.25) = 231.709 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub WebBearingUsesTheWebPlatesGrade()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 100, 0))
+        With f.Connection.Data
+            .tplate_web = 3 : .WebPlate.thickness = 3
+            .FlangePlate.fy = 355 : .FlangePlate.fu = 510
+        End With
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(231.709, CDbl(Member(f, "TextBox15").Text), 3)
+    End Sub
+
+    ''' <summary>
+    ''' Axis in the flange (N −600 kN, M 100 kNm; fy 235): the tension area balances N, A,t = (A +
+    ''' N / fy) / 2 = (5381 − 600000 / 235) / 2 = 1413.90 mm², i.e. a depth of 9.43 ≤ tf times b.
+    ''' </summary>
+    <Fact>
+    Public Sub PlasticNeutralAxisInTheFlangeGivesItsTensionArea()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Dim area As Double
+        Assert.Equal(9.426, GeneralMethods.GetPlasticNeutralAxis(f.Connection.Data.Beam, 100000000.0, -600000.0, 1, area), 3)
+        Assert.Equal(1413.9, area, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Web welds (aw 4, legs 145, 200, 145) under M 200 kNm alone. Web plates take M × Ip / (Ip + Iflp)
+    ''' = 200000 × 26.667e6 / (26.667e6 + 2 × 150 × 20 × 160² = 153.6e6) = 29585.8 kNmm, half per
+    ''' plate. Group: z = 290² / 4 / 490 = 42.908 from the vertical leg; Ix = 2 × 145 × 4 × 100² + 4
+    ''' × 200³ / 12 = 14.267e6, Iz = 200 × 4 × z² + 2 × 4 × 145³ / 12 + 2 × 145 × 4 × (72.5 − z)² =
+    ''' 4.521e6. Far corner at 100 and 145 − z = 102.092, r = 142.908: τ = 14792.9 × 142.908 /
+    ''' 18.788e6 = 0.11252 kN/mm²; fvw,d = 0.36 / (√3 × 0.8 × 1.25) = 0.20785, ratio 0.541.
+    ''' </summary>
+    <Fact>
+    Public Sub WebWeldRatioUnderMoment()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 0, 200))
+        f.Connection.Data.LeftWelds = True
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(0.541, CDbl(Member(f, "TextBox20").Text), 3)
+    End Sub
+
+    ''' <summary>
     ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
     ''' in the title.
     ''' </summary>
