@@ -108,6 +108,27 @@ Public Class ColumnBaseTests
         Assert.False(f.Connection.Data.CircPlateAnchorage Or f.DcircplateAnchorageTextbox.Enabled)
     End Sub
 
+    Private Shared Sub SetPlate(ByVal f As Form1, ByVal name As String, ByVal value As String)
+        f.BaseplateBolts1.Controls.Find(name & "TextBox", True)(0).Text = value
+    End Sub
+
+    <Fact>
+    Public Sub ShearAlongYBearsOnEveryAnchor()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, -100, 0, 0, 0))
+        SetPlate(f, "e2below", "5")
+        SetPlate(f, "e2tonosbeside", "5")
+        f.ExecuteCommand("Calculate")
+        Dim o As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs(0)
+        ' Table 3.4 as the code takes it (d0 for d): Fb = k1 ab fu d0 t / gM2 = 0.36 x 22 x 20 / 1.25 k1 ab
+        ' = 126.72 k1 ab. Vy < 0: in the rows above and below, the -y end anchor has ab = e1'/3d0 = 40/66,
+        ' the other (220/66 - 1/4 > 1) ab = 1, k1 = min(2.8 x 40/22 - 1.7, 2.5) = 2.5: 2 x 2.5 x 126.72 x
+        ' (1 + 40/66) = 1017.6. Web pairs, ab = 40/66: first row a = e2'up + tf + e2beside = 60 + 19 + 30,
+        ' k1 = 2.5: 2 x 2.5 x 126.72 x 40/66 = 384; last row a = e2below + tf + e2'beside = 5 + 19 + 5 = 29,
+        ' k1 = 2.8 x 29/22 - 1.7 = 1.9909: 305.80. Sum 1707.40 kN; ratio 100 / 1707.40.
+        Assert.Equal(1707.404, o.BearingStrength_yy, 3)
+        Assert.Equal(0.058568, o.Bearing_yyCapacity, 6)
+    End Sub
+
     <Fact>
     Public Sub SaveAndOpenKeepTheDesign()
         Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", 250, 1, 2, 3, 4))

@@ -668,7 +668,7 @@ Public Class ColumnBasePlateConnection
                     Dim a_d04 As Double
                     If u = 1 And L.Vedy > 0 Then
                         a_d04 = .BasePlate.e1 / (3 * .Bolts.d0)
-                    ElseIf u = .BasePlate.ColumnsUp And L.Vedz < 0 Then
+                    ElseIf u = .BasePlate.ColumnsUp And L.Vedy < 0 Then
                         a_d04 = .BasePlate.e1tonos / (3 * .Bolts.d0)
                     Else
                         Dim e2 As Double
@@ -688,7 +688,7 @@ Public Class ColumnBasePlateConnection
                     Dim a_d04 As Double
                     If u = 1 And L.Vedy > 0 Then
                         a_d04 = .BasePlate.e1 / (3 * .Bolts.d0)
-                    ElseIf u = .BasePlate.ColumnsBelow And L.Vedz < 0 Then
+                    ElseIf u = .BasePlate.ColumnsBelow And L.Vedy < 0 Then
                         a_d04 = .BasePlate.e1tonos / (3 * .Bolts.d0)
                     Else
                         Dim e2 As Double
@@ -723,7 +723,7 @@ Public Class ColumnBasePlateConnection
                     If u = 1 Then
                         a_min = Math.Min(.BasePlate.e2tonosup + .Column.tf + .BasePlate.e2beside, e_2)
                     ElseIf u = .BasePlate.RowsBeside Then
-                        a_min = Math.Min(.BasePlate.e2below + .Column.tf + .BasePlate.e2tonosbelow, e_2)
+                        a_min = Math.Min(.BasePlate.e2below + .Column.tf + .BasePlate.e2tonosbeside, e_2)
                     Else
                         a_min = e_2
                     End If
@@ -740,7 +740,7 @@ Public Class ColumnBasePlateConnection
                 If .Bolts.OversizeHoles Then FkFcheckyy *= 0.8
 
                 Out.BearingStrength_yy = Math.Abs(FkFcheckyy)
-                Out.Bearing_yyCapacity = Math.Abs(Math.Abs(L.Vedz / Out.BearingStrength))
+                Out.Bearing_yyCapacity = Math.Abs(Math.Abs(L.Vedy / Out.BearingStrength_yy))
 
 
                 'IF BASE PLATE HAS STIFFENERS
