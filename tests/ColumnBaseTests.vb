@@ -130,6 +130,22 @@ Public Class ColumnBaseTests
     End Sub
 
     <Fact>
+    Public Sub MirroredMomentsGiveMirroredRotations()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 100, 0), New LoadCase_biaxial("lc2", 300, 0, 0, -100, 0),
+                                 New LoadCase_biaxial("lc3", 300, 0, 0, 0, 100), New LoadCase_biaxial("lc4", 300, 0, 0, 0, -100))
+        ' The anchors below mirror those above (e2below = e2'up = 60, e2'below = e2up = 40), and the base
+        ' is symmetric about both column axes. EN 1993-1-8 Table 6.12 gives the same Sj, from 1/kt + 1/kc
+        ' and e / (e + ek), whichever side is in tension, so each reversed moment reverses the rotation
+        ' M / Sj, to the sweep's 1 mm step: lc2 (Sj's branch for e > zc) mirrors lc1, and lc4 (the sweep's
+        ' segment where N rises past Ned) mirrors lc3.
+        SetPlate(f, "e2below", "60")
+        f.ExecuteCommand("Calculate")
+        Dim o() As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs.Cast(Of EvlaVo.ColumnBasePlateOutputs).ToArray()
+        Assert.Equal(-1, o(1).Rotation_yy / o(0).Rotation_yy, 2)
+        Assert.Equal(-1, o(3).Rotation_zz / o(2).Rotation_zz, 2)
+    End Sub
+
+    <Fact>
     Public Sub SaveAndOpenKeepTheDesign()
         Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", 250, 1, 2, 3, 4))
         f.Connection.Data.af = 1700

@@ -502,10 +502,10 @@ Public Class ColumnBasePlateConnection
                         Out.MomentzStrength = (CompressionAreaRatio * PointStrengthMz + TensionAreaRatio * CapacityCoefMz) / 1000
                         Out.MomentzCapacity = Math.Abs(L.Medz / Out.MomentzStrength)
                         Dim Mrd As Double
-                        Mrd = Math.Sqrt(Out.MomentyStrength ^ 2 + Out.MomentzStrength ^ 2)
-                        Out.Sj = Sj(.Es, dist, cdist, -L.Ned, -L.Medz, L.Medy, Mrd, CheckMz, htbfofall)
+                        Mrd = Math.Sqrt(Out.MomentyStrength ^ 2 + Out.MomentzStrength ^ 2) * 1000
+                        Out.Sj = Sj(.Es, dist, cdist, -L.Ned, -L.Medz * 1000, L.Medy * 1000, Mrd, CheckMz, htbfofall)
                         Dim Sjcalc, angleXZCalc As Double
-                        Sjcalc = Math.Sqrt(L.Medy ^ 2 + L.Medz ^ 2) / Out.Sj
+                        Sjcalc = 1000 * Math.Sqrt(L.Medy ^ 2 + L.Medz ^ 2) / Out.Sj
                         If Math.Abs(Math.Cos(lamda)) < 0.00001 Then
                             angleXZCalc = Math.PI / 2
                         Else
@@ -1001,7 +1001,7 @@ Public Class ColumnBasePlateConnection
                 Sj = Es * d_total ^ 2 / (f * (1 / kt)) * (m / (m + _Neutral_ky))
             ElseIf (Ned > 0 And m <= -zt) Or (Ned <= 0 And m > zc) Then
                 _Neutral_ky = (zt * kt - zc * kc) / (kc + kt)
-                Sj = Es * d_total ^ 2 / (f * (1 / kt + 1 / kt)) * (m / (m + _Neutral_ky))
+                Sj = Es * d_total ^ 2 / (f * (1 / kt + 1 / kc)) * (m / (m + _Neutral_ky))
             Else
                 _Neutral_ky = 0
                 Sj = Es * d_total ^ 2 / (f * (1 / kc)) * (m / (m + _Neutral_ky))
