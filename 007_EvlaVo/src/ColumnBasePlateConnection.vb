@@ -502,10 +502,10 @@ Public Class ColumnBasePlateConnection
                         Out.MomentzStrength = (CompressionAreaRatio * PointStrengthMz + TensionAreaRatio * CapacityCoefMz) / 1000
                         Out.MomentzCapacity = Math.Abs(L.Medz / Out.MomentzStrength)
                         Dim Mrd As Double
-                        Mrd = Math.Sqrt(Out.MomentyStrength ^ 2 + Out.MomentzStrength ^ 2)
-                        Out.Sj = Sj(.Es, dist, cdist, -L.Ned, -L.Medz, L.Medy, Mrd, CheckMz, htbfofall)
+                        Mrd = Math.Sqrt(Out.MomentyStrength ^ 2 + Out.MomentzStrength ^ 2) * 1000
+                        Out.Sj = Sj(.Es, dist, cdist, -L.Ned, -L.Medz * 1000, L.Medy * 1000, Mrd, CheckMz, htbfofall)
                         Dim Sjcalc, angleXZCalc As Double
-                        Sjcalc = Math.Sqrt(L.Medy ^ 2 + L.Medz ^ 2) / Out.Sj
+                        Sjcalc = 1000 * Math.Sqrt(L.Medy ^ 2 + L.Medz ^ 2) / Out.Sj
                         If Math.Abs(Math.Cos(lamda)) < 0.00001 Then
                             angleXZCalc = Math.PI / 2
                         Else
@@ -668,7 +668,7 @@ Public Class ColumnBasePlateConnection
                     Dim a_d04 As Double
                     If u = 1 And L.Vedy > 0 Then
                         a_d04 = .BasePlate.e1 / (3 * .Bolts.d0)
-                    ElseIf u = .BasePlate.ColumnsUp And L.Vedz < 0 Then
+                    ElseIf u = .BasePlate.ColumnsUp And L.Vedy < 0 Then
                         a_d04 = .BasePlate.e1tonos / (3 * .Bolts.d0)
                     Else
                         Dim e2 As Double
@@ -688,7 +688,7 @@ Public Class ColumnBasePlateConnection
                     Dim a_d04 As Double
                     If u = 1 And L.Vedy > 0 Then
                         a_d04 = .BasePlate.e1 / (3 * .Bolts.d0)
-                    ElseIf u = .BasePlate.ColumnsBelow And L.Vedz < 0 Then
+                    ElseIf u = .BasePlate.ColumnsBelow And L.Vedy < 0 Then
                         a_d04 = .BasePlate.e1tonos / (3 * .Bolts.d0)
                     Else
                         Dim e2 As Double
@@ -723,7 +723,7 @@ Public Class ColumnBasePlateConnection
                     If u = 1 Then
                         a_min = Math.Min(.BasePlate.e2tonosup + .Column.tf + .BasePlate.e2beside, e_2)
                     ElseIf u = .BasePlate.RowsBeside Then
-                        a_min = Math.Min(.BasePlate.e2below + .Column.tf + .BasePlate.e2tonosbelow, e_2)
+                        a_min = Math.Min(.BasePlate.e2below + .Column.tf + .BasePlate.e2tonosbeside, e_2)
                     Else
                         a_min = e_2
                     End If
@@ -740,7 +740,7 @@ Public Class ColumnBasePlateConnection
                 If .Bolts.OversizeHoles Then FkFcheckyy *= 0.8
 
                 Out.BearingStrength_yy = Math.Abs(FkFcheckyy)
-                Out.Bearing_yyCapacity = Math.Abs(Math.Abs(L.Vedz / Out.BearingStrength))
+                Out.Bearing_yyCapacity = Math.Abs(Math.Abs(L.Vedy / Out.BearingStrength_yy))
 
 
                 'IF BASE PLATE HAS STIFFENERS
@@ -1001,7 +1001,7 @@ Public Class ColumnBasePlateConnection
                 Sj = Es * d_total ^ 2 / (f * (1 / kt)) * (m / (m + _Neutral_ky))
             ElseIf (Ned > 0 And m <= -zt) Or (Ned <= 0 And m > zc) Then
                 _Neutral_ky = (zt * kt - zc * kc) / (kc + kt)
-                Sj = Es * d_total ^ 2 / (f * (1 / kt + 1 / kt)) * (m / (m + _Neutral_ky))
+                Sj = Es * d_total ^ 2 / (f * (1 / kt + 1 / kc)) * (m / (m + _Neutral_ky))
             Else
                 _Neutral_ky = 0
                 Sj = Es * d_total ^ 2 / (f * (1 / kc)) * (m / (m + _Neutral_ky))
