@@ -260,7 +260,7 @@ Imports UILibrary
                 ElseIf b_right = 1.0 Then
                     omega_right = m_right
                 ElseIf b_right > 1 And b_right < 2 Then
-                    omega_right = m_right + 2 * (b_right - 1) * (x_right - m_right)
+                    omega_right = m_right + (b_right - 1) * (x_right - m_right)
                 Else
                     omega_right = x_right
                 End If
@@ -281,7 +281,7 @@ Imports UILibrary
                     ElseIf b_left = 1.0 Then
                         omega_left = m_left
                     ElseIf b_left > 1 And b_left < 2 Then
-                        omega_left = m_left + 2 * (b_left - 1) * (x_left - m_left)
+                        omega_left = m_left + (b_left - 1) * (x_left - m_left)
                     Else
                         omega_left = x_left
                     End If
@@ -1020,7 +1020,7 @@ Imports UILibrary
 
     Private Function Calculate_Fpbg_right(ByVal starting_row As Integer, ByVal ending_row As Integer, Optional ByRef SLeff As Double = 0) As Double
         With Data
-            Return Calculate_TSeffcrg_right(starting_row, ending_row, SLeff)
+            Return Calculate_TSeffprg_right(starting_row, ending_row, SLeff)
         End With
     End Function
 
@@ -1159,9 +1159,9 @@ Imports UILibrary
                 lambda = 0.932 * Sqrt(beff * dwb * .BeamRight.fy / (.Esteel * .BeamRight.tw ^ 2))
                 omegaB = 1 / Sqrt(1 + 1.3 * (beff * .BeamRight.tw / Avb2) ^ 2)
                 If .BeamRight.Welded Then
-                    sigma = Nb_right / .BeamRight.Area + Mb_right / .BeamRight.Iy * (.BeamRight.h / 2 - .BeamRight.tf - 2 * Sqrt(2) * .BeamRight.r_weld)
+                    sigma = Nb_right / .BeamRight.Area + Mb_right * 1000 / .BeamRight.Iy * (.BeamRight.h / 2 - .BeamRight.tf - 2 * Sqrt(2) * .BeamRight.r_weld)
                 Else
-                    sigma = Nb_right / .BeamRight.Area + Mb_right / .BeamRight.Iy * (.BeamRight.h / 2 - .BeamRight.tf - .BeamRight.r)
+                    sigma = Nb_right / .BeamRight.Area + Mb_right * 1000 / .BeamRight.Iy * (.BeamRight.h / 2 - .BeamRight.tf - .BeamRight.r)
                 End If
                 ' Above 0.7 fy of longitudinal stress the web resistance is scaled by kwc = 1.7 -
                 ' σ / fy. σ = 0.8 fy gives 0.9.
@@ -1198,9 +1198,9 @@ Imports UILibrary
                 twc = .Column.tw
             End If
             If .Column.Welded Then
-                sigma = Ncol / .Column.Area + Mcol / .Column.Iy * (.Column.h / 2 - .Column.tf - 2 * Sqrt(2) * .Column.r_weld)
+                sigma = Ncol / .Column.Area + Mcol * 1000 / .Column.Iy * (.Column.h / 2 - .Column.tf - 2 * Sqrt(2) * .Column.r_weld)
             Else
-                sigma = Ncol / .Column.Area + Mcol / .Column.Iy * (.Column.h / 2 - .Column.tf - .Column.r)
+                sigma = Ncol / .Column.Area + Mcol * 1000 / .Column.Iy * (.Column.h / 2 - .Column.tf - .Column.r)
             End If
             If sigma > 0.7 * .Column.fy Then
                 kwc = 1.7 - sigma / .Column.fy
@@ -1281,9 +1281,12 @@ Imports UILibrary
             distOver = .EndPlateRight.h_over
             distBelow = .EndPlateRight.h_over + .BeamRight.h
             ' And binds tighter than Or, so this reads (top stiffener and the group spans it) or
-            ' (bottom stiffener and the group spans it). Such a group returns 1e10 and leaves Ft1,
-            ' Ft2 and Fb unset.
+            ' (bottom stiffener and the group spans it). Such a group returns 1e10 with Ft1 and Ft2
+            ' at 1e10, so only its bolts (nb Fb) can limit it, as in Calculate_Leffcrg_right.
             If .Stiffener_over And (.BoltsDistances_right(starting_row - 1) < distOver And .BoltsDistances_right(ending_row - 1) > distOver) Or .Stiffener_below And (.BoltsDistances_right(starting_row - 1) < distBelow And .BoltsDistances_right(ending_row - 1) > distBelow) Then
+                Ft1 = 1.0E+10
+                Ft2 = 1.0E+10
+                Fb = 0.9 * .BoltsRight.fub * .BoltsRight.BoltEffectiveArea / .gamaM2
                 Return 1.0E+10
             End If
             gauge = .EndPlateRight.width - 2 * .EndPlateRight.e1
@@ -1325,12 +1328,12 @@ Imports UILibrary
         End With
     End Function
 
-    Private Function Calculate_TSeffprg_right(ByVal starting_row As Integer, ByVal ending_row As Integer) As Double
+    Private Function Calculate_TSeffprg_right(ByVal starting_row As Integer, ByVal ending_row As Integer, Optional ByRef SLeff As Double = 0) As Double
         Dim nb As Integer
         Dim Fb, Ft1, Ft2 As Double
         With Data
             nb = GetBoltsNr("right", starting_row, ending_row)
-            Calculate_Leffprg_right(starting_row, ending_row, Ft1, Ft2, Fb)
+            SLeff = Calculate_Leffprg_right(starting_row, ending_row, Ft1, Ft2, Fb)
             Return Min(Min(Ft1, Ft2), nb * Fb)
         End With
     End Function
@@ -1350,7 +1353,7 @@ Imports UILibrary
             If .Stiffener_over And (.BoltsDistances_right(starting_row - 1) < distOver And .BoltsDistances_right(ending_row - 1) > distOver) Or .Stiffener_below And (.BoltsDistances_right(starting_row - 1) < distBelow And .BoltsDistances_right(ending_row - 1) > distBelow) Then
                 FT1 = 1.0E+10
                 Ft2 = 1.0E+10
-                Fb = 0.9 * .BoltsLeft.fub * .BoltsLeft.BoltEffectiveArea / .gamaM2
+                Fb = 0.9 * .BoltsRight.fub * .BoltsRight.BoltEffectiveArea / .gamaM2
                 Return 1.0E+10
             End If
             halfGauge = (.EndPlateRight.width - 2 * .EndPlateRight.e1) / 2
@@ -1358,23 +1361,23 @@ Imports UILibrary
             sumNc = 0
             For rowNr = starting_row To ending_row
                 p = Get_p_Distance("right", rowNr)
-                If .BeamRight.Welded Then
-                    mCol = halfGauge - .BeamRight.tw / 2 - 0.8 * Sqrt(2) * .BeamRight.r_weld
+                If .Column.Welded Then
+                    mCol = halfGauge - .Column.tw / 2 - 0.8 * Sqrt(2) * .Column.r_weld
                 Else
-                    mCol = halfGauge - .BeamRight.tw / 2 - 0.8 * .BeamRight.r
+                    mCol = halfGauge - .Column.tw / 2 - 0.8 * .Column.r
                 End If
                 m2 = .EndPlateRight.e2beside - 0.8 * Sqrt(2) * .ast_web_col
                 e1 = .EndPlateRight.e1
                 eColumn = .Extend_col_over_fbeam - .EndPlateRight.h_over + .BoltsDistances_right(rowNr - 1)
-                If rowNr = RowNearAStiffener("right", rowNr) Then
+                If RowNearAStiffener("right", rowNr) Then
                     lambda1 = mCol / (mCol + e1)
                     lambda2 = m2 / (mCol + e1)
                     alpha = GeneralMethods.Calculate_aCoefficient(lambda1, lambda2)
-                    leffCp = PI + p
+                    leffCp = PI * mCol + p
                     leffNc = 0.5 * p + alpha * mCol - (2 * mCol + 0.625 * e1)
                 ElseIf rowNr = starting_row Or rowNr = ending_row Then
-                    If .No_Upper_Floor And rowNr = 0 Then
-                        leffCp = Min(PI * mCol, 2 * eColumn + p)
+                    If .No_Upper_Floor And rowNr = 1 Then
+                        leffCp = Min(PI * mCol + p, 2 * eColumn + p)
                         leffNc = Min(2 * mCol + 0.625 * e1 + 0.5 * p, eColumn + 0.5 * p)
                     Else
                         leffCp = PI * mCol + p
@@ -1483,10 +1486,10 @@ Imports UILibrary
         With Data
             nb = GetBoltsNr("right", row, row)
             halfGauge = (.EndPlateRight.width - 2 * .EndPlateRight.e1) / 2
-            If .BeamRight.Welded Then
-                mCol = halfGauge - .BeamRight.tw / 2 - 0.8 * Sqrt(2) * .BeamRight.r_weld
+            If .Column.Welded Then
+                mCol = halfGauge - .Column.tw / 2 - 0.8 * Sqrt(2) * .Column.r_weld
             Else
-                mCol = halfGauge - .BeamRight.tw / 2 - 0.8 * .BeamRight.r
+                mCol = halfGauge - .Column.tw / 2 - 0.8 * .Column.r
             End If
             e1 = .EndPlateRight.e1
             ' eColumn is the distance from the row up to the top of the column.
@@ -1766,7 +1769,7 @@ Imports UILibrary
                 rw = .BeamRight.r
             End If
             Aw_web = (.BeamRight.h - 2 * .BeamRight.tf - 2 * rw) * .abp1_right
-            Aw_inner = (Aw_flange - 2 * rw) * .abp2_right
+            Aw_inner = (.BeamRight.b - .BeamRight.tw - 2 * rw) * .abp2_right
             Aw_hweb = .HaunchRight.h * .ah_fcol_right
             Aw_hflange = (.HaunchRight.b - .HaunchRight.tw) * .ah_fcol_right
             fuw = Min(.EndPlateRight.fu, .BeamRight.fu)
@@ -2237,7 +2240,7 @@ Imports UILibrary
 
     Private Function Calculate_Fpbg_left(ByVal starting_row As Integer, ByVal ending_row As Integer, Optional ByRef SLeff As Double = 0) As Double
         With Data
-            Return Calculate_TSeffcrg_left(starting_row, ending_row, SLeff)
+            Return Calculate_TSeffprg_left(starting_row, ending_row, SLeff)
         End With
     End Function
 
@@ -2363,9 +2366,9 @@ Imports UILibrary
                 lambda = 0.932 * Sqrt(beff * dwb * .BeamLeft.fy / (.Esteel * .BeamLeft.tw ^ 2))
                 omegaB = 1 / Sqrt(1 + 1.3 * (beff * .BeamLeft.tw / Avb2) ^ 2)
                 If .BeamLeft.Welded Then
-                    sigma = Nb_left / .BeamLeft.Area + Mb_left / .BeamLeft.Iy * (.BeamLeft.h / 2 - .BeamLeft.tf - 2 * Sqrt(2) * .BeamLeft.r_weld)
+                    sigma = Nb_left / .BeamLeft.Area + Mb_left * 1000 / .BeamLeft.Iy * (.BeamLeft.h / 2 - .BeamLeft.tf - 2 * Sqrt(2) * .BeamLeft.r_weld)
                 Else
-                    sigma = Nb_left / .BeamLeft.Area + Mb_left / .BeamLeft.Iy * (.BeamLeft.h / 2 - .BeamLeft.tf - .BeamLeft.r)
+                    sigma = Nb_left / .BeamLeft.Area + Mb_left * 1000 / .BeamLeft.Iy * (.BeamLeft.h / 2 - .BeamLeft.tf - .BeamLeft.r)
                 End If
                 If sigma > 0.7 * .BeamLeft.fy Then
                     kwc = 1.7 - sigma / .BeamLeft.fy
@@ -2395,9 +2398,9 @@ Imports UILibrary
                 twc = .Column.tw
             End If
             If .Column.Welded Then
-                sigma = Ncol / .Column.Area + Mcol / .Column.Iy * (.Column.h / 2 - .Column.tf - 2 * Sqrt(2) * .Column.r_weld)
+                sigma = Ncol / .Column.Area + Mcol * 1000 / .Column.Iy * (.Column.h / 2 - .Column.tf - 2 * Sqrt(2) * .Column.r_weld)
             Else
-                sigma = Ncol / .Column.Area + Mcol / .Column.Iy * (.Column.h / 2 - .Column.tf - .Column.r)
+                sigma = Ncol / .Column.Area + Mcol * 1000 / .Column.Iy * (.Column.h / 2 - .Column.tf - .Column.r)
             End If
             If sigma > 0.7 * .Column.fy Then
                 kwc = 1.7 - sigma / .Column.fy
@@ -2464,6 +2467,9 @@ Imports UILibrary
             distOver = .EndPlateLeft.h_over
             distBelow = .EndPlateLeft.h_over + .BeamLeft.h
             If .Stiffener_over And (.BoltsDistances_left(starting_row - 1) < distOver And .BoltsDistances_left(ending_row - 1) > distOver) Or .Stiffener_below And (.BoltsDistances_left(starting_row - 1) < distBelow And .BoltsDistances_left(ending_row - 1) > distBelow) Then
+                Ft1 = 1.0E+10
+                Ft2 = 1.0E+10
+                Fb = 0.9 * .BoltsLeft.fub * .BoltsLeft.BoltEffectiveArea / .gamaM2
                 Return 1.0E+10
             End If
             gauge = .EndPlateLeft.width - 2 * .EndPlateLeft.e1
@@ -2503,12 +2509,12 @@ Imports UILibrary
         End With
     End Function
 
-    Private Function Calculate_TSeffprg_left(ByVal starting_row As Integer, ByVal ending_row As Integer) As Double
+    Private Function Calculate_TSeffprg_left(ByVal starting_row As Integer, ByVal ending_row As Integer, Optional ByRef SLeff As Double = 0) As Double
         Dim nb As Integer
         Dim Fb, Ft1, Ft2 As Double
         With Data
             nb = GetBoltsNr("left", starting_row, ending_row)
-            Calculate_Leffprg_left(starting_row, ending_row, Ft1, Ft2, Fb)
+            SLeff = Calculate_Leffprg_left(starting_row, ending_row, Ft1, Ft2, Fb)
             Return Min(Min(Ft1, Ft2), nb * Fb)
         End With
     End Function
@@ -2532,23 +2538,23 @@ Imports UILibrary
             sumNc = 0
             For rowNr = starting_row To ending_row
                 p = Get_p_Distance("left", rowNr)
-                If .BeamLeft.Welded Then
-                    mCol = halfGauge - .BeamLeft.tw / 2 - 0.8 * Sqrt(2) * .BeamLeft.r_weld
+                If .Column.Welded Then
+                    mCol = halfGauge - .Column.tw / 2 - 0.8 * Sqrt(2) * .Column.r_weld
                 Else
-                    mCol = halfGauge - .BeamLeft.tw / 2 - 0.8 * .BeamLeft.r
+                    mCol = halfGauge - .Column.tw / 2 - 0.8 * .Column.r
                 End If
                 m2 = .EndPlateLeft.e2beside - 0.8 * Sqrt(2) * .ast_web_col
                 e1 = .EndPlateLeft.e1
                 eColumn = .Extend_col_over_fbeam - .EndPlateLeft.h_over + .BoltsDistances_left(rowNr - 1)
-                If rowNr = RowNearAStiffener("left", rowNr) Then
+                If RowNearAStiffener("left", rowNr) Then
                     lambda1 = mCol / (mCol + e1)
                     lambda2 = m2 / (mCol + e1)
                     alpha = GeneralMethods.Calculate_aCoefficient(lambda1, lambda2)
-                    leffCp = PI + p
+                    leffCp = PI * mCol + p
                     leffNc = 0.5 * p + alpha * mCol - (2 * mCol + 0.625 * e1)
                 ElseIf rowNr = starting_row Or rowNr = ending_row Then
-                    If .No_Upper_Floor And rowNr = 0 Then
-                        leffCp = Min(PI * mCol, 2 * eColumn + p)
+                    If .No_Upper_Floor And rowNr = 1 Then
+                        leffCp = Min(PI * mCol + p, 2 * eColumn + p)
                         leffNc = Min(2 * mCol + 0.625 * e1 + 0.5 * p, eColumn + 0.5 * p)
                     Else
                         leffCp = PI * mCol + p
@@ -2648,10 +2654,10 @@ Imports UILibrary
         With Data
             nb = GetBoltsNr("left", row, row)
             halfGauge = (.EndPlateLeft.width - 2 * .EndPlateLeft.e1) / 2
-            If .BeamLeft.Welded Then
-                mCol = halfGauge - .BeamLeft.tw / 2 - 0.8 * Sqrt(2) * .BeamLeft.r_weld
+            If .Column.Welded Then
+                mCol = halfGauge - .Column.tw / 2 - 0.8 * Sqrt(2) * .Column.r_weld
             Else
-                mCol = halfGauge - .BeamLeft.tw / 2 - 0.8 * .BeamLeft.r
+                mCol = halfGauge - .Column.tw / 2 - 0.8 * .Column.r
             End If
             e1 = .EndPlateLeft.e1
             eColumn = .Extend_col_over_fbeam - .EndPlateLeft.h_over + .BoltsDistances_left(row - 1)
@@ -2897,7 +2903,7 @@ Imports UILibrary
                 rw = .BeamLeft.r
             End If
             Aw_web = (.BeamLeft.h - 2 * .BeamLeft.tf - 2 * rw) * .abp1_left
-            Aw_inner = (Aw_flange - 2 * rw) * .abp2_left
+            Aw_inner = (.BeamLeft.b - .BeamLeft.tw - 2 * rw) * .abp2_left
             Aw_hweb = .HaunchLeft.h * .ah_fcol_left
             Aw_hflange = (.HaunchLeft.b - .HaunchLeft.tw) * .ah_fcol_left
             fuw = Min(.EndPlateLeft.fu, .BeamLeft.fu)

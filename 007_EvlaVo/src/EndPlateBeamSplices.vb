@@ -54,6 +54,8 @@
             ' later uses the unflipped moment but takes its absolute value.
             col.degrees_right = -.degrees
             col.tst_beam_right = .tst_beam
+            col.bst_beam_right = .bst_beam
+            col.fy_stiff_beam_right = .fy_stiff_beam
             .EndPlate.CopyTo(col.EndPlateRight)
 
             col.Column.Welded = True
