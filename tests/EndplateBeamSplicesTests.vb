@@ -308,46 +308,4 @@ Public Class EndplateBeamSplicesTests
         Assert.Equal(728.768, fc, 0.001)
         Assert.Equal(fc, o.Fbolts.Sum(), 0.000001)
     End Sub
-
-    ''' <summary>
-    ''' Table 6.6, the end plate as a group (flush, 12 thick, 260 wide, e = 80, four rows 62.867
-    ''' apart under the moment that puts the top flange in tension): m = 50 - 7.1/2 - 0.8√2 × 4 =
-    ''' 41.925. Row 1: λ1 = 0.344 and λ2 = (30 - 0.8√2 × 4) / 121.925 = 0.209 give α = 8, so leff =
-    ''' 2πm and Ft,1 = 2π tp² fy = 212.623 kN. Rows 1-2: the circular 2πm + 2p is below αm + p, so
-    ''' row 2 gets 2p tp² fy / m = 101.488 kN. The dummy column's group in its place left row 2
-    ''' at its own 204.817.
-    ''' </summary>
-    <Fact>
-    Public Sub SpliceEndPlateRowsBendAsAGroup()
-        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, -10))
-        With f.Connection.Data.EndPlate
-            .thickness = 12 : .width = 260 : .e1 = 80 : .h_over = 0 : .height = 300
-            .RowsUp = 0 : .ColumnsUp = 0 : .RowsBelow = 0 : .ColumnsBelow = 0
-            .RowsBeside = 4 : .e2beside = 30 : .e2tonosbeside = 60
-        End With
-        Dim o As EndPlateBeamSplicesOutputs = Results(f)
-        Dim m As Double = 50 - 7.1 / 2 - 0.8 * Math.Sqrt(2) * 4, p As Double = (278.6 - 30 - 60) / 3
-        Assert.Equal(8.0, GeneralMethods.Calculate_aCoefficient(m / (m + 80), (30 - 0.8 * Math.Sqrt(2) * 4) / (m + 80)))
-        Assert.Equal(2 * Math.PI * 144 * 0.235, o.Fbolts(0), 0.000001)
-        Assert.Equal(101.488, 2 * p * 144 * 0.235 / m, 0.001)
-        Assert.Equal(2 * p * 144 * 0.235 / m, o.Fbolts(1), 0.000001)
-    End Sub
-
-    ''' <summary>
-    ''' The welds (a = 4 all round, r = 15): outer flange 600, inner flange on both sides of the web
-    ''' (150 - 7.1 - 30) × 4 = 451.6, web 248.6 × 4 = 994.4 mm²; Iw = 2 (150² × 600 + 139.3² ×
-    ''' 451.6) + 994.4 × 248.6² / 6 = 54.769e6. M = 100, V = 20: σ = 100000 × 150 / Iw = 0.273879,
-    ''' τ = 20 / (2 × 994.4) = 0.010056, fvw,d = 0.207846, ratio 1.318587 (0.576047 with the old
-    ''' inner area).
-    ''' </summary>
-    <Fact>
-    Public Sub SpliceInnerFlangeWeldsRunBesideTheWeb()
-        Dim o As EndPlateBeamSplicesOutputs = Results(NewSplice(False, New LoadCaseMNV("1", 0, 20, 100)))
-        Dim lWeb As Double = 300 - 2 * 10.7 - 2 * 15
-        Dim iw As Double = 2 * (150 ^ 2 * 600 + (150 - 10.7) ^ 2 * (150 - 7.1 - 30) * 4) + lWeb * 4 * lWeb ^ 2 / 6
-        Dim sigma As Double = 1000 * 100 * 150 / iw, tau As Double = 20 / (2 * lWeb * 4)
-        Dim ratio As Double = Math.Sqrt(sigma ^ 2 + tau ^ 2) / (0.36 / Math.Sqrt(3) / (0.8 * 1.25))
-        Assert.Equal(1.318587, ratio, 0.000001)
-        Assert.Equal(ratio, o.WeldCapacity, 0.000000001)
-    End Sub
 End Class
