@@ -277,4 +277,35 @@ Public Class EndplateBeamSplicesTests
             Assert.Equal({"You can not create .dxf files in the demo version"}, a.Messages)
         End Using
     End Sub
+
+    ' --- resistances worked by hand (EN 1993-1-8 6.2.6, 6.2.7), through Calculate as 011 runs it ---
+    ' The splice is solved as a beam on a column too strong to govern; the solver's units are kN,
+    ' mm and kNm, fy = 0.235 kN/mm² (S235), γM0 = 1, γM2 = 1.25; M20 8.8: Ft,Rd = 141.12 kN.
+
+    Private Shared Function Results(ByVal f As EndplateBeamSplices.Form1) As EndPlateBeamSplicesOutputs
+        f.Connection.Data.degrees = 0
+        Run(f, "GetInputErrors")
+        Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
+        f.ExecuteCommand("Calculate")
+        Return CType(f.Connection.Outputs(0), EndPlateBeamSplicesOutputs)
+    End Function
+
+    ''' <summary>
+    ''' A beam stiffener 100 × 10 in S235 adds (bst - tw) tst fy = (100 - 7.1) × 10 × 0.235 =
+    ''' 218.315 kN to the beam flange in compression, Mc,Rd / (h - tf) = 628400 × 0.235 / 289.3 =
+    ''' 510.453: 728.768 kN. The rows above the last take their own resistances (166.85 and 282.24),
+    ''' the last what is left of it, so the row forces add up to 728.768 (462.220 while the
+    ''' stiffener's grade stayed 0 in the solver).
+    ''' </summary>
+    <Fact>
+    Public Sub BeamStiffenerAddsToTheFlangeInCompression()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, 100))
+        With f.Connection.Data
+            .Stiffener_beam = True : .bst_beam = 100 : .tst_beam = 10 : .fy_stiff_beam = 235
+        End With
+        Dim o As EndPlateBeamSplicesOutputs = Results(f)
+        Dim fc As Double = 628400 * 0.235 / (300 - 10.7) + (100 - 7.1) * 10 * 0.235
+        Assert.Equal(728.768, fc, 0.001)
+        Assert.Equal(fc, o.Fbolts.Sum(), 0.000001)
+    End Sub
 End Class
