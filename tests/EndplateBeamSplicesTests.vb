@@ -282,14 +282,6 @@ Public Class EndplateBeamSplicesTests
     ' The splice is solved as a beam on a column too strong to govern; the solver's units are kN,
     ' mm and kNm, fy = 0.235 kN/mm² (S235), γM0 = 1, γM2 = 1.25; M20 8.8: Ft,Rd = 141.12 kN.
 
-    Private Shared Function Results(ByVal f As EndplateBeamSplices.Form1) As EndPlateBeamSplicesOutputs
-        f.Connection.Data.degrees = 0
-        Run(f, "GetInputErrors")
-        Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
-        f.ExecuteCommand("Calculate")
-        Return CType(f.Connection.Outputs(0), EndPlateBeamSplicesOutputs)
-    End Function
-
     ''' <summary>
     ''' A beam stiffener 100 × 10 in S235 adds (bst - tw) tst fy = (100 - 7.1) × 10 × 0.235 =
     ''' 218.315 kN to the beam flange in compression, Mc,Rd / (h - tf) = 628400 × 0.235 / 289.3 =
@@ -301,9 +293,12 @@ Public Class EndplateBeamSplicesTests
     Public Sub BeamStiffenerAddsToTheFlangeInCompression()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, 100))
         With f.Connection.Data
-            .Stiffener_beam = True : .bst_beam = 100 : .tst_beam = 10 : .fy_stiff_beam = 235
+            .Stiffener_beam = True : .bst_beam = 100 : .tst_beam = 10 : .fy_stiff_beam = 235 : .degrees = 0
         End With
-        Dim o As EndPlateBeamSplicesOutputs = Results(f)
+        Run(f, "GetInputErrors")
+        Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)
+        f.ExecuteCommand("Calculate")
+        Dim o As EndPlateBeamSplicesOutputs = f.Connection.Outputs(0)
         Dim fc As Double = 628400 * 0.235 / (300 - 10.7) + (100 - 7.1) * 10 * 0.235
         Assert.Equal(728.768, fc, 0.001)
         Assert.Equal(fc, o.Fbolts.Sum(), 0.000001)
