@@ -303,4 +303,21 @@ Public Class EndplateBeamSplicesTests
         Assert.Equal(728.768, fc, 0.001)
         Assert.Equal(fc, o.Fbolts.Sum(), 0.000001)
     End Sub
+
+    ''' <summary>
+    ''' The example 011 opens on a plain start holds the plate round its own IPE300 (degrees 0), as
+    ''' picking the beam sets it: hcolumn 300 and tfcolumn 10.7. Mirrored, the 120 mm overhang above
+    ''' the beam becomes what is left below it on the 600 mm plate: 600 - 300 - 120 = 180.
+    ''' </summary>
+    <Fact>
+    Public Sub ExamplePlateMirrorsRoundItsOwnBeam()
+        Dim c As New EndPlateBeamSplicesConnection
+        Dim loader As New EndPlateBeamSplicesFileLoader
+        loader.Open(IO.Path.Combine(Application.StartupPath, "example.ecp3j11"), c)
+        With c.Data.EndPlate
+            Assert.Equal(10.7, .tfcolumn, 6)
+            .ReverseDims()
+            Assert.Equal(180, .h_over, 6)
+        End With
+    End Sub
 End Class
