@@ -122,11 +122,11 @@ Public Class ColumnBaseTests
         ' Table 3.4 as the code takes it (d0 for d): Fb = k1 ab fu d0 t / gM2 = 0.36 x 22 x 20 / 1.25 k1 ab
         ' = 126.72 k1 ab. Vy < 0: in the rows above and below, the -y end anchor has ab = e1'/3d0 = 40/66,
         ' the other (220/66 - 1/4 > 1) ab = 1, k1 = min(2.8 x 40/22 - 1.7, 2.5) = 2.5: 2 x 2.5 x 126.72 x
-        ' (1 + 40/66) = 1017.6. Web pairs, ab = 40/66: first row a = e2'up + tf + e2beside = 60 + 19 + 30,
-        ' k1 = 2.5: 2 x 2.5 x 126.72 x 40/66 = 384; last row a = e2below + tf + e2'beside = 5 + 19 + 5 = 29,
-        ' k1 = 2.8 x 29/22 - 1.7 = 1.9909: 305.80. Sum 1707.40 kN; ratio 100 / 1707.40.
-        Assert.Equal(1707.404, o.BearingStrength_yy, 3)
-        Assert.Equal(0.058568, o.Bearing_yyCapacity, 6)
+        ' (1 + 40/66) = 1017.6. Web pairs, ab = 40/66 and 1: first row a = e2'up + tf + e2beside = 60 + 19 + 30,
+        ' k1 = 2.5: 2.5 x 126.72 x (1 + 40/66) = 508.8; last row a = e2below + tf + e2'beside = 5 + 19 + 5 = 29,
+        ' k1 = 2.8 x 29/22 - 1.7 = 1.9909: 405.19. Sum 1931.59 kN; ratio 100 / 1931.59.
+        Assert.Equal(1931.59, o.BearingStrength_yy, 2)
+        Assert.Equal(0.051771, o.Bearing_yyCapacity, 6)
     End Sub
 
     <Fact>
@@ -251,6 +251,20 @@ Public Class ColumnBaseTests
         End Using
         Assert.True(IO.File.Exists(file))
         Assert.Equal(file, Member(f, "CurrentFile"))
+    End Sub
+
+    ''' <summary>
+    ''' Table 3.4, Fb = 126.72 k1 ab as above, with e1 = 60 and e1' = 40. Vy negative: every row's -y end
+    ''' anchor has ab = e1'/3d0 = 40/66, its other anchor ab = min((300 - 60 - 40)/66 - 1/4, fub/fu, 1) = 1;
+    ''' web rows a = 60 + 19 + 30 and 25 + 19 + 30, all k1 = 2.5. Four rows of 2.5 x 126.72 x (40/66 + 1)
+    ''' = 508.8: 2035.2 kN.
+    ''' </summary>
+    <Fact>
+    Public Sub WebAnchorsBearByTheirOwnEdgeAndPitch()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, -100, 0, 0, 0))
+        SetPlate(f, "e1", "60")
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(2035.2, CType(f.Connection.Outputs(0), EvlaVo.ColumnBasePlateOutputs).BearingStrength_yy, 3)
     End Sub
 
 End Class

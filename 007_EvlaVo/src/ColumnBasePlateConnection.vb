@@ -711,7 +711,6 @@ Public Class ColumnBasePlateConnection
                     Else
                         a_d04 = .BasePlate.e1tonos / (3 * .Bolts.d0)
                     End If
-                    a_d04 = .BasePlate.e1 / (3 * .Bolts.d0)
                     Dim bas_d0 As Double
 
                     Dim e_2 As Double
@@ -734,6 +733,7 @@ Public Class ColumnBasePlateConnection
                     FkFcheckyy += Klaa * bas_d0 * .BasePlate.fu * .Bolts.d0 * .BasePlate.thickness / .gamaM2
 
                     a_d04 = (.BasePlate.width - .BasePlate.e1 - .BasePlate.e1tonos) / (3 * .Bolts.d0) - 1 / 4
+                    bas_d0 = Math.Min(Math.Min(a_d04, .Bolts.fub / .BasePlate.fu), 1)
                     FkFcheckyy += Klaa * bas_d0 * .BasePlate.fu * .Bolts.d0 * .BasePlate.thickness / .gamaM2
 
                 Next
