@@ -105,19 +105,21 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Web welds (aw 4, legs 145, 200, 145) under M 200 kNm alone. Web plates take M × Ip / (Ip + Iflp)
-    ''' = 200000 × 26.667e6 / (26.667e6 + 2 × 150 × 20 × 160² = 153.6e6) = 29585.8 kNmm, half per
-    ''' plate. Group: z = 290² / 4 / 490 = 42.908 from the vertical leg; Ix = 2 × 145 × 4 × 100² + 4
-    ''' × 200³ / 12 = 14.267e6, Iz = 200 × 4 × z² + 2 × 4 × 145³ / 12 + 2 × 145 × 4 × (72.5 − z)² =
-    ''' 4.521e6. Far corner at 100 and 145 − z = 102.092, r = 142.908: τ = 14792.9 × 142.908 /
-    ''' 18.788e6 = 0.11252 kN/mm²; fvw,d = 0.36 / (√3 × 0.8 × 1.25) = 0.20785, ratio 0.541.
+    ''' Web welds (aw 4, legs 145, 200, 145 a plate) under M 200 kNm and V 100 kN. Web plates take M ×
+    ''' Ip / (Ip + Iflp) = 200000 × 26.667e6 / (26.667e6 + 2 × 150 × 20 × 160² = 153.6e6) = 29585.8
+    ''' kNmm. Group: z = 290² / 4 / 490 = 42.908 from the vertical leg; Ix = 2 × 145 × 4 × 100² + 4 ×
+    ''' 200³ / 12 = 14.267e6, Iz = 200 × 4 × z² + 2 × 4 × 145³ / 12 + 2 × 145 × 4 × (72.5 − z)² =
+    ''' 4.521e6, J = 18.788e6. V at 145 − z = 102.092 adds 10209.2: T = 39795.0 kNmm, half per plate.
+    ''' Far corner at 100 and 102.092: τx = 19897.5 × 100 / J = 0.10591; τy = 19897.5 × 102.092 / J
+    ''' + V shared by both plates' welds, 100 / (2 × 490 × 4), = 0.10812 + 0.02551 = 0.13363; τ =
+    ''' 0.17051 kN/mm²; fvw,d = 0.36 / (√3 × 0.8 × 1.25) = 0.20785, ratio 0.820.
     ''' </summary>
     <Fact>
-    Public Sub WebWeldRatioUnderMoment()
-        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 0, 200))
+    Public Sub WebWeldRatioUnderMomentAndShear()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 100, 200))
         f.Connection.Data.LeftWelds = True
         f.ExecuteCommand("Calculate")
-        Assert.Equal(0.541, CDbl(Member(f, "TextBox20").Text), 3)
+        Assert.Equal(0.82, CDbl(Member(f, "TextBox20").Text), 3)
     End Sub
 
     ''' <summary>

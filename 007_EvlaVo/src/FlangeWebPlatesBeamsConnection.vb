@@ -319,7 +319,7 @@
 
                     Dim forcewy As Double = forcex + Ved * (.aplate_web / 2 - Zpieweb)
                     Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
-                    Dim dyweld As Double = (Ved) / ((.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
+                    Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
                     Dim result As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
                     Outs.WebWeldStrength = secondpart
