@@ -542,4 +542,21 @@ Public Class EndPlateBeamColumnTests
         Assert.Equal(fc, o.Fbfc_left, 0.000001)
     End Sub
 
+    ''' <summary>
+    ''' 6.2.6.2(1): the dispersion through the end plate in beff,c,wc is the plate's own. A left
+    ''' plate 15 thick (100 below the IPE300) adds min(tp + 100, 2 tp) = 30: beff,c,wc = 10.7 + 2√2
+    ''' × 4 + 5 × (19 + 27) + 30 = 282.014, λp = 0.932 √(282.014 × 208 × 0.235 / (210 × 11²)) =
+    ''' 0.686 ≤ 0.72, and with balanced beams (ω = 1) Fc,wc,Rd = 282.014 × 11 × 0.235 = 729.005 kN
+    ''' (754.855 with the right plate's 40).
+    ''' </summary>
+    <Fact>
+    Public Sub LeftWebInCompressionTakesTheLeftEndPlate()
+        Dim f = NewJoint(True)
+        f.Connection.Data.EndPlateLeft.thickness = 15
+        Dim o = Results(f, Balanced())(0)
+        Dim fc As Double = (10.7 + 2 * Math.Sqrt(2) * 4 + 5 * (19 + 27) + 30) * 11 * fy
+        Assert.Equal(729.005, fc, 0.001)
+        Assert.Equal(fc, o.Fcwc_left, 0.000001)
+    End Sub
+
 End Class

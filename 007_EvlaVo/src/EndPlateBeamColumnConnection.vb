@@ -267,10 +267,12 @@ Imports UILibrary
                 ' The left factors are computed only when a left beam exists, and only the left
                 ' routines read them.
                 If .Left_Connection Then
+                    Dim dredge_left As Double = .EndPlateLeft.height - .EndPlateLeft.h_over - .BeamLeft.h
+                    Dim bpbeffa_left As Double = Min(.EndPlateLeft.thickness + dredge_left, 2 * .EndPlateLeft.thickness)
                     If .Haunch_left And Not NegativeMoment_left Then
-                        beffcwc_left = .HaunchLeft.tf / Cos(PI * .Theta_left / 180) + 2.8284271247461903 * .abp2_left + 5 * (.Column.tf + acol_right) + bpbeffa
+                        beffcwc_left = .HaunchLeft.tf / Cos(PI * .Theta_left / 180) + 2.8284271247461903 * .abp2_left + 5 * (.Column.tf + acol_right) + bpbeffa_left
                     Else
-                        beffcwc_left = .BeamLeft.tf + 2.8284271247461903 * .abp2_left + 5 * (.Column.tf + acol_right) + bpbeffa
+                        beffcwc_left = .BeamLeft.tf + 2.8284271247461903 * .abp2_left + 5 * (.Column.tf + acol_right) + bpbeffa_left
                     End If
                     Dim m_left As Double = 1 / Sqrt(1 + 1.3 * (beffcwc_left * .Column.tw / Avc) ^ 2)
                     Dim x_left As Double = 1 / Sqrt(1 + 5.2 * (beffcwc_left * .Column.tw / Avc) ^ 2)
