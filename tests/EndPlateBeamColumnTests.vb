@@ -542,4 +542,22 @@ Public Class EndPlateBeamColumnTests
         Assert.Equal(fc, o.Fbfc_left, 0.000001)
     End Sub
 
+    ''' <summary>
+    ''' Table 6.6, the end plate's row 1 in the extension takes m = mx = 50 - 0.8√2 × 4 = 45.475
+    ''' (the web's m is 43.056), ex = 50, e = 50, bp = 200, tp 20: leff = min(πmx + 2e = 242.86,
+    ''' bp/2 = 100) = 100, Mpl = 0.25 × 100 × 20² × 0.235 = 2350 kNmm, nEff = min(ex, 1.25 mx) = 50.
+    ''' Mode 1 4 Mpl / mx = 206.709, mode 2 (2 Mpl + 50 × 2 × 141.12) / (mx + 50) = 197.037 kN,
+    ''' bolts 282.24: Ft,ep,Rd = 197.037 kN (202.158 with the web's m).
+    ''' </summary>
+    <Fact>
+    Public Sub EndPlateExtensionRowBendsAboutItsOwnM()
+        Dim f = NewJoint(True)
+        Dim o = Results(f, Balanced())(0)
+        Dim mx As Double = 50 - 0.8 * Math.Sqrt(2) * 4
+        Dim ft2 As Double = (2 * 0.25 * 100 * 400 * fy + 50 * 2 * 141.12) / (mx + 50)
+        Assert.Equal(197.037, ft2, 0.001)
+        Assert.Equal(ft2, o.V_Fpb_right(0), 0.000001)
+        Assert.Equal(ft2, o.V_Fpb_left(0), 0.000001)
+    End Sub
+
 End Class

@@ -287,13 +287,16 @@ Public Class EndplateBeamSplicesTests
     ''' 218.315 kN to the beam flange in compression, Mc,Rd / (h - tf) = 628400 × 0.235 / 289.3 =
     ''' 510.453: 728.768 kN. The rows above the last take their own resistances (166.85 and 282.24),
     ''' the last what is left of it, so the row forces add up to 728.768 (462.220 while the
-    ''' stiffener's grade stayed 0 in the solver).
+    ''' stiffener's grade stayed 0 in the solver). The plate is 25 thick so that row 1, in the
+    ''' extension (m = mx = 80 - 0.8√2 × 4 = 75.475, leff = bp/2 = 100), stays with the beam web's
+    ''' 100 × 7.1 × 0.235 = 166.85 below the plate's 4 Mpl / mx = 100 × 25² × 0.235 / 75.475 =
+    ''' 194.60 (20 thick: 124.545).
     ''' </summary>
     <Fact>
     Public Sub BeamStiffenerAddsToTheFlangeInCompression()
         Dim f As EndplateBeamSplices.Form1 = NewSplice(False, New LoadCaseMNV("1", 0, 20, 100))
         With f.Connection.Data
-            .Stiffener_beam = True : .bst_beam = 100 : .tst_beam = 10 : .fy_stiff_beam = 235 : .degrees = 0
+            .Stiffener_beam = True : .bst_beam = 100 : .tst_beam = 10 : .fy_stiff_beam = 235 : .degrees = 0 : .EndPlate.thickness = 25
         End With
         Run(f, "GetInputErrors")
         Assert.Empty(CType(Member(f, "InputErrors1"), InputErrors).Lines)

@@ -1440,6 +1440,7 @@ Imports UILibrary
                 leffCp = Min(Min(2 * PI * mx, PI * mx + gauge), PI * mx + 2 * e1)
                 leffNc = Min(Min(4 * mx + 1.25 * ex, e1 + 2 * mx + 0.625 * ex), Min(0.5 * .EndPlateRight.width, 0.5 * gauge + 2 * mx + 0.625 * ex))
                 nEff = Min(ex, 1.25 * mx)
+                mWeb = mx
             Else
                 If RowNearABeamFlange_right(row) Then
                     lambda1 = mWeb / (mWeb + e1)
@@ -2612,6 +2613,7 @@ Imports UILibrary
                 leffCp = Min(Min(2 * PI * mx, PI * mx + gauge), PI * mx + 2 * e1)
                 leffNc = Min(Min(4 * mx + 1.25 * ex, e1 + 2 * mx + 0.625 * ex), Min(0.5 * .EndPlateLeft.width, 0.5 * gauge + 2 * mx + 0.625 * ex))
                 nEff = Min(ex, 1.25 * mx)
+                mWeb = mx
             Else
                 If RowNearABeamFlange_left(row) Then
                     lambda1 = mWeb / (mWeb + e1)
