@@ -404,13 +404,16 @@ Partial Public Class Form1
             Else
                 Dim file As String
                 ' This form expects one leading character, then the file path, then "#", then the
-                ' output folder. Without a "#", IndexOf returns -1 and Remove throws outside the
-                ' Try.
-                file = str.Remove(str.IndexOf("#"), str.Length - str.IndexOf("#"))
-                file = file.Remove(0, 1)
-                OutFolder = str.Substring(str.IndexOf("#"), str.Length - str.IndexOf("#")).Replace("#", "")
-                ' Every space is stripped from the folder, including any inside the folder name.
-                OutFolder = OutFolder.Replace(" ", "")
+                ' output folder. Without a "#", the whole argument is taken as the file path.
+                If str.IndexOf("#") < 0 Then
+                    file = str.TrimEnd()
+                Else
+                    file = str.Remove(str.IndexOf("#"), str.Length - str.IndexOf("#"))
+                    file = file.Remove(0, 1)
+                    OutFolder = str.Substring(str.IndexOf("#"), str.Length - str.IndexOf("#")).Replace("#", "")
+                    ' Spaces around the folder are stripped; spaces inside the folder name stay.
+                    OutFolder = OutFolder.Trim()
+                End If
 
                 bOpening = True
                 Dim loader As New EvlaVo.BeamOnBeamFileLoader
