@@ -91,7 +91,7 @@ Partial Module knot
 
         ' A single quadric serves every cylinder, disk and partial disk in the list.
         Dim quadPlates As Glu.GLUquadric = Glu.gluNewQuadric
-        Glu.gluQuadricDrawStyle(quadPlates, Glu.GLU_SMOOTH)
+        Glu.gluQuadricDrawStyle(quadPlates, Glu.GLU_FILL)
 
         ' Declared As Object, these hold the Single results. Option Strict Off converts them back
         ' to Single at each glVertex3f call.
@@ -607,11 +607,11 @@ Partial Module knot
         '------------------------------ web plates, first side -------------------------------
         Gl.glPushMatrix()
 
-        ' The y shift works out algebraically to tfBeam. webPlateOffset is (h - 2tf -
-        ' bplate_web)/2, so hBeam/2 - bWeb/2 - webPlateOffset = tfBeam. With tf 10.7 the plate
-        ' centre sits 0.0107 above the beam axis. The z offset of aWeb, together with the turn
-        ' below, makes this piece run from z = aWeb back to the joint at z = 0.
-        Gl.glTranslatef(halfTwBeam, hBeam / 2 - bWeb / 2 - webPlateOffset, aWeb)
+        ' The y shift works out algebraically to zero. webPlateOffset is (h - 2tf -
+        ' bplate_web)/2, so hBeam/2 - tfBeam - bWeb/2 - webPlateOffset = 0. The plate centre
+        ' sits on the beam axis, with equal gaps to both flanges. The z offset of aWeb, together
+        ' with the turn below, makes this piece run from z = aWeb back to the joint at z = 0.
+        Gl.glTranslatef(halfTwBeam, hBeam / 2 - tfBeam - bWeb / 2 - webPlateOffset, aWeb)
         ' The 90° turn about Y maps local +z to +x, so the plate thickness grows outward from the
         ' web face at x = halfTwBeam. It also maps local +x to -z, so aWeb is the plate length
         ' along the beam axis. Each side draws a piece aWeb long, so the web cover spans 2*aWeb
@@ -856,6 +856,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                     Gl.glPopMatrix()
 
+                    If colsProjSag > 1 Then
                     Gl.glPushMatrix()
                     ' End column, measured e1tonosWeb in from the x = aWeb end of the plate.
                     Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr1, tWeb)
@@ -874,6 +875,7 @@ Partial Module knot
                     Gl.glColor3f(0.1, 0.1, 0.2)
                     Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                     Gl.glPopMatrix()
+                    End If
 
                     Gl.glPushMatrix()
                     ' -(tWeb + twBeam) is the outer face of the back plate. The 180° turn about Y
@@ -897,6 +899,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                     Gl.glPopMatrix()
 
+                    If colsProjSag > 1 Then
                     Gl.glPushMatrix()
                     Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr1, -(tWeb + twBeam))
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
@@ -915,6 +918,7 @@ Partial Module knot
                     Gl.glColor3f(0.1, 0.1, 0.2)
                     Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                     Gl.glPopMatrix()
+                    End If
 
                     dp1 = 0
                     If colsProjSag > 1 Then
@@ -979,7 +983,7 @@ Partial Module knot
 
         ' With z = 0 this piece runs from the joint to z = -aWeb, matching the first-side piece
         ' that runs from aWeb to 0.
-        Gl.glTranslatef(halfTwBeam, hBeam / 2 - bWeb / 2 - webPlateOffset, 0)
+        Gl.glTranslatef(halfTwBeam, hBeam / 2 - tfBeam - bWeb / 2 - webPlateOffset, 0)
         Gl.glRotatef(90.0, 0.0, 1.0, 0.0)
 
         Gl.glBegin(Gl.GL_POLYGON)
@@ -1199,6 +1203,7 @@ Partial Module knot
                 Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                 Gl.glPopMatrix()
 
+                If colsProjSag > 1 Then
                 Gl.glPushMatrix()
                 Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr2, tWeb)
                 Gl.glColor3f(0.1, 0.1, 0.1)
@@ -1216,6 +1221,7 @@ Partial Module knot
                 Gl.glColor3f(0.1, 0.1, 0.2)
                 Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                 Gl.glPopMatrix()
+                End If
 
                 Gl.glPushMatrix()
                 Gl.glTranslatef(e1Web, halfBWeb - e2Web - dr2, -(tWeb + twBeam))
@@ -1236,6 +1242,7 @@ Partial Module knot
                 Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                 Gl.glPopMatrix()
 
+                If colsProjSag > 1 Then
                 Gl.glPushMatrix()
                 Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr2, -(tWeb + twBeam))
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
@@ -1254,6 +1261,7 @@ Partial Module knot
                 Gl.glColor3f(0.1, 0.1, 0.2)
                 Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                 Gl.glPopMatrix()
+                End If
 
                 dp2 = 0
                 If colsProjSag > 1 Then
@@ -1570,6 +1578,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                     Gl.glPopMatrix()
 
+                    If colsProjCor > 1 Then
                     Gl.glPushMatrix()
                     Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, tFlange + tfBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
@@ -1605,6 +1614,7 @@ Partial Module knot
                     Gl.glColor3f(0.1, 0.1, 0.2)
                     Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                     Gl.glPopMatrix()
+                    End If
 
                     Gl.glPushMatrix()
                     ' z = 0 is the outer face of the near plate. The 180° turn about Y makes the
@@ -1648,6 +1658,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                     Gl.glPopMatrix()
 
+                    If colsProjCor > 1 Then
                     Gl.glPushMatrix()
                     Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, 0)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
@@ -1685,6 +1696,7 @@ Partial Module knot
                     Gl.glColor3f(0.1, 0.1, 0.2)
                     Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                     Gl.glPopMatrix()
+                    End If
 
                     dp3 = 0
                     If colsProjCor > 1 Then
@@ -2020,6 +2032,7 @@ Partial Module knot
                 Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                 Gl.glPopMatrix()
 
+                If colsProjCor > 1 Then
                 Gl.glPushMatrix()
                 Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, tFlange + tfBeam)
                 Gl.glColor3f(0.1, 0.1, 0.1)
@@ -2055,6 +2068,7 @@ Partial Module knot
                 Gl.glColor3f(0.1, 0.1, 0.2)
                 Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                 Gl.glPopMatrix()
+                End If
 
                 Gl.glPushMatrix()
                 Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr4, 0)
@@ -2094,6 +2108,7 @@ Partial Module knot
                 Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                 Gl.glPopMatrix()
 
+                If colsProjCor > 1 Then
                 Gl.glPushMatrix()
                 Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, 0)
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
@@ -2131,6 +2146,7 @@ Partial Module knot
                 Gl.glColor3f(0.1, 0.1, 0.2)
                 Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                 Gl.glPopMatrix()
+                End If
 
                 dp4 = 0
                 If colsProjCor > 1 Then
@@ -2223,6 +2239,7 @@ Partial Module knot
         ' Clears only this local reference. The connection keeps its Data.
         Data = Nothing
         Gl.glEndList()
+        Glu.gluDeleteQuadric(quadPlates)
 
     End Sub
 
