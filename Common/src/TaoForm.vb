@@ -440,8 +440,8 @@ Partial Public Class TaoForm
 
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The GL control fills the form to the right of the toolbar panel.
-        SimpleOpenGlControl1.Width = Me.Width - Panel1.Width
-        SimpleOpenGlControl1.Height = Me.Height
+        SimpleOpenGlControl1.Width = Me.ClientSize.Width - Panel1.Width
+        SimpleOpenGlControl1.Height = Me.ClientSize.Height
         SimpleOpenGlControl1.Location = New System.Drawing.Point(Panel1.Location.X + Panel1.Width, 0)
     End Sub
 
