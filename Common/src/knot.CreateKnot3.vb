@@ -96,7 +96,7 @@ Partial Module knot
 
             ' One quadric is shared by every washer, shank, nut and cap below.
             Dim quadratic As Glu.GLUquadric = Glu.gluNewQuadric()
-            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_SMOOTH)
+            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_FILL)
 
             'Legflanges
             Dim yl As Single = bflcs / 2
@@ -1723,6 +1723,8 @@ Partial Module knot
                 Gl.glPopMatrix()
 
             End If
+
+            Glu.gluDeleteQuadric(quadratic)
 
         End With
 
