@@ -89,7 +89,7 @@ Partial Module knot
         ' gluCylinder and gluDisk issue ordinary GL calls, so inside the list their vertices are
         ' recorded like the polygons.
         quad1 = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(quad1, Glu.GLU_SMOOTH)
+        Glu.gluQuadricNormals(quad1, Glu.GLU_SMOOTH)
         ' Each cleat is drawn in two halves, 0..cleatHalfL and -cleatHalfL..0, centred on the beam
         ' axis y = 0. Example: h1cop = 0.2 gives halves reaching y = ±0.1.
         cleatHalfL = h1cop / 2
@@ -1525,6 +1525,7 @@ Partial Module knot
         ' Closes list 1; everything from glNewList on, including the quadric geometry, is now in
         ' the list.
         Gl.glEndList()
+        Glu.gluDeleteQuadric(quad1)
 
     End Sub
 End Module
