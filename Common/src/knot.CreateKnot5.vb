@@ -112,7 +112,7 @@ Partial Module knot
         isIColumn = Not D.Column.isO 'column profile I or O ?
         drawSecondBeam = False
         Quad = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(Quad, 100000)
+        Glu.gluQuadricDrawStyle(Quad, Glu.GLU_FILL)
         plateHalfW = plateW / 2
         plateHalfH = plateH / 2
         ' y of the flange's inner face, measured from the section centre. E.g. h 300 mm and tf 20
@@ -1411,6 +1411,7 @@ Partial Module knot
             Gl.glPopMatrix()
         End If
         D = Nothing
+        Glu.gluDeleteQuadric(Quad)
         ' Ends recording; every GL command since glNewList is now stored in list 1.
         Gl.glEndList()
     End Sub
