@@ -380,17 +380,22 @@ Partial Public Class Form1
             Else
                 ' In the other form, the text before the first "#" (minus its first character) is
                 ' the file, and the text after it is OutFolder. For example, "*C:\m.brc#C:\out "
-                ' gives s = "C:\m.brc" and OutFolder = "C:\out". Both "#" and every space are
-                ' stripped from OutFolder.
+                ' gives s = "C:\m.brc" and OutFolder = "C:\out". The "#" and any leading or
+                ' trailing spaces are stripped from OutFolder.
                 argument = CommandLine
 
-                ext = argument.Remove(argument.IndexOf("#"), argument.Length - argument.IndexOf("#"))
-                s = ext.Remove(0, 1)
+                If argument.IndexOf("#") >= 0 Then
+                    ext = argument.Remove(argument.IndexOf("#"), argument.Length - argument.IndexOf("#"))
+                    s = ext.Remove(0, 1)
 
-                OutFolder = argument.Substring(argument.IndexOf("#"), argument.Length - argument.IndexOf("#"))
+                    OutFolder = argument.Substring(argument.IndexOf("#"), argument.Length - argument.IndexOf("#"))
+                Else
+                    s = argument.Trim()
+                    OutFolder = ""
+                End If
 
                 OutFolder = OutFolder.Replace("#", "")
-                OutFolder = OutFolder.Replace(" ", "")
+                OutFolder = OutFolder.Trim()
 
                 Dim FileLoader As BracingFileLoader
 
@@ -617,6 +622,7 @@ Partial Public Class Form1
         fr = New AboutForm
         fr.LanguageIsGreek = LanguageIsGreek
         fr.ShowDialog()
+        fr.Dispose()
 
     End Sub
 
