@@ -205,20 +205,20 @@ Public Class BracingTests
     End Sub
 
     <Fact>
-    Public Sub ReportAsksForLoadCasesAndOpensTheReport()
+    Public Sub ReportAsksForLoadCasesAndShowsTheExportError()
         Dim f = WeldedType3(100)
         Using a As New Answers("Yes")
             f.ExecuteCommand("Calculate")
         End Using
         ' No MDB template here: the exporter stops before any database is opened, the program
-        ' says so in its own words and still opens the report window.
+        ' shows the exporter's own message and opens no report window.
         Using a As New Answers("OK", "OK")
             f.ExecuteCommand("ShowResults")
-            Assert.Equal({"Load cases: LoadCases", "Error: There are one or more load cases with same IDs"}, a.Shown)
+            Assert.Equal(2, a.Shown.Count)
+            Assert.Equal("Load cases: LoadCases", a.Shown(0))
+            Assert.EndsWith("Bracing.mdb template file was not found in application directory.", a.Shown(1))
         End Using
-        Dim report = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
-        Assert.StartsWith("The report database was not found", report.Controls.OfType(Of Label)().First().Text)
-        report.Close()
+        Assert.Empty(Application.OpenForms.OfType(Of Common.PrintForm)())
     End Sub
 
     <Fact>

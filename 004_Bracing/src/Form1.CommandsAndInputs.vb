@@ -52,8 +52,9 @@ Partial Public Class Form1
                     ' keep editing the discarded data.
                     RemoveDataBindings()
                     Connection = New BracingConnection
-
-
+                    knot.connection = Connection
+                    bModelOpened = False
+                    CurrentFile = ""
                     AddDataBindings()
                     ' Input errors are refreshed before drawing so the error list matches the
                     ' fresh connection.
@@ -153,7 +154,12 @@ Partial Public Class Form1
                     ' during a load.
                     bSaving = True
                     Dim BCPFileExporter As BeamColumnPlateFileExporter = New BeamColumnPlateFileExporter
-                    BCPFileExporter.Save(CurrentFile, Connection)
+                    Try
+                        BCPFileExporter.Save(CurrentFile, Connection)
+                    Catch
+                        bSaving = False
+                        Throw
+                    End Try
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), (Me.Text.Length - Me.Text.LastIndexOf("    "))) + "    " + CurrentFile
 
                     DataChanged = False
@@ -196,9 +202,9 @@ Partial Public Class Form1
                 End If
                 Return
             Case "SaveFileAs"
-                ' With an output folder set, no file dialog is shown and saving goes through
-                ' "SaveFile" instead.
-                If OutFolder <> "" Then
+                ' With an output folder set and a file already in use, no file dialog is shown
+                ' and saving goes through "SaveFile" instead.
+                If OutFolder <> "" AndAlso bModelOpened = True Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
@@ -255,8 +261,8 @@ Partial Public Class Form1
                 If rdlc.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     Dim AllLoadCases As Boolean = rdlc.AllLoadCases
                     Dim LoadCaseName As String = rdlc.LoadCaseName
-                    ' Every exception from the database export is reported as duplicate load case
-                    ' IDs. The report window below still opens after a failed export.
+                    ' Any exception from the database export is reported with its own message,
+                    ' and the report window is not opened after a failed export.
                     Try
                         Dim dbWriter As BracingMDB_Exporter
                         If OutFolder <> "" Then
@@ -271,9 +277,10 @@ Partial Public Class Form1
                         dbWriter.Section("Section", Connection.Data.Brace)
                         dbWriter.Other("Other", Connection)
                         dbWriter.Outputs("LoadCases", "Results", Connection, AllLoadCases, LoadCaseName)
-                    Catch
+                    Catch ex As Exception
 
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
                     Dim w As WaitForm = New WaitForm(LanguageIsGreek)
@@ -659,7 +666,7 @@ Partial Public Class Form1
                 fu = 360
             Case "S275"
                 fy = 275
-                fu = 460
+                fu = 430
             Case "S355"
                 fy = 355
                 fu = 510
