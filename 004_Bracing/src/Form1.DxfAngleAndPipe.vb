@@ -91,7 +91,8 @@ Partial Public Class Form1
             dxfData.point1.Y = y - h / 2 - h / 2
             vDXF.AddLine(dxfData)
             ' When stat is True the edge opposite the vertical leg is drawn full height. Otherwise
-            ' only a stub of length tf is drawn down from the top edge y.
+            ' only a stub of length tf is drawn down from the top edge y, or, when pos is "dn", a
+            ' stub of length tw up from the bottom edge y - h.
             If stat = True Then
                 dxfData.Clear()
                 dxfData.color = 2
@@ -107,6 +108,10 @@ Partial Public Class Form1
                 dxfData.point.Y = y - h / 2 + h / 2 - tf
                 dxfData.point1.X = x + b / 2 + b / 2
                 dxfData.point1.Y = y - h / 2 + h / 2
+                If pos = "dn" Then
+                    dxfData.point.Y = y - h + tw
+                    dxfData.point1.Y = y - h
+                End If
                 vDXF.AddLine(dxfData)
             End If
         End If
