@@ -93,7 +93,7 @@ Partial Module knot
         showPlateABolts = False
 
         quadric = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(quadric, Glu.GLU_SMOOTH)
+        Glu.gluQuadricDrawStyle(quadric, Glu.GLU_FILL)
 
         Dim halfPlateLengthA As Object = plateLengthA / 2
         halfPlateHeightA = plateHeightA / 2
@@ -1341,9 +1341,9 @@ Partial Module knot
             colOffsetC = 0
             ' Only the inner columns come from this loop; the first and last columns come from the
             ' explicit edge bolts above. A colCountC of 1 or less therefore still shows both edge
-            ' columns. Pass k places a bolt at edgeLeftC + k * colStepC, which is 0.02 + 0.36 =
-            ' 0.38 for k = 1 with the current counts.
-            For col = 1 To colCountC - 1
+            ' columns. Pass k places a bolt at edgeLeftC + k * colStepC; with the current counts
+            ' there are no inner columns, so no pass runs.
+            For col = 1 To colCountC - 2
                 colOffsetC = colOffsetC + colStepC
                 GL.glPushMatrix()
                 GL.glTranslatef(edgeLeftC + colOffsetC, halfPlateHeightA - edgeTopC - rowOffsetC, plateThicknessC)
@@ -1467,6 +1467,7 @@ Partial Module knot
         GL.glPopMatrix()
 
         GL.glEndList() 'End List Generation
+        Glu.gluDeleteQuadric(quadric)
 
     End Sub
 
