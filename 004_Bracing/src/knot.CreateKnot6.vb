@@ -74,7 +74,7 @@ Partial Module knot
         ' One quadric produces every cylinder, cone and disk below. Each call emits GL primitives
         ' that are recorded into the list.
         Dim cpQuadric As Glu.GLUquadric = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(cpQuadric, Glu.GLU_SMOOTH)
+        Glu.gluQuadricNormals(cpQuadric, Glu.GLU_SMOOTH)
         ' Option Strict is Off, so these Object locals hold boxed Singles. Every sum and
         ' difference built from them below is late-bound at run time, and the result is narrowed
         ' back to Single when passed to the gl and Glu calls. With the values above:
@@ -2084,6 +2084,7 @@ Partial Module knot
         ' The cylinders, cones and disks are stored in the list as the GL primitives GLU emitted,
         ' so replaying the list does not use the quadric.
         gl.glEndList()
+        Glu.gluDeleteQuadric(cpQuadric)
 
     End Sub
 
