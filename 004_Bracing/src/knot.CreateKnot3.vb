@@ -84,7 +84,7 @@ Partial Module knot
 		' GLU turns each quadric call into GL primitives, and in compile mode those are recorded
 		' into the list.
 		Quad = gluNewQuadric()
-		gluQuadricDrawStyle(Quad, GLU_SMOOTH)
+		gluQuadricNormals(Quad, GLU_SMOOTH)
 
 		' Under Option Strict Off these Object locals are converted at run time wherever they are
 		' used in arithmetic or passed to glVertex3f and glTranslatef.
@@ -1680,6 +1680,7 @@ Partial Module knot
 		End If
 
 		glEndList()
+		gluDeleteQuadric(Quad)
 
 	End Sub
 	
