@@ -112,7 +112,7 @@ Partial Module knot
 
         ' One quadric serves every cylinder and disk in the list.
         quadric = Glu.gluNewQuadric
-        Glu.gluQuadricDrawStyle(quadric, Glu.GLU_SMOOTH)
+        Glu.gluQuadricNormals(quadric, Glu.GLU_SMOOTH)
 
         ' The shapes are symmetric about their centre lines and are built one half or quarter at a
         ' time, so these half sizes are what the vertices use.
@@ -1758,6 +1758,8 @@ Partial Module knot
             ' discarded with it.
             Gl.glPopMatrix()
         End If
+
+        Glu.gluDeleteQuadric(quadric)
 
         ' Closes list 1. Every matrix push since glNewList has a matching pop, so replaying the
         ' list leaves the matrix stack as it found it. The current colour stays at the last one
