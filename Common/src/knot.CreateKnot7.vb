@@ -165,7 +165,7 @@ Partial Module knot
 
         ' One quadric serves every cylinder, disc and the CHS section.
         Dim quad As Glu.GLUquadric = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(quad, Glu.GLU_SMOOTH)
+        Glu.gluQuadricDrawStyle(quad, Glu.GLU_FILL)
 
         Dim lato1 As Single = rrc / 2
         Dim lato2 As Single = h2 / 2
@@ -783,7 +783,7 @@ Partial Module knot
 
 
         ' One pass per bolt row. Each row draws a bolt at e1 from the brace start and one at
-        ' e1tonos short of lb0, plus Ncols_c − 1 more stepped from the first. An Ncols of 0 draws
+        ' e1tonos short of lb0, plus Ncols_c − 2 more stepped from the first. An Ncols of 0 draws
         ' no bolts.
         For k = 1 To Ncols
 
@@ -997,7 +997,7 @@ Partial Module knot
 
             Dim lp2tot As Single = 0
 
-            For j = 1 To Ncols_c - 1 'cicla sui bulloni
+            For j = 1 To Ncols_c - 2 'cicla sui bulloni
                 If Data.WeldedConnection = True Then
                     Exit For
                 End If
@@ -1008,7 +1008,7 @@ Partial Module knot
                 If Diagonal Then
                     Gl.glTranslatef(-ngez - lp2tot, skh - ngez2 - passo2, -rr1 - tws)
                 ElseIf Channel Then
-                    Gl.glTranslatef(-ngez - lp2tot, skd - ngez2 - passo2, -rr1 - th)
+                    Gl.glTranslatef(-ngez - lp2tot, skd - ngez2 - passo2, -rr1 - tf)
                 ElseIf RHS Then
                     Gl.glTranslatef(-ngez - lp2tot, skd - ngez2 - passo2, -bd / 2 - rr1)
                 ElseIf CHS Then
@@ -1397,7 +1397,7 @@ Partial Module knot
 
                 Dim lp2tot1 As Single = 0
 
-                For j = 1 To Ncols_c - 1 'cicla sui bulloni
+                For j = 1 To Ncols_c - 2 'cicla sui bulloni
                     If Data.WeldedConnection = True Then
                         Exit For
                     End If
@@ -1407,7 +1407,7 @@ Partial Module knot
                     If Diagonal Then
                         Gl.glTranslatef(-ngez - lp2tot1, -(skh - ngez2 - passo2), -rr1 - tws)
                     ElseIf Channel Then
-                        Gl.glTranslatef(-ngez - lp2tot1, -(skd - ngez2 - passo2), -rr1 - th)
+                        Gl.glTranslatef(-ngez - lp2tot1, -(skd - ngez2 - passo2), -rr1 - tf)
                     ElseIf RHS Then
                         Gl.glTranslatef(-ngez - lp2tot1, -(skd - ngez2 - passo2), -bd / 2 - rr1)
                     ElseIf CHS Then
@@ -1504,6 +1504,7 @@ Partial Module knot
         ' Every push made since glNewList has been popped by here, so the list leaves the
         ' modelview matrix as it found it.
         Gl.glEndList()
+        Glu.gluDeleteQuadric(quad)
         Data = Nothing
 
     End Sub
