@@ -96,7 +96,7 @@ Partial Module knot
             ' into the list as it is generated, so the slice counts given on each call are fixed
             ' in the list.
             cylo = Glu.gluNewQuadric()
-            Glu.gluQuadricDrawStyle(cylo, Glu.GLU_SMOOTH)
+            Glu.gluQuadricNormals(cylo, Glu.GLU_SMOOTH)
 
             length2 = d1b / 2
             length = d2b / 2
@@ -523,7 +523,7 @@ Partial Module knot
                     If (LANGLE) Then
                         Gl.glTranslatef(-m1 - f3, -((BraceLen / 2 - m3) - s), -DC - BraceT)
                     ElseIf (LU) Then
-                        Gl.glTranslatef(-m1 - f3, -((D2 - m3) - s), -DC - BraceTF)
+                        Gl.glTranslatef(-m1 - f3, -((D2 - m3) - s), -DC - BraceTW)
                     ElseIf (LRHS) Then
                         Gl.glTranslatef(-m1 - f3, -((D2 - m3) - s), Thickness / 2 - BraceBF / 2 - DC)
                     ElseIf (LTUBE) Then
@@ -734,7 +734,7 @@ Partial Module knot
                     If (LANGLE) Then
                         Gl.glTranslatef(m1 + f4, -((BraceLen / 2 - m3) - s), -DC - BraceT)
                     ElseIf (LU) Then
-                        Gl.glTranslatef(m1 + f4, -((D2 - m3) - s), -DC - BraceTF)
+                        Gl.glTranslatef(m1 + f4, -((D2 - m3) - s), -DC - BraceTW)
                     ElseIf (LRHS) Then
                         Gl.glTranslatef(m1 + f4, -((D2 - m3) - s), Thickness / 2 - BraceBF / 2 - DC)
                     ElseIf (LTUBE) Then
@@ -1503,6 +1503,7 @@ Partial Module knot
             ' Closes list 1. Every push above has a matching pop, so the only transforms left
             ' active after the list runs are the two initial rotations.
             Gl.glEndList()
+            Glu.gluDeleteQuadric(cylo)
 
         End With
 
