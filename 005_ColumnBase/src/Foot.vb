@@ -18,7 +18,7 @@ Public Class Foot
     ''' </summary>
     Declare Sub FDIMEN Lib "Concrete.dll" Alias "FDIMEN" (ByRef I_material As Integer, ByRef I_Build_Sys As Integer, ByRef IACD As Integer, ByRef IGSEN As Integer, _
                                                           ByRef IFAXC As Integer, ByRef IGNAT As Integer, ByRef ICSP As Integer, ByRef IPREC As Integer, ByRef IDGM As Integer, _
-                                                          ByRef VISHAPE As Integer(), ByRef IDRX As Integer, ByRef IDRY As Integer, ByRef NCOMB As Integer, ByRef NLoads As Integer, _
+                                                          ByVal VISHAPE As Integer(), ByRef IDRX As Integer, ByRef IDRY As Integer, ByRef NCOMB As Integer, ByRef NLoads As Integer, _
                                                           ByVal VComb_Quake As Integer(), ByVal VCombination As Single(,), ByVal V_Loading_Type As Integer(), ByRef NC As Integer, ByRef Ground_Combination As Integer, _
                                                           ByRef FCF As Single, ByVal VFC As Single(), ByVal VCFXY As Single(,), ByRef AX As Single, ByRef AY As Single, _
                                                           ByRef CX As Single, ByRef CY As Single, ByVal VArea As Single(), _
@@ -49,7 +49,7 @@ Public Class Foot
     ''' </summary>
     Declare Sub FOOT Lib "Concrete.dll" Alias "FOOT" (ByRef I_material As Integer, ByRef I_Build_Sys As Integer, ByRef IACD As Integer, ByRef IGSEN As Integer, _
                                                       ByRef IFAXC As Integer, ByRef IGNAT As Integer, ByRef ICSP As Integer, ByRef IPREC As Integer, ByRef IDGM As Integer, _
-                                                      ByRef VISHAPE As Integer(), ByRef IDRX As Integer, ByRef IDRY As Integer, _
+                                                      ByVal VISHAPE As Integer(), ByRef IDRX As Integer, ByRef IDRY As Integer, _
                                                       ByRef NCOMB As Integer, ByRef NLoads As Integer, _
                                                       ByVal VComb_Quake As Integer(), ByVal VCombination As Single(,), ByVal V_Loading_Type As Integer(), ByRef NC As Integer, ByRef Ground_Combination As Integer, ByRef FCF As Single, ByVal VFC As Single(), ByVal VCFXY As Single(,), _
                                                       ByRef AX As Single, ByRef AY As Single, ByRef CX As Single, ByRef CY As Single, ByVal VArea As Single(), _

@@ -40,7 +40,7 @@ void FDIMEN(
     int *ICSP,
     int *IPREC,
     int *IDGM,
-    int **VISHAPE,
+    int *VISHAPE,
     int *IDRX,
     int *IDRY,
     int *NCOMB,
