@@ -369,7 +369,7 @@ Partial Public Class Form1
             sy5 = 11.3
         ElseIf type = "M30" Then
             mn = 10.8
-            mk = 45.7
+            mk = 39.8
             mh = mn
             lv1 = 0.9
             lh1 = 2.4
