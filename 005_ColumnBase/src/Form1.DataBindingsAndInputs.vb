@@ -609,6 +609,7 @@ Partial Public Class Form1
         ' Each branch enables only the inputs used by that anchorage type, and sets exactly one of
         ' the five anchorage flags True. A new type needs a branch that sets all five flags and
         ' all seven control states, or leftovers from the previous type remain.
+        Dim oldImage As Image = PictureBox4.Image
         If AnchorageΤype0.Checked Then
             DNutAnchorageTextBox.Enabled = False
             DcircplateAnchorageTextbox.Enabled = False
@@ -687,6 +688,7 @@ Partial Public Class Form1
             Connection.Data.SquarePlateAnchorage = True
             PictureBox4.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Resources", "byplate.jpg"))
         End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox4.Image Then oldImage.Dispose()
         ' DataChanged is set even when no branch matched.
         DataChanged = True
     End Sub
