@@ -4,7 +4,7 @@ Public Class win32
     ''' FindWindowA export.
     ''' </summary>
     Declare Function FindWindow Lib "User32.dll" _
-       Alias "FindWindow" _
+       Alias "FindWindowA" _
        (ByVal lpClassName As String, _
         ByVal lpWindowName As String) As Integer
 
