@@ -42,9 +42,15 @@ Partial Public Class Form1
                 If bCancel = False Then
                     ' The bindings hold the old Connection object, so they must be removed before
                     ' it is replaced and rebuilt against the new one.
+                    bOpening = True
                     RemoveDataBindings()
                     Connection = New BeamColumnDoubleCleatConnection
+                    LoadData()
                     AddDataBindings()
+                    bOpening = False
+                    bModelOpened = False
+                    CurrentFile = ""
+                    DataChanged = False
                     GetInputErrors()
                     ExecuteCommand("Draw")
                 End If
@@ -145,14 +151,17 @@ Partial Public Class Form1
                     ' afterwards keeps the LostFocus handlers from flagging the just-saved data as
                     ' changed.
                     bSaving = True
-                    Dim Bc As New BeamColumnDoubleCleatFileExporter
-                    Bc.Save(CurrentFile, Connection)
-                    Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + CurrentFile
-                    DataChanged = False
-                    ProjectTextBox.Modified = False
-                    ConnectionTextBox.Modified = False
-                    aTextBox.Modified = False
-                    bSaving = False
+                    Try
+                        Dim Bc As New BeamColumnDoubleCleatFileExporter
+                        Bc.Save(CurrentFile, Connection)
+                        Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + CurrentFile
+                        DataChanged = False
+                        ProjectTextBox.Modified = False
+                        ConnectionTextBox.Modified = False
+                        aTextBox.Modified = False
+                    Finally
+                        bSaving = False
+                    End Try
 
                     ' The database export runs only when an output folder is set. It writes
                     ' OutFolder\mdb\<ConnectionName>.mdb with every load case (True, empty case
@@ -182,9 +191,9 @@ Partial Public Class Form1
 
             Case "SaveFileAs"
 
-                ' When an output folder is set, no dialog is shown and saving goes through
-                ' SaveFile.
-                If OutFolder <> "" Then
+                ' When an output folder is set and a file is open, no dialog is shown and saving
+                ' goes through SaveFile.
+                If OutFolder <> "" And bModelOpened Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
@@ -196,17 +205,20 @@ Partial Public Class Form1
 
                 If SaveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     bSaving = True
-                    Dim fs As New BeamColumnDoubleCleatFileExporter()
-                    fs.Save(SaveFileDialog.FileName, Connection)
-                    Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + SaveFileDialog.FileName
-                    bModelOpened = True
-                    CurrentFile = SaveFileDialog.FileName
-                    DataChanged = False
-                    ProjectTextBox.Modified = False
-                    ConnectionTextBox.Modified = False
-                    aTextBox.Modified = False
+                    Try
+                        Dim fs As New BeamColumnDoubleCleatFileExporter()
+                        fs.Save(SaveFileDialog.FileName, Connection)
+                        Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + SaveFileDialog.FileName
+                        bModelOpened = True
+                        CurrentFile = SaveFileDialog.FileName
+                        DataChanged = False
+                        ProjectTextBox.Modified = False
+                        ConnectionTextBox.Modified = False
+                        aTextBox.Modified = False
 
-                    bSaving = False
+                    Finally
+                        bSaving = False
+                    End Try
 
                 End If
 
@@ -249,8 +261,8 @@ Partial Public Class Form1
                     LoadCaseName = LoadCases.LoadCaseName
 
 
-                    ' Any exporter failure shows this duplicate-ID message. The print form is
-                    ' still opened afterwards.
+                    ' Any exporter failure shows its own message, and the print form is then not
+                    ' opened.
                     Try
                         Dim ecExporter As BeamColumnDoubleCleatMDB_Exporter
                         If OutFolder <> "" Then
@@ -269,9 +281,9 @@ Partial Public Class Form1
                             .Outputs("LoadCases", "Results", Connection, allLoadCases, LoadCaseName)
                         End With
 
-                    Catch
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
 
@@ -418,7 +430,7 @@ Partial Public Class Form1
             Me.Connection.ConnectionOnFlange = False
         End If
         Me.ConnectionOnFlangeCheckbox.Invalidate()
-        Me.DataChanged = True
+        If Not bOpening Then Me.DataChanged = True
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
@@ -455,7 +467,7 @@ Partial Public Class Form1
 
         End If
         Me.BoltedConnectionOnBeamCheckBox.Invalidate()
-        Me.DataChanged = True
+        If Not bOpening Then Me.DataChanged = True
         GetInputErrors()
         ExecuteCommand("Draw")
     End Sub
