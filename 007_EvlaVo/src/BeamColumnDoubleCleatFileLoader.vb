@@ -13,8 +13,11 @@ Public Class BeamColumnDoubleCleatFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As BeamColumnDoubleCleatConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), BeamColumnDoubleCleatConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), BeamColumnDoubleCleatConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
