@@ -448,7 +448,7 @@ Public Class BeamColumnDoubleCleatMDB_Exporter
                         .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).DivulsionBeamLegChannelCapacity
                         .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).DivulsionStrengthColumnLegChannel
                         .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).DivulsionColumnLegChannelCapacity
-                        .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).WeldStrength * 100
+                        .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).WeldStrength
                         .Add("", OleDbType.Double).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).WeldCapacity
                         .Add("", OleDbType.Boolean).Value = CType(values.Outputs(i), BeamColumnDoubleCleatOutputs).ComboFails
                         cmd2.ExecuteNonQuery()
