@@ -13,8 +13,11 @@ Public Class BeamColumnPlateFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As BeamColumnPlateConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), BeamColumnPlateConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), BeamColumnPlateConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
