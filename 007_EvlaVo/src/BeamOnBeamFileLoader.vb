@@ -13,8 +13,11 @@ Public Class BeamOnBeamFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As BeamOnBeamConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), BeamOnBeamConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), BeamOnBeamConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
