@@ -12,8 +12,11 @@ Public Class BracingFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As BracingConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), BracingConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), BracingConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
