@@ -13,8 +13,11 @@ Public Class ColumnBasePlateFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As ColumnBasePlateConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), ColumnBasePlateConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), ColumnBasePlateConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
