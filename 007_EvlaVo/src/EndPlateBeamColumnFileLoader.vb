@@ -13,8 +13,11 @@ Public Class EndPlateBeamColumnFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As EndPlateBeamColumnConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), EndPlateBeamColumnConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), EndPlateBeamColumnConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 End Class
