@@ -13,7 +13,10 @@ Public Class EndPlateBeamSplicesFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As EndPlateBeamSplicesConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), EndPlateBeamSplicesConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), EndPlateBeamSplicesConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 End Class
