@@ -12,8 +12,11 @@ Public Class FlangeWebPlatesBeamsFileExporter
     Public Sub Save(ByVal fname As String, ByVal obj As Object)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Create)
-        BFormatter.Serialize(fstream, obj)
-        fstream.Close()
+        Try
+            BFormatter.Serialize(fstream, obj)
+        Finally
+            fstream.Close()
+        End Try
 
     End Sub
 
