@@ -13,8 +13,11 @@ Public Class FlangeWebPlatesBeamsFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As FlangeWebPlatesBeamsConnection)
         BFormatter = New BinaryFormatter
         fstream = New FileStream(fname, FileMode.Open)
-        m = CType(BFormatter.Deserialize(fstream), FlangeWebPlatesBeamsConnection)
-        fstream.Close()
+        Try
+            m = CType(BFormatter.Deserialize(fstream), FlangeWebPlatesBeamsConnection)
+        Finally
+            fstream.Close()
+        End Try
     End Sub
 
 
