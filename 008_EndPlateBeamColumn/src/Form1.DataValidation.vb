@@ -791,6 +791,7 @@ Partial Public Class Form1
 
         DataChanged = True
 
+        Dim oldImage As System.Drawing.Image = PictureBox2.Image
         If Left_ConnectionCheckBox.Checked = True Then
             Connection.Data.Left_Connection = True
             ' Image.FromFile throws if the file is missing from Resources under the startup path.
@@ -831,6 +832,7 @@ Partial Public Class Form1
             BackingPlateDown_leftCheckBox.Enabled = False
             BackingPlateUp_leftCheckBox.Enabled = False
         End If
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         Left_ConnectionCheckBox.Invalidate()
 
