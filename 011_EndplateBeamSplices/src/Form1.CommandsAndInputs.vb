@@ -50,6 +50,8 @@ Partial Public Class Form1
                     ' binding to a control without clearing first throws an ArgumentException.
                     RemoveDataBindings()
                     Connection = New EvlaVo.EndPlateBeamSplicesConnection
+                    bModelOpened = False
+                    CurrentFile = ""
                     AddDataBindings()
                     GetInputErrors()
                     ExecuteCommand("Draw")
@@ -203,8 +205,9 @@ Partial Public Class Form1
 
             Case Is = "SaveFileAs"
 
-                ' When an output folder is set, Save As shows no dialog and goes through SaveFile.
-                If OutFolder <> "" Then
+                ' When an output folder is set and the project already has a file, Save As shows no
+                ' dialog and goes through SaveFile.
+                If OutFolder <> "" AndAlso bModelOpened Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
@@ -265,8 +268,8 @@ Partial Public Class Form1
                     Dim LoadCaseName As String = f.LoadCaseName
                     Dim exp As EndPlateBeamSplicesMDB_Exporter
 
-                    ' Any exception during the export is reported as duplicate load case IDs. The
-                    ' print form is still opened after such a failure.
+                    ' Any exception during the export is reported with its message. The print form
+                    ' is not opened after such a failure.
                     Try
                         If OutFolder <> "" Then
                             exp = New EndPlateBeamSplicesMDB_Exporter(Me.Connection, OutFolder & "\mdb", Me.Connection.ConnectionName & ".mdb", "")
@@ -284,8 +287,9 @@ Partial Public Class Form1
                         exp.Member("Haunch", Connection.Data.Haunch)
                         exp.Other("Other", Connection)
                         exp.Outputs("LoadCases", "Results", Connection, AllLoadCases, LoadCaseName)
-                    Catch
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
                     Dim w As New WaitForm(Me.LanguageIsGreek)
