@@ -177,12 +177,12 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' The report asks for results first; after Calculate it offers the load-case choice, tries the
-    ''' database export (no Jet template here, so the program's own export error) and opens the
-    ''' report window.
+    ''' The report asks for results first; after Calculate it offers the load-case choice and tries the
+    ''' database export; no Jet template here, so the export's own error is shown and no report
+    ''' window opens.
     ''' </summary>
     <Fact>
-    Public Sub ReportNeedsResultsThenOpensTheReportWindow()
+    Public Sub ReportNeedsResultsThenShowsTheExportError()
         Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice(New LoadCaseMNV("1", 0, 20, 50))
         Using a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
@@ -190,10 +190,9 @@ Public Class FlangeWebPlateBeamSplicesTests
             f.ExecuteCommand("Calculate")
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"LoadCases"}, a.Shown)
-            Assert.Equal("There are one or more load cases with same IDs", a.Messages.Last())
+            Assert.EndsWith("template file was not found in application directory.", a.Messages.Last())
         End Using
-        Dim report As Form = Application.OpenForms.OfType(Of Common.PrintForm).Single()
-        report.Close()
+        Assert.Empty(Application.OpenForms.OfType(Of Common.PrintForm))
     End Sub
 
     ''' <summary>

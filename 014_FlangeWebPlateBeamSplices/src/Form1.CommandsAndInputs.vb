@@ -66,6 +66,8 @@ Partial Public Class Form1
                     RemoveDataBindings()
                     '1.Create a new FlangeWebPlatesBeamConnection
                     Connection = New FlangeWebPlatesBeamsConnection
+                    bModelOpened = False
+                    CurrentFile = ""
 
 
                     '2.Bind the controls to the new connection
@@ -182,6 +184,7 @@ Partial Public Class Form1
                 If bModelOpened Then
                     ' bSaving keeps Draw from running while the file is written.
                     bSaving = True
+                    Try
                     Dim a As New FlangeWebPlatesBeamsFileExporter
                     a.Save(CurrentFile, Connection)
                     Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) & "    " & CurrentFile
@@ -201,7 +204,9 @@ Partial Public Class Form1
                     aplate_webTextBox.Modified = False
                     bplate_webTextBox.Modified = False
                     tplate_webTextBox.Modified = False
+                    Finally
                     bSaving = False
+                    End Try
 
                     ' A database copy is written only when OutFolder is set. It goes to
                     ' OutFolder\mdb\<ConnectionName>.mdb and includes every load case (True, "").
@@ -230,8 +235,8 @@ Partial Public Class Form1
                 End If
 
             Case "SaveFileAs"
-                ' With an output folder set, Save As shows no dialog and hands over to SaveFile.
-                If OutFolder <> "" Then
+                ' With an output folder set and a file already in use, Save As shows no dialog and hands over to SaveFile.
+                If OutFolder <> "" And bModelOpened Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
@@ -242,6 +247,7 @@ Partial Public Class Form1
 
                 If SaveFileDialog.ShowDialog() = DialogResult.OK Then
                     bSaving = True
+                    Try
 
                     Dim a As New FlangeWebPlatesBeamsFileExporter
                     a.Save(SaveFileDialog.FileName, Connection)
@@ -262,7 +268,9 @@ Partial Public Class Form1
                     aplate_webTextBox.Modified = False
                     bplate_webTextBox.Modified = False
                     tplate_webTextBox.Modified = False
+                    Finally
                     bSaving = False
+                    End Try
 
                 End If
 
@@ -303,8 +311,8 @@ Partial Public Class Form1
                     AllLoadCases = b.AllLoadCases
                     LoadCaseName = b.LoadCaseName
 
-                    ' Any exception during the export shows the duplicate-ID message, and the
-                    ' print form is still opened afterwards.
+                    ' Any exception during the export shows its message, and the print form is
+                    ' not opened.
                     Try
 
                         '##############################################################################
@@ -323,8 +331,9 @@ Partial Public Class Form1
                         e.PlateBolts("WebPlateBolts", Connection.Data.WebPlate)
                         e.PlateBolts("FlangePlateBolts", Connection.Data.FlangePlate)
                         e.Outputs("LoadCases", "Results", Connection, AllLoadCases, LoadCaseName)
-                    Catch
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
 
@@ -501,6 +510,10 @@ Partial Public Class Form1
         If Connection.Data.gap <> value Or gapTextBox.Modified Then
             gapTextBox.Modified = False
             DataChanged = True
+            Connection.Data.WebPlate.width = (Connection.Data.aplate_web - Connection.Data.gap) / 2
+            PlateBolts1.LoadValues(Connection.Data.WebPlate)
+            Connection.Data.FlangePlate.width = (Connection.Data.aplate_flange - Connection.Data.gap) / 2
+            PlateBolts2.LoadValues(Connection.Data.FlangePlate)
             GetInputErrors()
             ExecuteCommand("Draw")
 
