@@ -47,8 +47,8 @@ Partial Public Class Form1
         vDXF.AddLine(data_0)
         data_0.Clear()
         data_0.color = 44
-        data_0.point.X = x + (x + (-h / 2))
-        data_0.point.Y = y + (y + (-b / 2))
+        data_0.point.X = x + (-h / 2)
+        data_0.point.Y = y + (-b / 2)
         data_0.point1.X = x + (-h / 2 + tf)
         data_0.point1.Y = y + (-b / 2)
         vDXF.AddLine(data_0)
