@@ -270,6 +270,16 @@ Public Class LibrariesTests
     End Sub
 
     <Fact>
+    Public Sub AFailedSaveOrOpenLeavesTheFileFreeToSaveAgain()
+        Dim f As String = Path.GetTempFileName(), b As BracingConnection = Nothing
+        Assert.ThrowsAny(Of Exception)(Sub() Call New BracingFileExporter().Save(f, New Diagnostics.Stopwatch()))
+        Assert.ThrowsAny(Of Exception)(Sub() Call New BracingFileLoader().Open(f, b))
+        Call New BracingFileExporter().Save(f, Bracing()) : Call New BracingFileLoader().Open(f, b)
+        Assert.NotNull(b)
+        File.Delete(f)
+    End Sub
+
+    <Fact>
     Public Sub EuroProLoaderReadsBinaryTable()
         Dim name As String = "test_sections.pro"
         Using w As New BinaryWriter(File.Create(Path.Combine(Application.StartupPath, name)))
