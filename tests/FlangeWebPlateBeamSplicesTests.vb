@@ -123,6 +123,21 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' A gap typed as 20 between the 300 mm plates leaves each side (300 − 20) / 2 = 140 mm of plate.
+    ''' </summary>
+    <Fact>
+    Public Sub GapChangeResizesThePlateSides()
+        Dim f As FlangeWebPlateBeamSplices.Form1 = NewSplice()
+        Dim box As TextBox = Member(f, "gapTextBox")
+        Run(box, "CreateHandle")
+        box.Text = "20" : box.Modified = True
+        Run(box, "OnValidating", New ComponentModel.CancelEventArgs())
+        Run(f, "gapTextBox_LostFocus", f, EventArgs.Empty)
+        Assert.Equal(140, f.Connection.Data.WebPlate.width, 6)
+        Assert.Equal(140, f.Connection.Data.FlangePlate.width, 6)
+    End Sub
+
+    ''' <summary>
     ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
     ''' in the title.
     ''' </summary>
