@@ -452,13 +452,17 @@ Partial Public Class Form1
                 ' Any other argument form is split at the first "#": the text before it, minus its
                 ' first character, is the file to open, and the text after it becomes OutFolder.
                 ' The arguments were joined with single spaces, so "Xa.ext" "#C:\out" gives path
-                ' "Xa.ext #C:\out " and OutFolder "C:\out".
-                filenamea = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
-                filenameC = filenamea.Remove(0, 1).TrimEnd()
-                OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "")
-                ' This strips every space, both the trailing one added by the join and any inside
-                ' the folder name.
-                OutFolder = OutFolder.Replace(" ", "")
+                ' "Xa.ext #C:\out " and OutFolder "C:\out". Without a "#", the whole argument is
+                ' the file to open.
+                If path.IndexOf("#") < 0 Then
+                    filenameC = path.TrimEnd()
+                Else
+                    filenamea = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
+                    filenameC = filenamea.Remove(0, 1).TrimEnd()
+                    OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "")
+                    ' Spaces around the folder are stripped; spaces inside the folder name stay.
+                    OutFolder = OutFolder.Trim()
+                End If
 
                 bOpening = True
                 Dim loader As New EvlaVo.EndPlateBeamSplicesFileLoader
