@@ -576,6 +576,7 @@ Partial Public Class Form1
         Dim f As New AboutForm()
         f.LanguageIsGreek = LanguageIsGreek
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FailComboBox.SelectedIndexChanged
