@@ -430,17 +430,21 @@ Partial Public Class Form1
                 Dim sOne As String
                 Dim sModelFile As String
 
-                ' Any argument line not starting with "-p " must contain a "#". Without one,
-                ' IndexOf returns -1, Remove throws, and this runs outside the Try. Example:
+                ' An argument line not starting with "-p " is split at its first "#". Example:
                 ' "xC:\m.bsp#C:\out " gives sOne "xC:\m.bsp", which becomes sModelFile "C:\m.bsp".
-                sOne = sFileName.Remove(sFileName.IndexOf("#"), sFileName.Length - sFileName.IndexOf("#"))
+                ' Without a "#", the whole line is the model file.
+                If sFileName.IndexOf("#") < 0 Then
+                    sModelFile = sFileName.TrimEnd()
+                Else
+                    sOne = sFileName.Remove(sFileName.IndexOf("#"), sFileName.Length - sFileName.IndexOf("#"))
 
-                sModelFile = sOne.Remove(0, 1).TrimEnd()
-                ' Everything from the first "#" is taken, and every "#" and every space is
-                ' stripped. "#C:\out " becomes "C:\out". Spaces inside the folder path are removed
-                ' too.
-                OutFolder = sFileName.Substring(sFileName.IndexOf("#"), sFileName.Length - (sFileName.IndexOf("#"))).Replace("#", "")
-                OutFolder = OutFolder.Replace(" ", "")
+                    sModelFile = sOne.Remove(0, 1).TrimEnd()
+                    ' Everything from the first "#" is taken, every "#" is stripped, and so are the
+                    ' spaces around the folder. "#C:\out " becomes "C:\out"; spaces inside the
+                    ' folder path stay.
+                    OutFolder = sFileName.Substring(sFileName.IndexOf("#"), sFileName.Length - (sFileName.IndexOf("#"))).Replace("#", "")
+                    OutFolder = OutFolder.Trim()
+                End If
 
                 bOpening = True
                 Dim cFileLoader As FlangeWebPlatesBeamsFileLoader
