@@ -648,6 +648,7 @@ Partial Public Class Form1
         AboutForm1 = New AboutForm
         AboutForm1.LanguageIsGreek = LanguageIsGreek
         AboutForm1.ShowDialog()
+        AboutForm1.Dispose()
     End Sub
 
     Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabControl2.MouseDown
