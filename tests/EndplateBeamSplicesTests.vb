@@ -105,8 +105,9 @@ Public Class EndplateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Save As writes the project file; Open in a new window fills the inputs again, the stiffener
-    ''' grade included (S355 shown for fy 355), and both put the file in the title.
+    ''' Save As writes the project file (asking for it also with an output folder set, as the project
+    ''' has no file yet); Open in a new window fills the inputs again, the stiffener grade included
+    ''' (S355 shown for fy 355), and both put the file in the title.
     ''' </summary>
     <Fact>
     Public Sub SaveAsThenOpenRestoresInputs()
@@ -115,6 +116,7 @@ Public Class EndplateBeamSplicesTests
         IO.File.Delete(file)
         f.Connection.Data.fy_stiff_beam = 355
         f.Connection.Data.degrees = 7.5
+        SetField(f, "OutFolder", IO.Path.GetTempPath())
         Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
             f.ExecuteCommand("SaveFileAs")
         End Using

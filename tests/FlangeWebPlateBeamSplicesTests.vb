@@ -138,8 +138,8 @@ Public Class FlangeWebPlateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Save As writes the project file; Open in a new window fills the inputs again and puts the file
-    ''' in the title.
+    ''' Save As writes the project file (asking for it also with an output folder set, as the project
+    ''' has no file yet); Open in a new window fills the inputs again and puts the file in the title.
     ''' </summary>
     <Fact>
     Public Sub SaveAsThenOpenRestoresInputs()
@@ -148,6 +148,7 @@ Public Class FlangeWebPlateBeamSplicesTests
         IO.File.Delete(file)
         f.Connection.Data.gap = 12
         f.Connection.Data.LeftWelds = True
+        SetField(f, "OutFolder", IO.Path.GetTempPath())
         Using New DialogAnswerer(file, Member(f, "SaveFileDialog"))
             f.ExecuteCommand("SaveFileAs")
         End Using
