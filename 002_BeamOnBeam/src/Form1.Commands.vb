@@ -86,6 +86,9 @@ Partial Public Class Form1
                     ' The old bindings are removed first because they point at the previous
                     ' Connection object; they are re-added against the new one.
                     Connection = New BeamOnBeamConnection()
+                    knot.connection = Connection
+                    bModelOpened = False
+                    CurrentFile = ""
                     AddDataBindings()
                     GetInputErrors()
                     ExecuteCommand("Draw")
