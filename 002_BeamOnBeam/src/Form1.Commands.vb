@@ -210,7 +210,12 @@ Partial Public Class Form1
                 If Me.bModelOpened = True Then
                     Me.bSaving = True
                     Dim exporter As New BeamOnBeamFileExporter
-                    exporter.Save(CurrentFile, Connection)
+                    Try
+                        exporter.Save(CurrentFile, Connection)
+                    Catch
+                        bSaving = False
+                        Throw
+                    End Try
 
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) & "    " & Me.CurrentFile
                     Me.DataChanged = False
@@ -271,7 +276,12 @@ Partial Public Class Form1
                 If SaveFileDialog.ShowDialog() = DialogResult.OK Then
                     Me.bSaving = True
                     Dim exporter As New BeamOnBeamFileExporter
-                    exporter.Save(SaveFileDialog.FileName, Connection)
+                    Try
+                        exporter.Save(SaveFileDialog.FileName, Connection)
+                    Catch
+                        bSaving = False
+                        Throw
+                    End Try
 
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) & "    " & SaveFileDialog.FileName
                     Me.bModelOpened = True
