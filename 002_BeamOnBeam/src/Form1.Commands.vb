@@ -263,9 +263,9 @@ Partial Public Class Form1
 
             Case "SaveFileAs"
 
-                ' With an output folder set, Save As never shows a dialog and goes through
-                ' SaveFile.
-                If Me.OutFolder <> "" Then
+                ' With an output folder set and a file already in use, Save As shows no dialog
+                ' and goes through SaveFile.
+                If Me.OutFolder <> "" AndAlso Me.bModelOpened = True Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
