@@ -213,9 +213,8 @@ Public Class BeamOnBeamTests
 
     ' The report: before calculating the program says so; afterwards the LoadCases dialog, the MDB
     ' export and the report form. No BeamOnBeam.mdb template can be had here, so the exporter stops
-    ' before Jet, the program shows its message for a failed export and the report form says the
-    ' database is missing.
-    <Fact> Sub ShowResultsAsksToCalculateFirstThenOpensTheReport()
+    ' before Jet, the program shows the exporter's message and opens no report form.
+    <Fact> Sub ShowResultsAsksToCalculateFirstThenShowsTheExportError()
         Using f = NewForm(), a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"Please calculate the connection first"}, a.Messages)
@@ -223,10 +222,8 @@ Public Class BeamOnBeamTests
             a.Messages.Clear()
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"LoadCases"}, a.Shown)
-            Assert.Equal({"There are one or more load cases with same IDs"}, a.Messages)
-            Dim report = Application.OpenForms.OfType(Of Common.PrintForm).Single()
-            Assert.Equal("", report.MdbFile)
-            report.Close()
+            Assert.EndsWith("BeamOnBeam.mdb template file was not found in application directory.", Assert.Single(a.Messages))
+            Assert.Empty(Application.OpenForms.OfType(Of Common.PrintForm))
         End Using
     End Sub
 

@@ -360,8 +360,9 @@ Partial Public Class Form1
                         ' all load cases or only the one picked in the LoadCases dialog.
                         mdb_export.Outputs("LoadCases", "Results", Me.Connection, AllLoadCases, LoadCaseName)
 
-                    Catch
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
                     ' The wait form is open only while PrintForm is being constructed, and it is
