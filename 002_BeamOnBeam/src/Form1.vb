@@ -651,6 +651,7 @@ Partial Public Class Form1
 
         a.LanguageIsGreek = LanguageIsGreek
         a.ShowDialog()
+        a.Dispose()
 
     End Sub
 
