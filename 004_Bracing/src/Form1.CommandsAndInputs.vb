@@ -214,7 +214,12 @@ Partial Public Class Form1
                 If (SaveFileDialog.ShowDialog = Windows.Forms.DialogResult.OK) Then
                     bSaving = True
                     Dim BCPFileExporter As BeamColumnPlateFileExporter = New BeamColumnPlateFileExporter
-                    BCPFileExporter.Save(SaveFileDialog.FileName, Connection)
+                    Try
+                        BCPFileExporter.Save(SaveFileDialog.FileName, Connection)
+                    Catch
+                        bSaving = False
+                        Throw
+                    End Try
 
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), (Me.Text.Length - Me.Text.LastIndexOf("    "))) + "    " + SaveFileDialog.FileName
 
