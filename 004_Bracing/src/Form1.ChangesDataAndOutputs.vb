@@ -529,7 +529,7 @@ Partial Public Class Form1
                 fu = 360
             Case "S275"
                 fy = 275
-                fu = 460
+                fu = 430
             Case "S355"
                 fy = 355
                 fu = 510
