@@ -215,7 +215,7 @@ Public Class BeamColumnPlateTests
     End Sub
 
     <Fact>
-    Public Sub Report_WithoutTemplateSaysSoAndOpensTheReportForm()
+    Public Sub Report_WithoutTemplateSaysSoAndOpensNoReportForm()
         Using form As New Form1
             SetLoad(form, 100)
             form.ExecuteCommand("Calculate")
@@ -223,9 +223,7 @@ Public Class BeamColumnPlateTests
                 form.ExecuteCommand("ShowResults")
                 Assert.Contains("Error", answers.Captions)
             End Using
-            Dim report As Common.PrintForm = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
-            Assert.Equal("", report.MdbFile)
-            report.Dispose()
+            Assert.Empty(Application.OpenForms.OfType(Of Common.PrintForm)())
         End Using
     End Sub
 

@@ -148,6 +148,7 @@ Partial Public Class Form1
                         mdb_export.Outputs("LoadCases", "Results", Me.Connection, frm.AllLoadCases, frm.LoadCaseName)
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, If(LanguageIsGreek, "Σφάλμα", "Error"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
 
                     Dim FC As New WaitForm(LanguageIsGreek)
