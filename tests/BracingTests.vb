@@ -262,6 +262,8 @@ Public Class BracingTests
     <Fact>
     Public Sub PlateThicknessShowsOverThePlateControlAndIsSavedAndReopened()
         Dim f = NewForm()
+        f.PlateSteelQualityCombobox.SelectedItem = "S275"
+        Assert.Equal(430.0, f.Connection.Data.Plate.fu)             ' EN 1993-1-1 Table 3.1
         Enter(f.ThicknessTextBox, "8")
         Assert.Equal(8.0, f.Connection.Data.Thickness)
         Assert.Equal(8.0, f.Connection.Data.Plate.thickness)
@@ -285,6 +287,7 @@ Public Class BracingTests
         End Using
         Assert.Equal(8.0, g.Connection.Data.Thickness)
         Assert.Equal("8", g.tPlateTextBox.Text)
+        Assert.Equal(430.0, g.PlateBolts1.values.fu)
     End Sub
 
     <Theory>
