@@ -240,6 +240,19 @@ Public Class BracingTests
     End Sub
 
     <Fact>
+    Public Sub SaveWithAnOutFolderAndNoFileAsksForAName()
+        Dim f = NewForm()
+        SetField(f, "OutFolder", "out")
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "bracing_outfolder.brc")
+        IO.File.Delete(path)
+        f.SaveFileDialog.FileName = path
+        Using a As New Answers("Save")
+            f.ExecuteCommand("SaveFile")
+        End Using
+        Assert.True(IO.File.Exists(path))
+    End Sub
+
+    <Fact>
     Public Sub OpenFileLoadsTheConnectionIntoTheControls()
         Dim c As New BracingConnection
         c.Data.Type1b = False : c.Data.Type2 = True : c.Data.Angle = 60 : c.ConnectionName = "K2"
@@ -257,6 +270,10 @@ Public Class BracingTests
         Assert.Equal("A", CType(f.LoadCasesGrid1.al(0), LoadCaseN).ID)
         Assert.EndsWith("    " & path, f.Text)
         f.MenuItem15.PerformClick() : Assert.EndsWith("    " & path, f.Text)   ' a language switch keeps it
+        ' New leaves the opened file alone and draws the new connection.
+        f.ExecuteCommand("NewFile")
+        Assert.Equal("", Member(f, "CurrentFile"))
+        Assert.Same(f.Connection, Common.knot.connection)
     End Sub
 
     <Fact>
