@@ -85,7 +85,7 @@ Public Class BeamOnBeamTests
         XCloseDisplay(d)
     End Sub
 
-    <Fact> Sub StartWithFileOnCommandLineOpensItAndClosingEnds()
+    <Theory, InlineData("-p "), InlineData("")> Sub StartWithFileOnCommandLineOpensItAndClosingEnds(prefix As String)
         Dim dir = Path.Combine(Path.GetTempPath(), "bob dir " & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file = Path.Combine(dir, "cmd line.ecp3j02")
@@ -94,7 +94,7 @@ Public Class BeamOnBeamTests
         c.Outputs = New ArrayList From {New BeamOnBeamOutputs}
         Call New BeamOnBeamFileExporter().Save(file, c)
 
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "BeamOnBeam.exe") & """ -p " & file) With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "BeamOnBeam.exe") & """ " & prefix & file) With {.UseShellExecute = False}
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim p = Process.Start(psi)
         Try
