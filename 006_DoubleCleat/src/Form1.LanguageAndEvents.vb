@@ -370,14 +370,14 @@ Partial Public Class Form1
             Else
                 ' Any other argument text is read as "<one char><model file>#<output folder>". For
                 ' example "xC:\j.dat#D:\out " gives modelFile "C:\j.dat" and OutFolder "D:\out",
-                ' since every space is stripped from the folder part. Without a "#", the whole text
-                ' is the model file.
+                ' since the spaces around the folder part are stripped. Without a "#", the whole
+                ' text is the model file.
                 Dim modelFile As String = s
                 If s.IndexOf("#") >= 0 Then
                     Dim tempfile As String = s.Remove(s.IndexOf("#"), s.Length - s.IndexOf("#"))
                     modelFile = tempfile.Remove(0, 1)
                     OutFolder = s.Substring(s.IndexOf("#"), s.Length - s.IndexOf("#")).Replace("#", "")
-                    OutFolder = OutFolder.Replace(" ", "")
+                    OutFolder = OutFolder.Trim()
                 End If
                 bOpening = True
                 Dim loader As New BeamColumnDoubleCleatFileLoader
