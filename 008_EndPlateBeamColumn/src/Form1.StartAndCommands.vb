@@ -91,7 +91,7 @@ Partial Public Class Form1
                 ' "Xfile.ext #C:\out": the text before "#", minus its first character, is the file
                 ' and the text after it is OutFolder.
                 Dim fileArgument As String = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
-                OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "").Replace(" ", "")
+                OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "").Trim()
                 OpenProject(fileArgument.Remove(0, 1).Trim())
             Else
                 OpenProject(path.Trim())
