@@ -566,6 +566,7 @@ Partial Public Class Form1
         Dim about As New AboutForm()
         about.LanguageIsGreek = LanguageIsGreek
         about.ShowDialog()
+        about.Dispose()
     End Sub
     Private Sub TabControl2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabControl2.MouseDown
         ' Clicking the error tab toggles the panel. Timer1 then slides it between its collapsed
