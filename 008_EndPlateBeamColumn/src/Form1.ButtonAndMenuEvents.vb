@@ -98,6 +98,7 @@ Partial Public Class Form1
         Dim About As New AboutForm
         About.LanguageIsGreek = Me.LanguageIsGreek
         About.ShowDialog()
+        About.Dispose()
     End Sub
 
     ''' <summary>
