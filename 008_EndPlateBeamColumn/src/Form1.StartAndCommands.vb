@@ -231,7 +231,7 @@ Partial Public Class Form1
                 End If
 
             Case Is = "SaveFileAs"
-                If OutFolder <> "" Then
+                If OutFolder <> "" And bModelOpened Then
                     ExecuteCommand("SaveFile")
                     Exit Sub
                 End If
