@@ -272,8 +272,9 @@ Partial Public Class Form1
                 If f.ShowDialog = DialogResult.OK Then
                     Try
                         ExportMDB(f.AllLoadCases, f.LoadCaseName)
-                    Catch
-                        MessageBox.Show("There are one or more load cases with same IDs", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
                     End Try
                     Dim w As New WaitForm(Me.LanguageIsGreek)
                     w.Show()
