@@ -70,6 +70,7 @@ Public Class DoubleCleatTests
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "bolted.ecp3j03")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Using New DialogAnswerer(file, f.SaveFileDialog)
+            SetField(f, "OutFolder", IO.Path.GetTempPath())   ' an output folder, no file open yet
             f.ExecuteCommand("SaveFileAs")
         End Using
         Assert.EndsWith(file, f.Text)
@@ -81,6 +82,7 @@ Public Class DoubleCleatTests
         End Using
         Assert.True(g.Connection.BoltedConnectionOnBeam)
         Assert.True(g.BoltedConnectionOnBeamCheckBox.Checked)
+        Assert.False(CBool(Member(g, "DataChanged")))        ' the opened file counts as unchanged
         Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
         Assert.Equal(300.0, g.Connection.Data.Beam.h)
         Run(g, "SwitchToGreek") : Assert.EndsWith("    " & file, g.Text)   ' the title keeps the file
@@ -123,25 +125,21 @@ Public Class DoubleCleatTests
     End Sub
 
     <Fact>
-    Public Sub ReportNeedsResultsThenOpensTheReport()
+    Public Sub ReportNeedsResultsThenShowsTheExportError()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20))
         f.InputErrors1.Lines = New ArrayList
+        Dim reports As Integer = Application.OpenForms.OfType(Of Common.PrintForm)().Count()
         Using a As New DialogAnswerer("")
             f.ExecuteCommand("ShowResults")
             Assert.Equal({"Please calculate the connection first"}, a.Messages)
             f.ExecuteCommand("Calculate")
-            ' No Jet template here: the exporter stops at its own check, the program says so, and the
-            ' report form opens saying that the database is missing.
+            ' No Jet template here: the exporter stops at its own check, the program shows that
+            ' message and opens no report.
             a.Messages.Clear()
             f.ExecuteCommand("ShowResults")
-            Assert.NotEmpty(a.Messages)
+            Assert.EndsWith("template file was not found in application directory.", a.Messages.Single())
         End Using
-        Dim report As Common.PrintForm = Application.OpenForms.OfType(Of Common.PrintForm)().Single()
-        Try
-            Assert.Equal("", report.MdbFile)
-        Finally
-            report.Close()
-        End Try
+        Assert.Equal(reports, Application.OpenForms.OfType(Of Common.PrintForm)().Count())
     End Sub
 
     <Fact>
