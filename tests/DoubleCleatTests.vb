@@ -88,6 +88,33 @@ Public Class DoubleCleatTests
         Run(g, "SwitchToGreek") : Assert.EndsWith("    " & file, g.Text)   ' the title keeps the file
     End Sub
 
+    ' Started with a plain file path, as a file association does, in a process of its own.
+    <Fact>
+    Public Sub StartWithAPlainFilePathOpensIt()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "plain.ecp3j03")
+        Call New EvlaVo.BeamColumnDoubleCleatFileExporter().Save(file, NewForm(New LoadCaseV("lc1", 50)).Connection)
+        Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(Application.StartupPath, "DoubleCleat.exe") & """ " & file) With {.UseShellExecute = False}
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim p = Process.Start(psi)
+        Try
+            Dim main As String = Nothing
+            Dim until = DateTime.Now.AddSeconds(60)
+            Do While main Is Nothing AndAlso DateTime.Now < until
+                Threading.Thread.Sleep(500)
+                For Each w In BeamOnBeamTests.Windows()
+                    If w.Value = "Σφάλμα" Then BeamOnBeamTests.CloseWindow(w.Key)   ' the licence message
+                    If w.Value.StartsWith("RennoNix3J") AndAlso w.Value.EndsWith("    " & file) Then main = w.Key
+                Next
+            Loop
+            Assert.NotNull(main)                  ' the title shows the opened file
+            BeamOnBeamTests.CloseWindow(main)
+            Assert.True(p.WaitForExit(30000))
+        Finally
+            If Not p.HasExited Then p.Kill()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub InputErrorsReportACleatTooLongForTheBeam()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 50))
