@@ -37,7 +37,7 @@ Partial Module knot
         Dim beamLength As Single = 0.6
 
         Dim quadPlates As Glu.GLUquadric = Glu.gluNewQuadric
-        Glu.gluQuadricDrawStyle(quadPlates, Glu.GLU_SMOOTH)
+        Glu.gluQuadricDrawStyle(quadPlates, Glu.GLU_FILL)
 
         ' side = +1 draws the second beam (+z), side = -1 the first beam (-z). Both fall away from
         ' the splice by the same slope.

@@ -51,7 +51,7 @@ Partial Module knot
             If .CalcLb Or lb <= 0 Then lb = (.hf - .barcover) / 1000
 
             Dim quadratic As Glu.GLUquadric = Glu.gluNewQuadric()
-            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_SMOOTH)
+            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_FILL)
 
             'Footing
             Gl.glColor3f(0.55F, 0.55F, 0.5F)

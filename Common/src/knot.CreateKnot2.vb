@@ -32,7 +32,7 @@ Partial Module knot
             Dim yBot As Single = -(Max(.EndPlateRight.height, IIf(.Left_Connection, .EndPlateLeft.height, 0)) + 500) / 1000
 
             Dim quadratic As Glu.GLUquadric = Glu.gluNewQuadric()
-            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_SMOOTH)
+            Glu.gluQuadricDrawStyle(quadratic, Glu.GLU_FILL)
 
             'Column: two flanges and the web
             Knot2Box(hc / 2 - tfc, yBot, -bc / 2, hc / 2, yTop, bc / 2, 0.3F)
