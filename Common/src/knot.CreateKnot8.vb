@@ -151,7 +151,7 @@ Partial Module knot
         ' along +z from the current origin without moving it, which is why each part is followed
         ' by an explicit glTranslatef.
         q = Glu.gluNewQuadric()
-        Glu.gluQuadricDrawStyle(q, 100000)
+        Glu.gluQuadricDrawStyle(q, Glu.GLU_FILL)
 
         '********************************************************************************************************************
 
@@ -1216,6 +1216,7 @@ Partial Module knot
 
         ' Ends the recording begun at glNewList; any path added above must reach this line.
         Gl.glEndList()
+        Glu.gluDeleteQuadric(q)
 
         ConnData = Nothing
 
