@@ -757,7 +757,7 @@ Partial Module knot
 
             xoffset = 0
 
-            For col = 1 To bolt_columns - 1
+            For col = 1 To bolt_columns - 2
 
                 If ConnData.WeldedConnection Then Exit For
 
@@ -768,7 +768,7 @@ Partial Module knot
                 If Lips Then
                     Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
+                    Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
                 ElseIf Rhs Then
                     Gl.glTranslatef(-brace_length + plate_to_column_edge_distance + xoffset, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
@@ -1123,7 +1123,7 @@ Partial Module knot
 
             xoffset2 = 0
 
-            For col = 1 To bolt_columns - 1
+            For col = 1 To bolt_columns - 2
 
                 If ConnData.WeldedConnection Then Exit For
 
@@ -1134,7 +1134,7 @@ Partial Module knot
                 If Lips Then
                     Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(R3 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_depth)
                 ElseIf Ulips Then
-                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_flange_thickness)
+                    Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -bolt_projection - brace_web_thickness)
                 ElseIf Rhs Then
                     Gl.glTranslatef(-plate_to_column_edge_distance - xoffset2, -(Q2 - plate_to_beam_edge_distance - yoffset), -brace_width / 2 - bolt_projection)
                 ElseIf Chs Then
