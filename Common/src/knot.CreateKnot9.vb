@@ -511,9 +511,10 @@ Partial Module knot
                     G = (Width - m1 - m2) / (c - 1)
                 End If
                 f3 = 0
-                ' j runs to c − 1 and f3 grows by G on each pass, so the columns drawn here sit at
-                ' −m1 − G, −m1 − 2G and so on. In the example they fall at −0.15 and −0.26.
-                For j = 1 To (c - 1)
+                ' j runs to c − 2 and f3 grows by G on each pass, so the inner columns drawn here
+                ' sit at −m1 − G, −m1 − 2G and so on, short of bolt 2 at −Width + m2. In the
+                ' example the one inner column falls at −0.15.
+                For j = 1 To (c - 2)
                     If .WeldedConnection Then Exit For
                     f3 = f3 + G
 
@@ -724,7 +725,7 @@ Partial Module knot
                     G2 = (Width - m1 - m2) / (c - 1)
                 End If
                 f4 = 0
-                For j = 1 To (c - 1)
+                For j = 1 To (c - 2)
                     If .WeldedConnection Then Exit For
                     f4 = f4 + G2
 
