@@ -891,7 +891,7 @@ Partial Module knot
 
                 ' As for plate C, only the inner columns come from this loop; the edge bolts above
                 ' give the first and last columns.
-                For col = 1 To colCountA - 1
+                For col = 1 To colCountA - 2
                     colOffsetA = colOffsetA + colStepA
                     GL.glPushMatrix()
                     GL.glTranslatef(edgeLeftA + colOffsetA, halfPlateHeightA - edgeTopA - rowOffsetA, plateThicknessA)
