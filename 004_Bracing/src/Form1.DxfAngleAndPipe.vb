@@ -139,6 +139,10 @@ Partial Public Class Form1
                 dxfData.point.Y = y - h / 2 + h / 2 - tf
                 dxfData.point1.X = x + b / 2 - b / 2
                 dxfData.point1.Y = y - h / 2 + h / 2
+                If pos = "dn" Then
+                    dxfData.point.Y = y - h + tw
+                    dxfData.point1.Y = y - h
+                End If
                 vDXF.AddLine(dxfData)
             End If
         End If
