@@ -152,6 +152,20 @@ Public Class SharedTests
         End Try
     End Sub
 
+    ' The GL view fills the client area right of the 24 px toolbar panel, not the outer window.
+    <Fact>
+    Public Sub TaoFormViewFillsTheClientAreaBesideTheToolbar()
+        Dim form As New TaoForm
+        Try
+            form.ClientSize = New Size(400, 300)
+            Application.DoEvents()
+            Dim view As Control = form.Controls.Cast(Of Control)().Single(Function(c) c.GetType().Name = "SimpleOpenGlControl")
+            Assert.Equal(New Size(376, 300), view.Size)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AboutFormOpensAndCloses()
         Dim about As New AboutForm
