@@ -152,6 +152,32 @@ Public Class SharedTests
         End Try
     End Sub
 
+    ' With one bolt column a splice plate has its bolts at e1 only; a second column adds a bolt at
+    ' the plate's far end, which changes the picture.
+    <Fact>
+    Public Sub TaoFormDrawsOneBoltColumnForASingleColumnSplice()
+        Dim c As New EvlaVo.FlangeWebPlatesBeamsConnection
+        With c.Data
+            .Beam.h = 300 : .Beam.b = 150 : .Beam.tw = 7.1 : .Beam.tf = 10.7
+            .aplate_web = 300 : .bplate_web = 200 : .tplate_web = 20
+            .aplate_flange = 300 : .bplate_flange = 150 : .tplate_flange = 20
+            For Each p As UILibrary.PlateBoltsValues In {.WebPlate, .FlangePlate}
+                p.Rows = 2 : p.Columns = 1 : p.e1 = 40 : p.e1tonos = 40 : p.e2 = 40 : p.e2tonos = 40
+            Next
+        End With
+        Dim form As New TaoForm
+        Try
+            knot.connection = c
+            form.Draw(6, False)
+            Dim one As Integer = LitPixels(form)
+            c.Data.WebPlate.Columns = 2 : c.Data.FlangePlate.Columns = 2
+            form.Draw(6, False)
+            Assert.NotEqual(one, LitPixels(form))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     ' The GL view fills the client area right of the 24 px toolbar panel, not the outer window.
     <Fact>
     Public Sub TaoFormViewFillsTheClientAreaBesideTheToolbar()
