@@ -407,7 +407,7 @@ Partial Public Class Form1
             RH_Y5 = 11.3
         ElseIf boltType = "M30" Then
             leftArcR = 10.8
-            midArcR = 45.7
+            midArcR = 39.8
             rightArcR = leftArcR
             L_DY1 = 0.9
             L_DX2 = 2.4
@@ -1015,7 +1015,7 @@ Partial Public Class Form1
             rightArcR = leftArcR
         ElseIf boltType = "M30" Then
             leftArcR = 10.8
-            midArcR = 45.7
+            midArcR = 39.8
             rightArcR = leftArcR
         ElseIf boltType = "M36" Then
             leftArcR = 14.2

@@ -368,7 +368,7 @@ Partial Public Class Form1
             hY13 = 11.3
         ElseIf boltType = "M30" Then
             leftArcR = 10.8
-            midArcR = 45.7
+            midArcR = 39.8
             rightArcR = leftArcR
             lY1 = 0.9
             lX2 = 2.4
@@ -924,7 +924,7 @@ Partial Public Class Form1
             rightArcR = leftArcR
         ElseIf boltType = "M30" Then
             leftArcR = 10.8
-            midArcR = 45.7
+            midArcR = 39.8
             rightArcR = leftArcR
         ElseIf boltType = "M36" Then
             leftArcR = 14.2

@@ -177,7 +177,7 @@ Partial Public Class Form1
                 '''''''''''''''''M30
             ElseIf txt = "M30" Then
                 ro1 = 10.8
-                ro2 = 45.7
+                ro2 = 39.8
                 ro3 = ro1
                 a = 0.9 : l = 2.4 : w = 1.8 : aj = 2.4 : at = 2.7 : au = 1.2 : av = 2.4 : aw = 1.8 : ax = 2.4
 
@@ -680,7 +680,7 @@ Partial Public Class Form1
             ro33 = ro11
         ElseIf txt = "M30" Then
             ro11 = 10.8
-            ro22 = 45.7
+            ro22 = 39.8
             ro33 = ro11
         ElseIf txt = "M36" Then
             ro11 = 14.2

@@ -139,7 +139,7 @@ Partial Public Class Form1
                 ring_r3 = ring_r1 : a = 0.8 : l = 2.1 : w = 1.6 : aj = 2.1 : at = 2.4 : au = 1.1 : av = 2.1 : aw = 1.6 : ax = 2.1 : b = 2.4 : c = 1.1 : d = 2.1 : e = 1.6 : f = 1.5 : g = 2.7 : h = 19.7 : i = 0.4 : j = 2.1 : k = 2.4 : m = 2.1 : n = 1.6 : o = 1.1 : p = 2.1 : q = 2.4 : r = 2.1 : s = 1.6 : t = 1.1 : u = 2.2 : v = 2.5 : z = 1.4 : aa = 2.3 : ab = 9.4 : ac = 5.8 : ad = 1.1 : ae = 17.3 : af = 3.5 : ag = 1.1 : ah = 17.3 : ai = 3.5 : ak = 1.1 : al = 4.4 : am = 9.4 : an = 3.9 : ao = 1.1 : ap = 5.1 : aq = 6.2 : ar = 10.2 : [as] = 11.3
             Case "M30"
                 ring_r1 = 10.8
-                ring_r2 = 45.7
+                ring_r2 = 39.8
                 ring_r3 = ring_r1 : a = 0.9 : l = 2.4 : w = 1.8 : aj = 2.4 : at = 2.7 : au = 1.2 : av = 2.4 : aw = 1.8 : ax = 2.4 : b = 2.7 : c = 1.2 : d = 2.4 : e = 1.8 : f = 1.7 : g = 3.1 : h = 21.9 : i = 0.4 : j = 2.4 : k = 2.7 : m = 2.4 : n = 1.8 : o = 1.2 : p = 2.4 : q = 2.7 : r = 2.4 : s = 1.8 : t = 1.2 : u = 2.5 : v = 2.8 : z = 1.6 : aa = 2.5 : ab = 10.4 : ac = 6.4 : ad = 1.2 : ae = 19.2 : af = 3.9 : ag = 1.2 : ah = 19.2 : ai = 3.9 : ak = 1.2 : al = 4.8 : am = 10.4 : an = 4.4 : ao = 1.2 : ap = 5.7 : aq = 6.9 : ar = 11.4 : [as] = 12.6
             Case "M36"
                 ring_r1 = 14.2
@@ -574,7 +574,7 @@ Partial Public Class Form1
                 ring_r3 = ring_r1
             Case "M30"
                 ring_r1 = 10.8
-                ring_r2 = 45.7
+                ring_r2 = 39.8
                 ring_r3 = ring_r1
             Case "M36"
                 ring_r1 = 14.2

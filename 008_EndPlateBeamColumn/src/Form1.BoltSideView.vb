@@ -107,7 +107,7 @@ Partial Public Class Form1
             tl1 = 9.4 : tl2 = 5.8 : tl3 = 1.1 : tl4 = 17.3 : tl5 = 3.5 : tl6 = 1.1 : tl7 = 17.3 : tl8 = 3.5 : tl9 = 1.1
             tl10 = 4.4 : tl11 = 9.4 : tl12 = 3.9 : tl13 = 1.1 : tl14 = 5.1 : tl15 = 6.2 : tl16 = 10.2 : tl17 = 11.3
         ElseIf Bolt_Type = "M30" Then
-            mtemp = 10.8 : ntemp = 45.7 : aa = mtemp
+            mtemp = 10.8 : ntemp = 39.8 : aa = mtemp
             ly1 = 0.9 : lx2 = 2.4 : ly2 = 1.8 : lx3 = 2.4 : ly3 = 2.7 : ly4 = 1.2 : lx5 = 2.4 : ly5 = 1.8
             lx6 = 2.4 : ly6 = 2.7 : ly7 = 1.2 : lx8 = 2.4 : ly8 = 1.8 : lx9 = 1.7 : ly9 = 3.1
             sw = 21.9
@@ -580,7 +580,7 @@ Partial Public Class Form1
         ElseIf Bolt_Type = "M27" Then
             mtemp = 10.0 : ntemp = 36.6 : aa = mtemp
         ElseIf Bolt_Type = "M30" Then
-            mtemp = 10.8 : ntemp = 45.7 : aa = mtemp
+            mtemp = 10.8 : ntemp = 39.8 : aa = mtemp
         ElseIf Bolt_Type = "M36" Then
             mtemp = 14.2 : ntemp = 52.9 : aa = mtemp
         End If

@@ -360,7 +360,7 @@ Partial Public Class Form1
                 dim_as = 11.3
             Case "M30"
                 arc_r1 = 10.8
-                arc_r2 = 45.7
+                arc_r2 = 39.8
                 arc_r3 = arc_r1
                 dim_a = 0.9
                 dim_l = 2.4
@@ -924,7 +924,7 @@ Partial Public Class Form1
                 arc_r3 = arc_r1
             Case "M30"
                 arc_r1 = 10.8
-                arc_r2 = 45.7
+                arc_r2 = 39.8
                 arc_r3 = arc_r1
             Case "M36"
                 arc_r1 = 14.2

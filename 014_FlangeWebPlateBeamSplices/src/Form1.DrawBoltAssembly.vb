@@ -413,7 +413,7 @@ Partial Public Class Form1
 
         ElseIf Bolt_Type = "M30" Then
             Ac_head = 10.8
-            Ac_head1 = 45.7
+            Ac_head1 = 39.8
             Ac_head2 = Ac_head
             Aa1 = 0.9
             Aa2 = 2.4
@@ -987,7 +987,7 @@ Partial Public Class Form1
             Ac_head2 = Ac_head
         ElseIf Bolt_Type = "M30" Then
             Ac_head = 10.8
-            Ac_head1 = 45.7
+            Ac_head1 = 39.8
             Ac_head2 = Ac_head
         ElseIf Bolt_Type = "M36" Then
             Ac_head = 14.2
