@@ -140,6 +140,9 @@ Public Class SharedTests
         Dim form As New TaoForm
         Try
             knot.connection = New EvlaVo.BracingConnection
+            ' With the load arrows the model is no longer symmetric about the brace, so the second
+            ' and third views light different counts.
+            knot.loads = True
             form.Draw(9, False)
             Dim lit As New List(Of Integer)
             For Each v As String In {"view1", "view2", "view3"}
@@ -148,6 +151,7 @@ Public Class SharedTests
             Next
             Assert.Equal(3, lit.Distinct().Count())
         Finally
+            knot.loads = False
             form.Dispose()
         End Try
     End Sub
