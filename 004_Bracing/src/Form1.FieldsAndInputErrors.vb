@@ -22,7 +22,7 @@ Partial Public Class Form1
     Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents LoadCasesGrid1 As UILibrary.LoadCasesGridN
-    Dim time As Int32
+    Dim errorPanelWidth As Int32
     Dim ShowErrors As Boolean
     Dim DrawForm As TaoForm
 
@@ -192,8 +192,8 @@ Partial Public Class Form1
 
     Private Sub HideInputErrors()
         Me.ShowErrors = False
-        ' Hiding and showing start time from opposite ends, 340 and 0, before Timer1 runs.
-        Me.time = 340
+        ' Hiding and showing start errorPanelWidth from opposite ends, 340 and 0, before Timer1 runs.
+        Me.errorPanelWidth = 340
         Me.Timer1.Start()
 
         If Me.LanguageIsGreek Then
@@ -209,7 +209,7 @@ Partial Public Class Form1
 
     Private Sub ShowInputErrors()
         Me.ShowErrors = True
-        Me.time = 0
+        Me.errorPanelWidth = 0
         Me.Timer1.Start()
         Me.TabControl2.TabPages.Item(0).Text = "X"
         Me.TabControl2.BringToFront()
