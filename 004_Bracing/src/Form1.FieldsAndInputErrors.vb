@@ -175,15 +175,15 @@ Partial Public Class Form1
         ' toolbar and a fixed 39 to land below the load-case grid.
         Me.DrawForm.Size = New Size(Me.SplitContainer1.Panel2.Width - 30, Me.SplitContainer1.Panel2.Height - Me.LoadCasesGrid1.Height - 20)
         Me.DrawForm.Location = New Point(Me.Location.X + Me.SplitContainer1.Panel1.Width + 20, Me.Location.Y + Me.LoadCasesGrid1.Location.Y + Me.LoadCasesGrid1.Height + Me.MainMenu1.Height + Me.toolbar1.Height + 39)
-        Dim X As Int32
+        Dim GapWidth As Int32
         ' The spare width is split by three to give the gap. With Panel2 at 800, the grid at 400
-        ' and GroupBox2 at 250, X = 50. X never drops below 5.
-        X = CInt((Me.SplitContainer1.Panel2.Width - Me.LoadCasesGrid1.Width - Me.GroupBox2.Width) / 3)
-        If X < 5 Then
-            X = 5
+        ' and GroupBox2 at 250, GapWidth = 50. GapWidth never drops below 5.
+        GapWidth = CInt((Me.SplitContainer1.Panel2.Width - Me.LoadCasesGrid1.Width - Me.GroupBox2.Width) / 3)
+        If GapWidth < 5 Then
+            GapWidth = 5
         End If
-        Me.LoadCasesGrid1.Location = New Point(X, Me.GroupBox1.Location.Y)
-        Me.GroupBox2.Location = New Point(Me.LoadCasesGrid1.Location.X + Me.LoadCasesGrid1.Width + X, Me.LoadCasesGrid1.Location.Y)
+        Me.LoadCasesGrid1.Location = New Point(GapWidth, Me.GroupBox1.Location.Y)
+        Me.GroupBox2.Location = New Point(Me.LoadCasesGrid1.Location.X + Me.LoadCasesGrid1.Width + GapWidth, Me.LoadCasesGrid1.Location.Y)
         Me.TabControl2.Location = New Point(Me.Width - Me.SplitContainer1.Panel1.Width - Me.TabControl2.Width, Me.GroupBox2.Location.Y)
         Me.GroupBox4.Height = Me.TabPage1.ClientSize.Height - Me.GroupBox3.Height - 20
 
