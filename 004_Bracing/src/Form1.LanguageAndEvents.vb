@@ -542,7 +542,7 @@ Partial Public Class Form1
 
     Private Sub FailComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FailComboBox.SelectedIndexChanged
         Dim S As String
-        Dim chos As LoadCaseN
+        Dim lc As LoadCaseN
         Dim i As Integer
 
         S = FailComboBox.Text
@@ -550,8 +550,8 @@ Partial Public Class Form1
         i = 0
         ' SelectedLoadCaseRow is 1-based, hence i + 1. If two load cases share an ID, ShowOutputs
         ' runs for each match and the last one stays selected.
-        For Each chos In Connection.LoadCases
-            If chos.ID = S Then
+        For Each lc In Connection.LoadCases
+            If lc.ID = S Then
                 SelectedLoadCaseRow = i + 1
                 ShowOutputs()
             End If
