@@ -18,11 +18,11 @@ Partial Public Class Form1
         If y1 <> y2 Then Exit Sub 'only horozontal dimensions
         Dim dxfdata As DXFData
 
-        ' faceder is how far the long line runs past each end and how far each end tick reaches
-        ' above and below the line. facedel is the radius of the end circles and of the yellow
+        ' tickLength is how far the long line runs past each end and how far each end tick reaches
+        ' above and below the line. endRadius is the radius of the end circles and of the yellow
         ' fill.
-        Dim faceder As Double = 10.2
-        Dim facedel As Double = 6.1
+        Dim tickLength As Double = 10.2
+        Dim endRadius As Double = 6.1
 
         ' Everything from here to EndBlock goes into one block: the span, two end circles, the
         ' extended line, four ticks and the label. The same DXFData object is reused for every
@@ -41,25 +41,25 @@ Partial Public Class Form1
         dxfdata.color = 2
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
-        ' Both end circles use facedel as radius, and the fill below is shaped for that same
+        ' Both end circles use endRadius as radius, and the fill below is shaped for that same
         ' radius.
-        dxfdata.radius = facedel
+        dxfdata.radius = endRadius
         vDXF.AddCircle(dxfdata)
 
         dxfdata.Clear()
         dxfdata.color = 2
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
-        dxfdata.radius = facedel
+        dxfdata.radius = endRadius
         vDXF.AddCircle(dxfdata)
 
         dxfdata.Clear()
         dxfdata.color = 2
-        dxfdata.point.X = x1 - faceder
+        dxfdata.point.X = x1 - tickLength
         dxfdata.point.Y = y1
-        dxfdata.point1.X = x2 + faceder
+        dxfdata.point1.X = x2 + tickLength
         dxfdata.point1.Y = y2
-        ' This line runs faceder past both ends over the span drawn first; for x1 = 0 and x2 = 200
+        ' This line runs tickLength past both ends over the span drawn first; for x1 = 0 and x2 = 200
         ' it goes from -10.2 to 210.2.
         vDXF.AddLine(dxfdata)
 
@@ -68,8 +68,8 @@ Partial Public Class Form1
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
         dxfdata.point1.X = x1
-        dxfdata.point1.Y = y1 + faceder
-        ' Each end gets one vertical tick faceder above and one faceder below, 20.4 in total,
+        dxfdata.point1.Y = y1 + tickLength
+        ' Each end gets one vertical tick tickLength above and one tickLength below, 20.4 in total,
         ' crossing the line at the end point.
         vDXF.AddLine(dxfdata)
 
@@ -78,7 +78,7 @@ Partial Public Class Form1
         dxfdata.point.X = x1
         dxfdata.point.Y = y1
         dxfdata.point1.X = x1
-        dxfdata.point1.Y = y1 - faceder
+        dxfdata.point1.Y = y1 - tickLength
         vDXF.AddLine(dxfdata)
 
         dxfdata.Clear()
@@ -86,7 +86,7 @@ Partial Public Class Form1
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
         dxfdata.point1.X = x2
-        dxfdata.point1.Y = y2 + faceder
+        dxfdata.point1.Y = y2 + tickLength
         vDXF.AddLine(dxfdata)
 
         dxfdata.Clear()
@@ -94,7 +94,7 @@ Partial Public Class Form1
         dxfdata.point.X = x2
         dxfdata.point.Y = y2
         dxfdata.point1.X = x2
-        dxfdata.point1.Y = y2 - faceder
+        dxfdata.point1.Y = y2 - tickLength
         vDXF.AddLine(dxfdata)
 
         dxfdata.Clear()
@@ -105,7 +105,7 @@ Partial Public Class Form1
         ' 3-character label shifts by 21. text must not be Nothing: Length would throw after
         ' BeginBlock has run and before EndBlock.
         dxfdata.point.X = (x1 + x2) / 2 - text.Length / 2 * 14
-        ' The label goes 30 units below the line; the lower ticks reach only faceder, 10.2, below
+        ' The label goes 30 units below the line; the lower ticks reach only tickLength, 10.2, below
         ' it.
         dxfdata.point.Y = (y1 + y2) / 2 - 30
         dxfdata.text = text
@@ -124,11 +124,11 @@ Partial Public Class Form1
         'Fill arrows
         dxfdata.Clear()
         ' The 32 yellow triangles from here to the end all share an end point as one vertex. Their
-        ' other vertices lie about facedel away, so together they fill a 16-sided disk inside each
+        ' other vertices lie about endRadius away, so together they fill a 16-sided disk inside each
         ' end circle: 16 triangles around (x1, y1), then 16 around (x2, y2). The outer vertices
-        ' are hard-coded offsets such as (2, facedel - 0.3), (4, facedel - 1.6) and (5.5, 2.5).
-        ' These sit near radius 6.1 only because facedel is 6.1; for example sqrt(4^2 + 4.5^2) is
-        ' about 6.02. Changing facedel alone leaves the fill out of step with the circles.
+        ' are hard-coded offsets such as (2, endRadius - 0.3), (4, endRadius - 1.6) and (5.5, 2.5).
+        ' These sit near radius 6.1 only because endRadius is 6.1; for example sqrt(4^2 + 4.5^2) is
+        ' about 6.02. Changing endRadius alone leaves the fill out of step with the circles.
         dxfdata.color = DXFExport.ColorToDXF(Color.Yellow)
         ' count is kept at 1, matching the single boundary list added to points; each hatch has
         ' one three-point boundary.
@@ -149,12 +149,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1
-        MyDxfPoint.Y = y1 + facedel
+        MyDxfPoint.Y = y1 + endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 2
-        MyDxfPoint.Y = y1 + facedel - 0.3
+        MyDxfPoint.Y = y1 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -175,12 +175,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 2
-        MyDxfPoint.Y = y1 + facedel - 0.3
+        MyDxfPoint.Y = y1 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 4
-        MyDxfPoint.Y = y1 + facedel - 1.6
+        MyDxfPoint.Y = y1 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
 
@@ -202,7 +202,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 4
-        MyDxfPoint.Y = y1 + facedel - 1.6
+        MyDxfPoint.Y = y1 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -232,7 +232,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x1 - facedel
+        MyDxfPoint.X = x1 - endRadius
         MyDxfPoint.Y = y1
         PointList.Add(MyDxfPoint)
 
@@ -256,12 +256,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1
-        MyDxfPoint.Y = y1 + facedel
+        MyDxfPoint.Y = y1 + endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 2
-        MyDxfPoint.Y = y1 + facedel - 0.3
+        MyDxfPoint.Y = y1 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -282,12 +282,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 2
-        MyDxfPoint.Y = y1 + facedel - 0.3
+        MyDxfPoint.Y = y1 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 4
-        MyDxfPoint.Y = y1 + facedel - 1.6
+        MyDxfPoint.Y = y1 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -308,7 +308,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 4
-        MyDxfPoint.Y = y1 + facedel - 1.6
+        MyDxfPoint.Y = y1 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -338,7 +338,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x1 + facedel
+        MyDxfPoint.X = x1 + endRadius
         MyDxfPoint.Y = y1
         PointList.Add(MyDxfPoint)
 
@@ -348,8 +348,8 @@ Partial Public Class Form1
 
         'write hatch
         dxfdata.Clear()
-        ' The lower half of the first disk mirrors the upper half in Y, so offsets like facedel -
-        ' 0.3 become -facedel + 0.3 and 2.5 becomes -2.5.
+        ' The lower half of the first disk mirrors the upper half in Y, so offsets like endRadius -
+        ' 0.3 become -endRadius + 0.3 and 2.5 becomes -2.5.
         dxfdata.color = DXFExport.ColorToDXF(Color.Yellow)
         dxfdata.count = 1
         dxfdata.points = New ArrayList
@@ -363,12 +363,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1
-        MyDxfPoint.Y = y1 - facedel
+        MyDxfPoint.Y = y1 - endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 2
-        MyDxfPoint.Y = y1 - facedel + 0.3
+        MyDxfPoint.Y = y1 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -390,12 +390,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 2
-        MyDxfPoint.Y = y1 - facedel + 0.3
+        MyDxfPoint.Y = y1 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 4
-        MyDxfPoint.Y = y1 - facedel + 1.6
+        MyDxfPoint.Y = y1 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -417,7 +417,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 - 4
-        MyDxfPoint.Y = y1 - facedel + 1.6
+        MyDxfPoint.Y = y1 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -448,7 +448,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x1 - facedel
+        MyDxfPoint.X = x1 - endRadius
         MyDxfPoint.Y = y1
         PointList.Add(MyDxfPoint)
 
@@ -471,12 +471,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1
-        MyDxfPoint.Y = y1 - facedel
+        MyDxfPoint.Y = y1 - endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 2
-        MyDxfPoint.Y = y1 - facedel + 0.3
+        MyDxfPoint.Y = y1 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -498,12 +498,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 2
-        MyDxfPoint.Y = y1 - facedel + 0.3
+        MyDxfPoint.Y = y1 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 4
-        MyDxfPoint.Y = y1 - facedel + 1.6
+        MyDxfPoint.Y = y1 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -525,7 +525,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x1 + 4
-        MyDxfPoint.Y = y1 - facedel + 1.6
+        MyDxfPoint.Y = y1 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -556,7 +556,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x1 + facedel
+        MyDxfPoint.X = x1 + endRadius
         MyDxfPoint.Y = y1
         PointList.Add(MyDxfPoint)
 
@@ -582,12 +582,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2
-        MyDxfPoint.Y = y2 + facedel
+        MyDxfPoint.Y = y2 + endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 2
-        MyDxfPoint.Y = y2 + facedel - 0.3
+        MyDxfPoint.Y = y2 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -608,12 +608,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 2
-        MyDxfPoint.Y = y2 + facedel - 0.3
+        MyDxfPoint.Y = y2 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 4
-        MyDxfPoint.Y = y2 + facedel - 1.6
+        MyDxfPoint.Y = y2 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
 
@@ -635,7 +635,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 4
-        MyDxfPoint.Y = y2 + facedel - 1.6
+        MyDxfPoint.Y = y2 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -665,7 +665,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x2 - facedel
+        MyDxfPoint.X = x2 - endRadius
         MyDxfPoint.Y = y2
         PointList.Add(MyDxfPoint)
 
@@ -687,12 +687,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2
-        MyDxfPoint.Y = y2 + facedel
+        MyDxfPoint.Y = y2 + endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 2
-        MyDxfPoint.Y = y2 + facedel - 0.3
+        MyDxfPoint.Y = y2 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -713,12 +713,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 2
-        MyDxfPoint.Y = y2 + facedel - 0.3
+        MyDxfPoint.Y = y2 + endRadius - 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 4
-        MyDxfPoint.Y = y2 + facedel - 1.6
+        MyDxfPoint.Y = y2 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -739,7 +739,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 4
-        MyDxfPoint.Y = y2 + facedel - 1.6
+        MyDxfPoint.Y = y2 + endRadius - 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -769,7 +769,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x2 + facedel
+        MyDxfPoint.X = x2 + endRadius
         MyDxfPoint.Y = y2
         PointList.Add(MyDxfPoint)
 
@@ -792,12 +792,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2
-        MyDxfPoint.Y = y2 - facedel
+        MyDxfPoint.Y = y2 - endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 2
-        MyDxfPoint.Y = y2 - facedel + 0.3
+        MyDxfPoint.Y = y2 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -819,12 +819,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 2
-        MyDxfPoint.Y = y2 - facedel + 0.3
+        MyDxfPoint.Y = y2 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 4
-        MyDxfPoint.Y = y2 - facedel + 1.6
+        MyDxfPoint.Y = y2 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -846,7 +846,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 - 4
-        MyDxfPoint.Y = y2 - facedel + 1.6
+        MyDxfPoint.Y = y2 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -877,7 +877,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x2 - facedel
+        MyDxfPoint.X = x2 - endRadius
         MyDxfPoint.Y = y2
         PointList.Add(MyDxfPoint)
 
@@ -900,12 +900,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2
-        MyDxfPoint.Y = y2 - facedel
+        MyDxfPoint.Y = y2 - endRadius
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 2
-        MyDxfPoint.Y = y2 - facedel + 0.3
+        MyDxfPoint.Y = y2 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -927,12 +927,12 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 2
-        MyDxfPoint.Y = y2 - facedel + 0.3
+        MyDxfPoint.Y = y2 - endRadius + 0.3
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 4
-        MyDxfPoint.Y = y2 - facedel + 1.6
+        MyDxfPoint.Y = y2 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         dxfdata.style = 0
@@ -954,7 +954,7 @@ Partial Public Class Form1
 
         MyDxfPoint = New DXFPoint
         MyDxfPoint.X = x2 + 4
-        MyDxfPoint.Y = y2 - facedel + 1.6
+        MyDxfPoint.Y = y2 - endRadius + 1.6
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
@@ -985,7 +985,7 @@ Partial Public Class Form1
         PointList.Add(MyDxfPoint)
 
         MyDxfPoint = New DXFPoint
-        MyDxfPoint.X = x2 + facedel
+        MyDxfPoint.X = x2 + endRadius
         MyDxfPoint.Y = y2
         PointList.Add(MyDxfPoint)
 
