@@ -43,7 +43,7 @@ Partial Public Class TaoForm
     Dim spin As Boolean = False
     Dim zoom As Integer
     Dim updown As Integer = 0
-    Dim statu As Integer = 1
+    Dim mouse_mode As Integer = 1
     Dim translate As Boolean = False
     Dim connection As Integer
     Dim ortho As Boolean = False
@@ -111,12 +111,12 @@ Partial Public Class TaoForm
             Case "rot"
                 ToolBar1.Buttons(0).Pushed = True
                 ToolBar1.Buttons(1).Pushed = False
-                statu = 1
+                mouse_mode = 1
                 SimpleOpenGlControl1.Cursor = New System.Windows.Forms.Cursor(Application.StartupPath & "\Resources\rot.cur")
             Case "pan"
                 ToolBar1.Buttons(0).Pushed = False
                 ToolBar1.Buttons(1).Pushed = True
-                statu = 2
+                mouse_mode = 2
                 SimpleOpenGlControl1.Cursor = New System.Windows.Forms.Cursor(Application.StartupPath & "\Resources\pan.cur")
             Case "zoomin"
                 ' One step equals one wheel notch (120). Zooming in lowers zoom, which brings the
@@ -400,11 +400,11 @@ Partial Public Class TaoForm
     End Sub
 
     Private Sub SimpleOpenGlControl1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SimpleOpenGlControl1.MouseDown
-        If statu = 1 Then
+        If mouse_mode = 1 Then
             spin = True
             xcoord = e.X - spin_xcoord
             ycoord = e.Y - spin_ycoord
-        ElseIf statu = 2 Then
+        ElseIf mouse_mode = 2 Then
             translate = True
 
             ' CInt rounds the Single offset to the nearest pixel.
@@ -422,9 +422,9 @@ Partial Public Class TaoForm
     End Sub
 
     Private Sub SimpleOpenGlControl1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SimpleOpenGlControl1.MouseUp
-        If statu = 1 Then
+        If mouse_mode = 1 Then
             spin = False
-        ElseIf statu = 2 Then
+        ElseIf mouse_mode = 2 Then
             translate = False
         End If
     End Sub
