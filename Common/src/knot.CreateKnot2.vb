@@ -209,8 +209,8 @@ Partial Module knot
         Dim tw As Single = bolts.tw / 1000
         Dim tn As Single = bolts.tn / 1000
         Dim th As Single = bolts.th / 1000
-        Dim a3() As Double = EvlaVo.GeneralMethods.FindBoltsDistances_Endplate(ep, beam)
-        For i As Integer = 0 To a3.GetLength(0) - 1
+        Dim rows() As Double = EvlaVo.GeneralMethods.FindBoltsDistances_Endplate(ep, beam)
+        For i As Integer = 0 To rows.GetLength(0) - 1
             Dim cols As Integer
             If i < ep.RowsUp Then
                 cols = ep.ColumnsUp
@@ -219,7 +219,7 @@ Partial Module knot
             Else
                 cols = ep.ColumnsBelow
             End If
-            Dim yb As Single = hover - a3(i) / 1000
+            Dim yb As Single = hover - rows(i) / 1000
             ' Behind a backing plate the nut sits on the plate instead of the flange.
             Dim xn As Single = hc / 2 - tfc
             If (bpUp And yb > hover + data.ebp / 1000 - data.hbp / 1000) Or (bpDown And yb < hover - hp - data.ebp / 1000 + data.hbp / 1000) Then xn = xn - tbp
