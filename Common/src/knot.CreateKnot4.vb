@@ -20,11 +20,11 @@ Partial Module knot
         Dim tBoltsOnBeam, nBoltsOnBeam, tBoltsOnColumn, nBoltsOnColumn As Integer
         Dim b1col, h1col, e2nos, e2nostar As Single
         Dim BoltDistX, x1, e2pnos, BoltDistY As Single
-        Dim u, v As Single
+        Dim b_beam, b_col As Single
         Dim h_c, h_w, b1, b2, h1cop As Single
-        Dim t_c, col_flange, h_beamtotal, h_coltotal As Single
+        Dim beam_flange, col_flange, h_beamtotal, h_coltotal As Single
         Dim g3, p2, tw, col_web As Single
-        Dim r3, dv, dn, r1, r2, boltLength As Single
+        Dim dw, dv, dn, r1, r2, boltLength As Single
         Dim TwoSides, boltedOnBeam As Boolean
         Dim quad1 As Glu.GLUquadric
         ' These are Object, so arithmetic on them is late-bound. Each use is wrapped in CSng or
@@ -49,7 +49,7 @@ Partial Module knot
         h1cop = CSng(bcd.LegChannel.L / 1000)
         h_w = CSng(bcd.LegChannel.t / 1000)
         b2 = CSng(bcd.LegChannel.d / 1000)
-        t_c = CSng(bcd.Beam.tf / 1000)
+        beam_flange = CSng(bcd.Beam.tf / 1000)
         col_flange = CSng(bcd.Column.tf / 1000)
         h_beamtotal = CSng(bcd.Beam.h / 1000)
         h_coltotal = CSng(bcd.Column.h / 1000)
@@ -59,8 +59,8 @@ Partial Module knot
         p2 = 0.8
         tw = CSng(bcd.Beam.tw / 1000)
         col_web = CSng(bcd.Column.tw / 1000)
-        u = CSng(bcd.Beam.b / 1000)
-        v = CSng(bcd.Column.b / 1000)
+        b_beam = CSng(bcd.Beam.b / 1000)
+        b_col = CSng(bcd.Column.b / 1000)
         ' Beam bolt edge distances as used below: BoltDistX from the cleat toe, x1 from its heel,
         ' e2pnos from the cleat top and BoltDistY from its bottom.
         BoltDistX = CSng(bcd.BoltsOnBeam.e1tonos / 1000)
@@ -73,7 +73,7 @@ Partial Module knot
         h1col = CSng(bcd.BoltsOnColumn.e1tonos / 1000)
         e2nos = CSng(bcd.BoltsOnColumn.e2 / 1000)
         e2nostar = CSng(bcd.BoltsOnColumn.e2tonos / 1000)
-        r3 = CSng(bcd.Bolts.dw / 1000)
+        dw = CSng(bcd.Bolts.dw / 1000)
         dv = CSng(bcd.Bolts.tw / 1000)
         dn = CSng(bcd.Bolts.dn / 1000)
         ' This is a fixed shank length. The three steps along each bolt are dv, r2 and boltLength
@@ -96,16 +96,16 @@ Partial Module knot
         ' These are the inner faces of the flanges: the web runs to ±h1, and each flange runs from
         ' there to ±half the total height. Example: h = 300 and tf = 10.7 give 0.15 - 0.0107 =
         ' 0.1393.
-        h1beam = h_beamtotal / 2 - t_c
+        h1beam = h_beamtotal / 2 - beam_flange
         h1column = h_coltotal / 2 - col_flange
         tw2 = tw / 2
         ' v1 is half the column web thickness (Column.tw), v2 is half the beam width and b2col is
         ' half the column width.
         v1 = col_web / 2
-        v2 = u / 2
-        b2col = v / 2
+        v2 = b_beam / 2
+        b2col = b_col / 2
         ' headRadius is half of Bolts.dw.
-        headRadius = r3 / 2
+        headRadius = dw / 2
 
         Gl.glPushMatrix()
 
