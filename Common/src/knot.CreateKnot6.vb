@@ -808,21 +808,21 @@ Partial Module knot
         ' Radii come from the bolt and nut diameters read from WebBolts.
         rNutWeb = dnWebBolt / 2
         rBoltWeb = dWebBolt / 2
-        Dim dw1, dr1, sum, dp1 As Object
+        Dim rowPitch1, rowOffset1, colOffset1, colPitch1 As Object
 
         ' LeftWelds only gates this first-side web bolt group. Both plates above are drawn either
         ' way, and the second-side web bolts below are not gated.
         If left = False Then
             ' A zero row or column count skips the whole bolt group. The plates are still drawn.
             If rowsProjSag >= 1 And colsProjSag >= 1 Then
-                dr1 = 0
+                rowOffset1 = 0
                 If rowsProjSag > 1 Then
                     ' Row pitch spreads the rows between the two edge distances. The last row
                     ' lands at -halfBWeb + e2tonosWeb. Example: bWeb 0.2, e2 and e2tonos 0.04, 3
                     ' rows gives a pitch of 0.06 and rows at y = 0.06, 0 and -0.06.
-                    dw1 = (bWeb - e2Web - e2tonosWeb) / (rowsProjSag - 1)
+                    rowPitch1 = (bWeb - e2Web - e2tonosWeb) / (rowsProjSag - 1)
                 End If
-                ' Row i sits at y = halfBWeb - e2Web - (i - 1)*dw1, counted down from the local +y
+                ' Row i sits at y = halfBWeb - e2Web - (i - 1)*rowPitch1, counted down from the local +y
                 ' edge of the plate.
                 For i = 1 To rowsProjSag
                     Gl.glPushMatrix()
@@ -830,7 +830,7 @@ Partial Module knot
                     ' with its axis along local +z away from the web. Parts stack in this order:
                     ' washer, shank, washer top ring, nut prism, nut top, shank end cap. Every
                     ' part is centred on the axis.
-                    Gl.glTranslatef(e1Web, halfBWeb - e2Web - dr1, tWeb)
+                    Gl.glTranslatef(e1Web, halfBWeb - e2Web - rowOffset1, tWeb)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -859,7 +859,7 @@ Partial Module knot
                     If colsProjSag > 1 Then
                     Gl.glPushMatrix()
                     ' End column, measured e1tonosWeb in from the x = aWeb end of the plate.
-                    Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr1, tWeb)
+                    Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - rowOffset1, tWeb)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -881,7 +881,7 @@ Partial Module knot
                     ' -(tWeb + twBeam) is the outer face of the back plate. The 180° turn about Y
                     ' makes the same stack grow away from the web on that side. The turn also
                     ' mirrors x, which has no effect because every part is on the axis.
-                    Gl.glTranslatef(e1Web, halfBWeb - e2Web - dr1, -(tWeb + twBeam))
+                    Gl.glTranslatef(e1Web, halfBWeb - e2Web - rowOffset1, -(tWeb + twBeam))
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -901,7 +901,7 @@ Partial Module knot
 
                     If colsProjSag > 1 Then
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr1, -(tWeb + twBeam))
+                    Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - rowOffset1, -(tWeb + twBeam))
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -920,21 +920,21 @@ Partial Module knot
                     Gl.glPopMatrix()
                     End If
 
-                    dp1 = 0
+                    colPitch1 = 0
                     If colsProjSag > 1 Then
                         ' Column pitch between the edge distances along the plate length. Example:
                         ' aWeb 0.2, e1 and e1tonos 0.04, 3 columns gives 0.06.
-                        dp1 = (aWeb - e1Web - e1tonosWeb) / (colsProjSag - 1)
+                        colPitch1 = (aWeb - e1Web - e1tonosWeb) / (colsProjSag - 1)
                     End If
                     ' Reset for every row, so each row's columns start again from e1Web.
-                    sum = 0
-                    ' Steps from e1Web by dp1 for the columns after the first. With a single
+                    colOffset1 = 0
+                    ' Steps from e1Web by colPitch1 for the columns after the first. With a single
                     ' column the loop body does not run. The first-column and end-column bolts
                     ' above are drawn outside this loop.
                     For j = 1 To colsProjSag - 1
-                        sum += dp1
+                        colOffset1 += colPitch1
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Web + sum, halfBWeb - e2Web - dr1, tWeb)
+                        Gl.glTranslatef(e1Web + colOffset1, halfBWeb - e2Web - rowOffset1, tWeb)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                         Gl.glColor3f(0.1, 0.1, 0.2)
@@ -952,7 +952,7 @@ Partial Module knot
                         Gl.glPopMatrix()
 
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Web + sum, halfBWeb - e2Web - dr1, -(tWeb + twBeam))
+                        Gl.glTranslatef(e1Web + colOffset1, halfBWeb - e2Web - rowOffset1, -(tWeb + twBeam))
                         Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -972,7 +972,7 @@ Partial Module knot
                     Next
                     ' Advances to the next row only after all columns of the current row are
                     ' drawn.
-                    dr1 += dw1
+                    rowOffset1 += rowPitch1
                 Next
             End If
         End If
@@ -1164,7 +1164,7 @@ Partial Module knot
         Gl.glPopMatrix()
 
         'Web bolts
-        Dim dw2, dr2, sum2, dp2 As Object
+        Dim rowPitch2, rowOffset2, colOffset2, colPitch2 As Object
 
         ' Mirrors the plate frame before the second-side web bolts are placed. The 180° turn about
         ' Y reverses local x and z, and the translate is taken in the turned frame, so the new
@@ -1177,16 +1177,16 @@ Partial Module knot
         ' Not gated by LeftWelds, unlike the first-side web bolts.
         If rowsProjSag >= 1 And colsProjSag >= 1 Then
             If rowsProjSag > 1 Then
-                dw2 = (bWeb - e2Web - e2tonosWeb) / (rowsProjSag - 1)
+                rowPitch2 = (bWeb - e2Web - e2tonosWeb) / (rowsProjSag - 1)
             End If
-            dr2 = 0
+            rowOffset2 = 0
             For i = 1 To rowsProjSag
                 Gl.glPushMatrix()
                 ' In the mirrored frame, z = tWeb lands on the outer face of the back plate (old z
                 ' = -twBeam - tWeb). The z = -(tWeb + twBeam) assemblies below land on the outer
                 ' face of the front plate (old z = tWeb). So front and back swap roles compared
                 ' with the first side, but every web face still gets a bolt head.
-                Gl.glTranslatef(e1Web, halfBWeb - e2Web - dr2, tWeb)
+                Gl.glTranslatef(e1Web, halfBWeb - e2Web - rowOffset2, tWeb)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1205,7 +1205,7 @@ Partial Module knot
 
                 If colsProjSag > 1 Then
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr2, tWeb)
+                Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - rowOffset2, tWeb)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1224,7 +1224,7 @@ Partial Module knot
                 End If
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(e1Web, halfBWeb - e2Web - dr2, -(tWeb + twBeam))
+                Gl.glTranslatef(e1Web, halfBWeb - e2Web - rowOffset2, -(tWeb + twBeam))
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -1244,7 +1244,7 @@ Partial Module knot
 
                 If colsProjSag > 1 Then
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - dr2, -(tWeb + twBeam))
+                Gl.glTranslatef(aWeb - e1tonosWeb, halfBWeb - e2Web - rowOffset2, -(tWeb + twBeam))
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -1263,15 +1263,15 @@ Partial Module knot
                 Gl.glPopMatrix()
                 End If
 
-                dp2 = 0
+                colPitch2 = 0
                 If colsProjSag > 1 Then
-                    dp2 = (aWeb - e1Web - e1tonosWeb) / (colsProjSag - 1)
+                    colPitch2 = (aWeb - e1Web - e1tonosWeb) / (colsProjSag - 1)
                 End If
-                sum2 = 0
+                colOffset2 = 0
                 For j = 1 To colsProjSag - 1
-                    sum2 += dp2
+                    colOffset2 += colPitch2
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Web + sum2, halfBWeb - e2Web - dr2, tWeb)
+                    Gl.glTranslatef(e1Web + colOffset2, halfBWeb - e2Web - rowOffset2, tWeb)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1289,7 +1289,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Web + sum2, halfBWeb - e2Web - dr2, -(tWeb + twBeam))
+                    Gl.glTranslatef(e1Web + colOffset2, halfBWeb - e2Web - rowOffset2, -(tWeb + twBeam))
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherWeb, rWasherWeb, tWasherWeb, 32, 32)
@@ -1307,7 +1307,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltWeb, 32, 32)
                     Gl.glPopMatrix()
                 Next
-                dr2 += dw2
+                rowOffset2 += rowPitch2
             Next
         End If
         ' Drops the mirror and the second web plate frame.
@@ -1513,7 +1513,7 @@ Partial Module knot
         ' Radii come from the bolt and nut diameters read from FlangeBolts.
         rNutFlange = dnFlangeBolt / 2
         rBoltFlange = dFlangeBolt / 2
-        Dim dw3, dr3, sum3, dp3 As Object
+        Dim rowPitch3, rowOffset3, colOffset3, colPitch3 As Object
 
         ' LeftWelds only gates this first-side flange bolt group. The second-side flange bolts are
         ' always drawn when the counts allow.
@@ -1529,9 +1529,9 @@ Partial Module knot
                 If rowsProjCor > 1 Then
                     ' Same pitch rule as the web rows. The last row lands e2tonosFlange in from
                     ' the other width edge.
-                    dw3 = (bFlange - e2Flange - e2tonosFlange) / (rowsProjCor - 1)
+                    rowPitch3 = (bFlange - e2Flange - e2tonosFlange) / (rowsProjCor - 1)
                 End If
-                dr3 = 0
+                rowOffset3 = 0
                 For i = 1 To rowsProjCor
                     Gl.glPushMatrix()
                     ' Each bolt position gets four washer-and-nut sets. This one starts at z =
@@ -1541,7 +1541,7 @@ Partial Module knot
                     ' plate (z = 0) and the inner face of the far flange (tFlange + hBeam -
                     ' tfBeam). Example with hBeam 0.3, tFlange 0.012, tfBeam 0.0107: 0.0227,
                     ' 0.324, 0 and 0.3013.
-                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr3, tFlange + tfBeam)
+                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset3, tFlange + tfBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1561,7 +1561,7 @@ Partial Module knot
                     Gl.glPushMatrix()
                     ' 2*tFlange + hBeam is the outer face of the far plate. With no turn, the
                     ' assembly grows away from the beam.
-                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr3, tFlange * 2 + hBeam)
+                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset3, tFlange * 2 + hBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1580,7 +1580,7 @@ Partial Module knot
 
                     If colsProjCor > 1 Then
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, tFlange + tfBeam)
+                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset3, tFlange + tfBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1598,7 +1598,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, tFlange * 2 + hBeam)
+                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset3, tFlange * 2 + hBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1619,7 +1619,7 @@ Partial Module knot
                     Gl.glPushMatrix()
                     ' z = 0 is the outer face of the near plate. The 180° turn about Y makes the
                     ' washer, nut and shank grow away from the plate.
-                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr3, 0)
+                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset3, 0)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1640,7 +1640,7 @@ Partial Module knot
                     Gl.glPushMatrix()
                     ' tFlange + hBeam - tfBeam is the inner face of the far flange. After the 180°
                     ' turn the assembly grows back toward the beam centre.
-                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr3, tFlange + hBeam - tfBeam)
+                    Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset3, tFlange + hBeam - tfBeam)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1660,7 +1660,7 @@ Partial Module knot
 
                     If colsProjCor > 1 Then
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, 0)
+                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset3, 0)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1679,7 +1679,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr3, tFlange + hBeam - tfBeam)
+                    Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset3, tFlange + hBeam - tfBeam)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1698,18 +1698,18 @@ Partial Module knot
                     Gl.glPopMatrix()
                     End If
 
-                    dp3 = 0
+                    colPitch3 = 0
                     If colsProjCor > 1 Then
                         ' Column pitch along the flange plate length. Example: aFlange 0.3, e1 and
                         ' e1tonos 0.05, 3 columns gives 0.1.
-                        dp3 = (aFlange - e1Flange - e1tonosFlange) / (colsProjCor - 1)
+                        colPitch3 = (aFlange - e1Flange - e1tonosFlange) / (colsProjCor - 1)
                     End If
                     ' Reset per row, so every row restarts at e1Flange.
-                    sum3 = 0
+                    colOffset3 = 0
                     For j = 1 To colsProjCor - 1
-                        sum3 += dp3
+                        colOffset3 += colPitch3
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Flange + sum3, halfBFlange - e2Flange - dr3, tFlange + tfBeam)
+                        Gl.glTranslatef(e1Flange + colOffset3, halfBFlange - e2Flange - rowOffset3, tFlange + tfBeam)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                         Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1727,7 +1727,7 @@ Partial Module knot
                         Gl.glPopMatrix()
 
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Flange + sum3, halfBFlange - e2Flange - dr3, tFlange * 2 + hBeam)
+                        Gl.glTranslatef(e1Flange + colOffset3, halfBFlange - e2Flange - rowOffset3, tFlange * 2 + hBeam)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                         Gl.glColor3f(0.1, 0.1, 0.2)
@@ -1745,7 +1745,7 @@ Partial Module knot
                         Gl.glPopMatrix()
 
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Flange + sum3, halfBFlange - e2Flange - dr3, 0)
+                        Gl.glTranslatef(e1Flange + colOffset3, halfBFlange - e2Flange - rowOffset3, 0)
                         Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1764,7 +1764,7 @@ Partial Module knot
                         Gl.glPopMatrix()
 
                         Gl.glPushMatrix()
-                        Gl.glTranslatef(e1Flange + sum3, halfBFlange - e2Flange - dr3, tFlange + hBeam - tfBeam)
+                        Gl.glTranslatef(e1Flange + colOffset3, halfBFlange - e2Flange - rowOffset3, tFlange + hBeam - tfBeam)
                         Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                         Gl.glColor3f(0.1, 0.1, 0.1)
                         Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -1783,7 +1783,7 @@ Partial Module knot
                         Gl.glPopMatrix()
                     Next
                     ' Advances to the next row after all four faces of the current row are drawn.
-                    dr3 += dw3
+                    rowOffset3 += rowPitch3
                 Next
             End If
         End If
@@ -1982,7 +1982,7 @@ Partial Module knot
         Gl.glPopMatrix()
 
         'Flange bolts
-        Dim dw4, dr4, sum4, dp4 As Object
+        Dim rowPitch4, rowOffset4, colOffset4, colPitch4 As Object
 
         ' Same mirror as on the first flange side: e1Flange counts from the outer end of the plate
         ' at z = -aFlange, and rows start from the other width edge.
@@ -1992,12 +1992,12 @@ Partial Module knot
         ' Not gated by LeftWelds.
         If rowsProjCor >= 1 And colsProjCor >= 1 Then
             If rowsProjCor > 1 Then
-                dw4 = (bFlange - e2Flange - e2tonosFlange) / (rowsProjCor - 1)
+                rowPitch4 = (bFlange - e2Flange - e2tonosFlange) / (rowsProjCor - 1)
             End If
-            dr4 = 0
+            rowOffset4 = 0
             For i = 1 To rowsProjCor
                 Gl.glPushMatrix()
-                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr4, tFlange + tfBeam)
+                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset4, tFlange + tfBeam)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2015,7 +2015,7 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr4, tFlange * 2 + hBeam)
+                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset4, tFlange * 2 + hBeam)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2034,7 +2034,7 @@ Partial Module knot
 
                 If colsProjCor > 1 Then
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, tFlange + tfBeam)
+                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset4, tFlange + tfBeam)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2052,7 +2052,7 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, tFlange * 2 + hBeam)
+                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset4, tFlange * 2 + hBeam)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                 Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2071,7 +2071,7 @@ Partial Module knot
                 End If
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr4, 0)
+                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset4, 0)
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2090,7 +2090,7 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - dr4, tFlange + hBeam - tfBeam)
+                Gl.glTranslatef(e1Flange, halfBFlange - e2Flange - rowOffset4, tFlange + hBeam - tfBeam)
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2110,7 +2110,7 @@ Partial Module knot
 
                 If colsProjCor > 1 Then
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, 0)
+                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset4, 0)
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2129,7 +2129,7 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - dr4, tFlange + hBeam - tfBeam)
+                Gl.glTranslatef(aFlange - e1tonosFlange, halfBFlange - e2Flange - rowOffset4, tFlange + hBeam - tfBeam)
                 Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                 Gl.glColor3f(0.1, 0.1, 0.1)
                 Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2148,15 +2148,15 @@ Partial Module knot
                 Gl.glPopMatrix()
                 End If
 
-                dp4 = 0
+                colPitch4 = 0
                 If colsProjCor > 1 Then
-                    dp4 = (aFlange - e1Flange - e1tonosFlange) / (colsProjCor - 1)
+                    colPitch4 = (aFlange - e1Flange - e1tonosFlange) / (colsProjCor - 1)
                 End If
-                sum4 = 0
+                colOffset4 = 0
                 For j = 1 To colsProjCor - 1
-                    sum4 += dp4
+                    colOffset4 += colPitch4
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Flange + sum4, halfBFlange - e2Flange - dr4, tFlange + tfBeam)
+                    Gl.glTranslatef(e1Flange + colOffset4, halfBFlange - e2Flange - rowOffset4, tFlange + tfBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2174,7 +2174,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Flange + sum4, halfBFlange - e2Flange - dr4, tFlange * 2 + hBeam)
+                    Gl.glTranslatef(e1Flange + colOffset4, halfBFlange - e2Flange - rowOffset4, tFlange * 2 + hBeam)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
                     Gl.glColor3f(0.1, 0.1, 0.2)
@@ -2192,7 +2192,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Flange + sum4, halfBFlange - e2Flange - dr4, 0)
+                    Gl.glTranslatef(e1Flange + colOffset4, halfBFlange - e2Flange - rowOffset4, 0)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2211,7 +2211,7 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1Flange + sum4, halfBFlange - e2Flange - dr4, tFlange + hBeam - tfBeam)
+                    Gl.glTranslatef(e1Flange + colOffset4, halfBFlange - e2Flange - rowOffset4, tFlange + hBeam - tfBeam)
                     Gl.glRotatef(180.0, 0.0, 1.0, 0.0)
                     Gl.glColor3f(0.1, 0.1, 0.1)
                     Glu.gluCylinder(quadPlates, rWasherFlange, rWasherFlange, tWasherFlange, 32, 32)
@@ -2229,7 +2229,7 @@ Partial Module knot
                     Glu.gluDisk(quadPlates, 0, rBoltFlange, 32, 32)
                     Gl.glPopMatrix()
                 Next
-                dr4 += dw4
+                rowOffset4 += rowPitch4
             Next
         End If
         ' Closes the last open push. The pushes and pops between glNewList and glEndList are
