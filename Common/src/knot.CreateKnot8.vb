@@ -22,7 +22,7 @@ Partial Module knot
         '--------------------------
 
         Dim radangle, tanangle, cosangle, sinangle As Double
-        Dim beam_D, beam_tangent As Double
+        Dim brace_D, beam_tangent As Double
         Dim bolt_projection, c As Single
 
         Dim column_flange_thickness, beam_flange_thickness, brace_flange_thickness As Single
@@ -31,10 +31,10 @@ Partial Module knot
         Dim column_web_thickness, beam_web_thickness, brace_web_thickness As Single
         Dim beam_width, column_width As Single
         Dim plate_to_column_edge_distance, plate_to_beam_edge_distance, plate_to_column_edge_distance_notched, plate_to_beam_edge_distance_notched As Single
-        Dim bolt_diameter, column_bolt_thickness As Single
+        Dim bolt_diameter, nut_thickness As Single
         Dim bolt_length As Single
         Dim bolt_rows, bolt_columns As Integer
-        Dim column_nut_thickness, column_nut_diameter As Single
+        Dim nut_diameter, column_nut_diameter As Single
         Dim brace_height, brace_width, brace_depth As Single
         Dim brace_length As Single
         Dim plate_thickness As Single
@@ -68,24 +68,24 @@ Partial Module knot
 
         'adjust for square and circular section
         If ConnData.Brace.CHS Then
-            beam_D = ConnData.Brace.d
+            brace_D = ConnData.Brace.d
         ElseIf ConnData.Brace.U Or ConnData.Brace.U2 Or ConnData.Brace.L Or ConnData.Brace.L2 Then
-            beam_D = ConnData.Brace.d
+            brace_D = ConnData.Brace.d
 
         Else
-            beam_D = ConnData.Brace.h
+            brace_D = ConnData.Brace.h
 
         End If
         ' Brace depth in mm with t added on each side. CHS, channels and angles use d, and RHS
         ' uses h. For example, d 200 and t 10 give 220.
-        beam_D = beam_D + 2 * ConnData.t
+        brace_D = brace_D + 2 * ConnData.t
 
         ' Gusset length along the beam, in mm. It is built from the brace depth D, the angle and
         ' s2, using the complement θ = 90 − Angle. For example, Angle 45, D 200 and s2 400 give
         ' 200·0.707 + 1·(400 − 200/1.414) = 141.4 + 258.6 = 400. Angle must lie strictly between 0
         ' and 90: at 90 the sine in the divisor is zero and the result is NaN, and near 0 the
         ' tangent grows without bound.
-        beam_tangent = beam_D * Math.Cos((90 - ConnData.Angle) * Math.PI / 180.0) + Math.Tan((90 - ConnData.Angle) * Math.PI / 180.0) * (ConnData.s2 - beam_D / (2 * Math.Sin((90 - ConnData.Angle) * Math.PI / 180.0)))
+        beam_tangent = brace_D * Math.Cos((90 - ConnData.Angle) * Math.PI / 180.0) + Math.Tan((90 - ConnData.Angle) * Math.PI / 180.0) * (ConnData.s2 - brace_D / (2 * Math.Sin((90 - ConnData.Angle) * Math.PI / 180.0)))
         beam_tangent1 = beam_tangent / 1000.0
         beam_tangent2 = ConnData.s2 / 1000.0
         beam_flange_thickness = ConnData.Beam.tf / 1000.0
@@ -107,12 +107,12 @@ Partial Module knot
         plate_to_beam_edge_distance_notched = ConnData.Plate.e2tonos / 1000.0
         bolt_diameter = ConnData.Bolts.dw / 1000.0
         bolt_length = ConnData.Bolts.tw / 1000.0
-        column_nut_thickness = ConnData.Bolts.dn / 1000.0
+        nut_diameter = ConnData.Bolts.dn / 1000.0
         ' Fixed 0.04 m added on each side of the clamped thickness. The first washer sits this far
         ' out and the sleeve is lengthened by twice this.
         bolt_projection = 0.04
         column_nut_diameter = ConnData.Bolts.dn / 1000.0
-        column_bolt_thickness = ConnData.Bolts.tn / 1000.0
+        nut_thickness = ConnData.Bolts.tn / 1000.0
         ' If Angle carries a fraction, this Integer assignment rounds it to nearest, with halves
         ' going to even. The gusset cut, LinearOffset and both brace rotations use this
         ' whole-degree value, while beam_tangent above uses the exact angle.
@@ -534,7 +534,7 @@ Partial Module knot
             Gl.glPopMatrix()
         End If
 
-        nut_radius = column_nut_thickness / 2
+        nut_radius = nut_diameter / 2
         R4x = column_nut_diameter / 2
 
         ' Turns local z onto the plate normal, so every bolt cylinder and disk below runs through
@@ -608,14 +608,14 @@ Partial Module knot
             ' tn is the nut height and gap is the per-section advance further down. The closing
             ' washer lands at the far end of the sleeve when that net equals the sleeve length;
             ' for a 0.2 m CHS both are 0.2 + 0.08 = 0.28 m.
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
             ' Six slices make the nut and its cap hexagonal.
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Gl.glTranslatef(0, 0, nut_thickness)
 
             Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
             ' The shank appears as two stubs of bolt_length, one at each end, and the sleeve
@@ -654,12 +654,12 @@ Partial Module knot
             Glu.gluDisk(q, R4x, P2, 32, 32)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+            Gl.glTranslatef(0, 0, nut_thickness)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -695,13 +695,13 @@ Partial Module knot
                 Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Gl.glTranslatef(0, 0, nut_thickness)
 
             Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
             Glu.gluCylinder(q, P2, P2, bolt_length, 32, 32)
@@ -735,12 +735,12 @@ Partial Module knot
             Glu.gluDisk(q, R4x, P2, 32, 32)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+            Gl.glTranslatef(0, 0, nut_thickness)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -789,13 +789,13 @@ Partial Module knot
                     Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-                Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+                Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
-                Gl.glTranslatef(0, 0, column_bolt_thickness)
+                Gl.glTranslatef(0, 0, nut_thickness)
 
                 Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
                 Glu.gluCylinder(q, P2, P2, bolt_length, 32, 32)
@@ -829,12 +829,12 @@ Partial Module knot
                 Glu.gluDisk(q, R4x, P2, 32, 32)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-                Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-                Gl.glTranslatef(0, 0, column_bolt_thickness)
+                Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+                Gl.glTranslatef(0, 0, nut_thickness)
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -984,13 +984,13 @@ Partial Module knot
                 Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Gl.glTranslatef(0, 0, nut_thickness)
 
             Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
             Glu.gluCylinder(q, P2, P2, bolt_length, 32, 32)
@@ -1024,12 +1024,12 @@ Partial Module knot
             Glu.gluDisk(q, R4x, P2, 32, 32)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+            Gl.glTranslatef(0, 0, nut_thickness)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1064,13 +1064,13 @@ Partial Module knot
                 Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
             End If
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Gl.glTranslatef(0, 0, nut_thickness)
 
             Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
             Glu.gluCylinder(q, P2, P2, bolt_length, 32, 32)
@@ -1104,12 +1104,12 @@ Partial Module knot
             Glu.gluDisk(q, R4x, P2, 32, 32)
 
             Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-            Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-            Gl.glTranslatef(0, 0, column_bolt_thickness)
+            Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+            Gl.glTranslatef(0, 0, nut_thickness)
             Gl.glColor3f(0.8, 0.8, 0.8)
             Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+            Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
             Gl.glColor3f(0.7, 0.7, 0.8)
             Glu.gluDisk(q, 0, R4x, 32, 32)
 
@@ -1155,13 +1155,13 @@ Partial Module knot
                     Glu.gluCylinder(q, R4x, R4x, brace_depth * 2 + 2 * bolt_projection + plate_thickness, 32, 32)
                 End If
 
-                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-                Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
+                Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
-                Gl.glTranslatef(0, 0, column_bolt_thickness)
+                Gl.glTranslatef(0, 0, nut_thickness)
 
                 Gl.glColor3f(0.5, 0.5, 0.5) 'bolt
                 Glu.gluCylinder(q, P2, P2, bolt_length, 32, 32)
@@ -1195,12 +1195,12 @@ Partial Module knot
                 Glu.gluDisk(q, R4x, P2, 32, 32)
 
                 Gl.glColor3f(0.7, 0.7, 0.7) 'nut
-                Glu.gluCylinder(q, nut_radius, nut_radius, column_bolt_thickness, 6, 6)
-                Gl.glTranslatef(0, 0, column_bolt_thickness)
+                Glu.gluCylinder(q, nut_radius, nut_radius, nut_thickness, 6, 6)
+                Gl.glTranslatef(0, 0, nut_thickness)
                 Gl.glColor3f(0.8, 0.8, 0.8)
                 Glu.gluDisk(q, 0, nut_radius, 6, 6)
 
-                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - column_bolt_thickness)
+                Gl.glTranslatef(0, 0, bolt_projection - bolt_length - nut_thickness)
                 Gl.glColor3f(0.7, 0.7, 0.8)
                 Glu.gluDisk(q, 0, R4x, 32, 32)
 
