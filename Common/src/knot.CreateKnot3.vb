@@ -124,7 +124,7 @@ Partial Module knot
             Dim zb As Single = bmain / 2
 
             ' Washer radius; with dw = 37 it is 0.0185.
-            Dim rtemp As Single = dw / 2
+            Dim rwasher As Single = dw / 2
 
             'Main beam
             Gl.glPushMatrix()
@@ -1062,7 +1062,7 @@ Partial Module knot
             Dim rbolt As Single = r / 2
 
             Dim spacelcs As Single
-            Dim els As Single
+            Dim rowsec As Single
 
             ' Rows are spaced evenly between e2sec from the top and e2tonossec from the
             ' bottom. With L 200, e2 40, e2tonos 40 and i = 3 the spacing is 0.06, putting
@@ -1072,7 +1072,7 @@ Partial Module knot
                 spacelcs = (Lflcs - e2sec - e2tonossec) / (i - 1)
             End If
 
-            els = 0
+            rowsec = 0
             Dim il As Integer
             Dim jl As Integer
             ' One pass per row. The two edge columns are drawn explicitly on both cleats, and
@@ -1084,18 +1084,18 @@ Partial Module knot
                 ' each next row is spacelcs lower. Across the cleat width, e1tonossec is
                 ' measured from the edge at world z = bflcs, and bflcs - e1sec lies e1sec from
                 ' the edge at z = 0. z = tflcs is the outer face of the near cleat.
-                Gl.glTranslatef(e1tonossec, xl - e2sec - els, tflcs)
+                Gl.glTranslatef(e1tonossec, xl - e2sec - rowsec, tflcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
                 ' Each bolt assembly is built along local +z from the plate face in this
-                ' order: washer (radius rtemp, height tw), shank (radius rbolt, length gap),
+                ' order: washer (radius rwasher, height tw), shank (radius rbolt, length gap),
                 ' washer cap, hexagonal nut of height tn (6 slices), nut cap, and finally the
                 ' shank end at gap. gluCylinder draws only the side wall, which is why
                 ' separate gluDisk caps are needed.
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1110,13 +1110,13 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(bflcs - e1sec, xl - e2sec - els, tflcs)
+                Gl.glTranslatef(bflcs - e1sec, xl - e2sec - rowsec, tflcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1131,14 +1131,14 @@ Partial Module knot
                 ' The far-side assembly starts on the outer face of the second cleat, at z =
                 ' -(twsec + tflcs). The 180-degree turn about y makes it grow in -z, away from
                 ' the web. The turn follows the translation, so the x position is unchanged.
-                Gl.glTranslatef(e1tonossec, xl - e2sec - els, -(twsec + tflcs))
+                Gl.glTranslatef(e1tonossec, xl - e2sec - rowsec, -(twsec + tflcs))
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1150,14 +1150,14 @@ Partial Module knot
                 Gl.glPopMatrix()
 
                 Gl.glPushMatrix()
-                Gl.glTranslatef(bflcs - e1sec, xl - e2sec - els, -(twsec + tflcs))
+                Gl.glTranslatef(bflcs - e1sec, xl - e2sec - rowsec, -(twsec + tflcs))
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1184,13 +1184,13 @@ Partial Module knot
                     colsec = colsec + spacesec
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1tonossec + colsec, xl - e2sec - els, tflcs)
+                    Gl.glTranslatef(e1tonossec + colsec, xl - e2sec - rowsec, tflcs)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1202,14 +1202,14 @@ Partial Module knot
                     Gl.glPopMatrix()
 
                     Gl.glPushMatrix()
-                    Gl.glTranslatef(e1tonossec + colsec, xl - e2sec - els, -(twsec + tflcs))
+                    Gl.glTranslatef(e1tonossec + colsec, xl - e2sec - rowsec, -(twsec + tflcs))
                     Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1221,7 +1221,7 @@ Partial Module knot
                     Gl.glPopMatrix()
                 Next jl
 
-                els = els + spacelcs
+                rowsec = rowsec + spacelcs
             Next il
 
             ' Closes the push taken before the leg flanges. Every cleat bolt above was drawn
@@ -1439,13 +1439,13 @@ Partial Module knot
             Gl.glPopMatrix()
 
             'bolts on the main beam
-            Dim spacetemp As Single
+            Dim spacelcsmain As Single
             Dim spacebm As Single
 
             ' Same row spacing rule as on the secondary beam, using the main beam's edge
             ' distances. Row 1 sits e2main below the top end.
             If row > 1 Then
-                spacetemp = (Lflcs - e2main - e2tonosmain) / (row - 1)
+                spacelcsmain = (Lflcs - e2main - e2tonosmain) / (row - 1)
             End If
 
             spacebm = 0
@@ -1458,11 +1458,11 @@ Partial Module knot
                 ' main web's far face, and is turned to grow in -z.
                 Gl.glTranslatef(e1tonosmain, xl - e2main - spacebm, tblcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1477,11 +1477,11 @@ Partial Module knot
                 Gl.glTranslatef(e1tonosmain, xl - e2main - spacebm, -twmain)
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1497,11 +1497,11 @@ Partial Module knot
                 ' at local x = 0, and dblcs - e1main lies e1main from the leg's free end.
                 Gl.glTranslatef(dblcs - e1main, xl - e2main - spacebm, tblcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1516,11 +1516,11 @@ Partial Module knot
                 Gl.glTranslatef(dblcs - e1main, xl - e2main - spacebm, -twmain)
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1537,11 +1537,11 @@ Partial Module knot
                 ' out from the web face at -twsec.
                 Gl.glTranslatef(-(dblcs + twsec - e1main), xl - e2main - spacebm, tblcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1556,11 +1556,11 @@ Partial Module knot
                 Gl.glTranslatef(-(dblcs + twsec - e1main), xl - e2main - spacebm, -twmain)
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1574,11 +1574,11 @@ Partial Module knot
                 Gl.glPushMatrix()
                 Gl.glTranslatef(-(twsec + e1tonosmain), xl - e2main - spacebm, tblcs)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1593,11 +1593,11 @@ Partial Module knot
                 Gl.glTranslatef(-(twsec + e1tonosmain), xl - e2main - spacebm, -twmain)
                 Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                 Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                 Gl.glColor3f(0.6F, 0.6F, 0.7F)
                 Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                 Gl.glTranslatef(0.0F, 0.0F, tw)
-                Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                 Gl.glColor3f(0.7F, 0.7F, 0.7F)
                 Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                 Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1622,11 +1622,11 @@ Partial Module knot
                     Gl.glPushMatrix()
                     Gl.glTranslatef(e1tonosmain + colmain, xl - e2main - spacebm, tblcs)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1641,11 +1641,11 @@ Partial Module knot
                     Gl.glTranslatef(e1tonosmain + colmain, xl - e2main - spacebm, -twmain)
                     Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1660,11 +1660,11 @@ Partial Module knot
                     ' The -x leg's inner columns step outward from -twsec by the same spacing.
                     Gl.glTranslatef(-(twsec + e1tonosmain + colmain), xl - e2main - spacebm, tblcs)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1679,11 +1679,11 @@ Partial Module knot
                     Gl.glTranslatef(-(twsec + e1tonosmain + colmain), xl - e2main - spacebm, -twmain)
                     Gl.glRotatef(180.0F, 0.0F, 1.0F, 0.0F)
                     Gl.glColor3f(0.5F, 0.5F, 0.5F)
-                    Glu.gluCylinder(quadratic, rtemp, rtemp, tw, 32, 32)
+                    Glu.gluCylinder(quadratic, rwasher, rwasher, tw, 32, 32)
                     Gl.glColor3f(0.6F, 0.6F, 0.7F)
                     Glu.gluCylinder(quadratic, rbolt, rbolt, gap, 32, 32)
                     Gl.glTranslatef(0.0F, 0.0F, tw)
-                    Glu.gluDisk(quadratic, rbolt, rtemp, 32, 32)
+                    Glu.gluDisk(quadratic, rbolt, rwasher, 32, 32)
                     Gl.glColor3f(0.7F, 0.7F, 0.7F)
                     Glu.gluCylinder(quadratic, rnut, rnut, tn, 6, 6)
                     Gl.glTranslatef(0.0F, 0.0F, tn)
@@ -1695,7 +1695,7 @@ Partial Module knot
                     Gl.glPopMatrix()
                 Next jl
 
-                spacebm = spacebm + spacetemp
+                spacebm = spacebm + spacelcsmain
             Next il
 
             Gl.glPopMatrix()
