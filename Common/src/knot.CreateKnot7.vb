@@ -42,10 +42,10 @@ Partial Module knot
         Dim ra1 As Single
         Dim ra2 As Single
         Dim rr As Single 'washer thickness
-        Dim ngez As Single
-        Dim nger As Single
-        Dim ngez2 As Single
-        Dim nger2 As Single
+        Dim e1 As Single
+        Dim e1tonos As Single
+        Dim e2 As Single
+        Dim e2tonos As Single
         Dim rr1 As Single
         'Variables diagonal
         Dim th As Single
@@ -115,10 +115,10 @@ Partial Module knot
         tw = CType(Data.Column.tw / 1000, Single)
         bp = CType(Data.Beam.b / 1000, Single)
         bp0 = CType(Data.Column.b / 1000, Single)
-        ngez = CType(Data.Plate.e1 / 1000, Single)
-        nger = CType(Data.Plate.e1tonos / 1000, Single)
-        ngez2 = CType(Data.Plate.e2 / 1000, Single)
-        nger2 = CType(Data.Plate.e2tonos / 1000, Single)
+        e1 = CType(Data.Plate.e1 / 1000, Single)
+        e1tonos = CType(Data.Plate.e1tonos / 1000, Single)
+        e2 = CType(Data.Plate.e2 / 1000, Single)
+        e2tonos = CType(Data.Plate.e2tonos / 1000, Single)
         rm = CType(Data.Bolts.dw / 1000, Single) 'bolt
         rr = CType(Data.Bolts.tw / 1000, Single) 'washer thickness
         din = CType(Data.Bolts.dn / 1000, Single) 'nut
@@ -765,11 +765,11 @@ Partial Module knot
         ' the guard avoids dividing by zero.
         If Ncols > 1 Then
             If Diagonal Then
-                passo1 = (wd - tws - ngez2 - nger2) / (Ncols - 1)
+                passo1 = (wd - tws - e2 - e2tonos) / (Ncols - 1)
             ElseIf Channel Or RHS Then
-                passo1 = (wd - 2 * th - ngez2 - nger2) / (Ncols - 1)
+                passo1 = (wd - 2 * th - e2 - e2tonos) / (Ncols - 1)
             ElseIf CHS Then
-                passo1 = (wd - 2 * tws - ngez2 - nger2) / (Ncols - 1)
+                passo1 = (wd - 2 * tws - e2 - e2tonos) / (Ncols - 1)
             End If
         End If
 
@@ -801,13 +801,13 @@ Partial Module knot
                 ' The start point is e1 along the brace at the row height. Its z is the outer face
                 ' of the near section (−tws, −tf, or −bd/2 and −wd/2 for tubes) less the
                 ' projection rr1.
-                Gl.glTranslatef(-ngez, skh - ngez2 - passo2, -rr1 - tws)
+                Gl.glTranslatef(-e1, skh - e2 - passo2, -rr1 - tws)
             ElseIf Channel Then
-                Gl.glTranslatef(-ngez, skd - ngez2 - passo2, -rr1 - tf)
+                Gl.glTranslatef(-e1, skd - e2 - passo2, -rr1 - tf)
             ElseIf RHS Then
-                Gl.glTranslatef(-ngez, skd - ngez2 - passo2, -bd / 2 - rr1)
+                Gl.glTranslatef(-e1, skd - e2 - passo2, -bd / 2 - rr1)
             ElseIf CHS Then
-                Gl.glTranslatef(-ngez, skh - ngez2 - passo2, -wd / 2 - rr1)
+                Gl.glTranslatef(-e1, skh - e2 - passo2, -wd / 2 - rr1)
             End If
             Gl.glColor3f(0.7F, 0.7F, 0.8F)
             Glu.gluDisk(quad, 0, rdin2, 32, 32)
@@ -903,13 +903,13 @@ Partial Module knot
             ' the same way as the first.
             Gl.glPushMatrix()
             If Diagonal Then
-                Gl.glTranslatef(-lb0 + nger, skh - ngez2 - passo2, -rr1 - tws)
+                Gl.glTranslatef(-lb0 + e1tonos, skh - e2 - passo2, -rr1 - tws)
             ElseIf Channel Then
-                Gl.glTranslatef(-lb0 + nger, skd - ngez2 - passo2, -rr1 - tf)
+                Gl.glTranslatef(-lb0 + e1tonos, skd - e2 - passo2, -rr1 - tf)
             ElseIf RHS Then
-                Gl.glTranslatef(-lb0 + nger, skd - ngez2 - passo2, -bd / 2 - rr1)
+                Gl.glTranslatef(-lb0 + e1tonos, skd - e2 - passo2, -bd / 2 - rr1)
             ElseIf CHS Then
-                Gl.glTranslatef(-lb0 + nger, skh - ngez2 - passo2, -wd / 2 - rr1)
+                Gl.glTranslatef(-lb0 + e1tonos, skh - e2 - passo2, -wd / 2 - rr1)
             End If
             Gl.glColor3f(0.7F, 0.7F, 0.8F)
             Glu.gluDisk(quad, 0, rdin2, 32, 32)
@@ -991,7 +991,7 @@ Partial Module knot
             ' it stays 0, and the loop below runs no passes.
             Dim ltotscal As Single = 0
             If Ncols_c > 1 Then
-                ltotscal = (lb0 - ngez - nger) / (Ncols_c - 1)
+                ltotscal = (lb0 - e1 - e1tonos) / (Ncols_c - 1)
             End If
 
 
@@ -1006,13 +1006,13 @@ Partial Module knot
 
                 Gl.glPushMatrix()
                 If Diagonal Then
-                    Gl.glTranslatef(-ngez - lp2tot, skh - ngez2 - passo2, -rr1 - tws)
+                    Gl.glTranslatef(-e1 - lp2tot, skh - e2 - passo2, -rr1 - tws)
                 ElseIf Channel Then
-                    Gl.glTranslatef(-ngez - lp2tot, skd - ngez2 - passo2, -rr1 - tf)
+                    Gl.glTranslatef(-e1 - lp2tot, skd - e2 - passo2, -rr1 - tf)
                 ElseIf RHS Then
-                    Gl.glTranslatef(-ngez - lp2tot, skd - ngez2 - passo2, -bd / 2 - rr1)
+                    Gl.glTranslatef(-e1 - lp2tot, skd - e2 - passo2, -bd / 2 - rr1)
                 ElseIf CHS Then
-                    Gl.glTranslatef(-ngez - lp2tot, skh - ngez2 - passo2, -rr1 - wd / 2)
+                    Gl.glTranslatef(-e1 - lp2tot, skh - e2 - passo2, -rr1 - wd / 2)
                 End If
                 Gl.glColor3f(0.7F, 0.7F, 0.8F)
                 Glu.gluDisk(quad, 0, rdin2, 32, 32)
@@ -1202,11 +1202,11 @@ Partial Module knot
             ' upper rows.
             If Ncols > 1 Then
                 If Diagonal Then
-                    passo1 = (wd - tws - ngez2 - nger2) / (Ncols - 1)
+                    passo1 = (wd - tws - e2 - e2tonos) / (Ncols - 1)
                 ElseIf Channel Or RHS Then
-                    passo1 = (wd - 2 * th - ngez2 - nger2) / (Ncols - 1)
+                    passo1 = (wd - 2 * th - e2 - e2tonos) / (Ncols - 1)
                 ElseIf CHS Then
-                    passo1 = (wd - 2 * tws - ngez2 - nger2) / (Ncols - 1)
+                    passo1 = (wd - 2 * tws - e2 - e2tonos) / (Ncols - 1)
                 End If
 
 
@@ -1224,13 +1224,13 @@ Partial Module knot
                 If Diagonal Then
                     ' Same offsets as the upper rows with y negated, so rows run from the mirrored
                     ' top wall downward.
-                    Gl.glTranslatef(-ngez, -(skh - ngez2 - passo2), -rr1 - tws)
+                    Gl.glTranslatef(-e1, -(skh - e2 - passo2), -rr1 - tws)
                 ElseIf Channel Then
-                    Gl.glTranslatef(-ngez, -(skd - ngez2 - passo2), -rr1 - tf)
+                    Gl.glTranslatef(-e1, -(skd - e2 - passo2), -rr1 - tf)
                 ElseIf RHS Then
-                    Gl.glTranslatef(-ngez, -(skd - ngez2 - passo2), -bd / 2 - rr1)
+                    Gl.glTranslatef(-e1, -(skd - e2 - passo2), -bd / 2 - rr1)
                 ElseIf CHS Then
-                    Gl.glTranslatef(-ngez, -(skh - ngez2 - passo2), -wd / 2 - rr1)
+                    Gl.glTranslatef(-e1, -(skh - e2 - passo2), -wd / 2 - rr1)
                 End If
                 Gl.glColor3f(0.7F, 0.7F, 0.8F)
                 Glu.gluDisk(quad, 0, rdin2, 32, 32)
@@ -1307,13 +1307,13 @@ Partial Module knot
 
                 Gl.glPushMatrix()
                 If Diagonal Then
-                    Gl.glTranslatef(-lb0 + nger, -(skh - ngez2 - passo2), -rr1 - tws)
+                    Gl.glTranslatef(-lb0 + e1tonos, -(skh - e2 - passo2), -rr1 - tws)
                 ElseIf Channel Then
-                    Gl.glTranslatef(-lb0 + nger, -(skd - ngez2 - passo2), -rr1 - tf)
+                    Gl.glTranslatef(-lb0 + e1tonos, -(skd - e2 - passo2), -rr1 - tf)
                 ElseIf RHS Then
-                    Gl.glTranslatef(-lb0 + nger, -(skd - ngez2 - passo2), -bd / 2 - rr1)
+                    Gl.glTranslatef(-lb0 + e1tonos, -(skd - e2 - passo2), -bd / 2 - rr1)
                 ElseIf CHS Then
-                    Gl.glTranslatef(-lb0 + nger, -(skh - ngez2 - passo2), -wd / 2 - rr1)
+                    Gl.glTranslatef(-lb0 + e1tonos, -(skh - e2 - passo2), -wd / 2 - rr1)
                 End If
                 Gl.glColor3f(0.7F, 0.7F, 0.8F)
                 Glu.gluDisk(quad, 0, rdin2, 32, 32)
@@ -1392,7 +1392,7 @@ Partial Module knot
 
                 Dim ltotscal1 As Single = 0
                 If Ncols_c > 1 Then
-                    ltotscal1 = (lb0 - ngez - nger) / (Ncols_c - 1)
+                    ltotscal1 = (lb0 - e1 - e1tonos) / (Ncols_c - 1)
                 End If
 
                 Dim lp2tot1 As Single = 0
@@ -1405,13 +1405,13 @@ Partial Module knot
                     lp2tot1 += ltotscal1
                     Gl.glPushMatrix()
                     If Diagonal Then
-                        Gl.glTranslatef(-ngez - lp2tot1, -(skh - ngez2 - passo2), -rr1 - tws)
+                        Gl.glTranslatef(-e1 - lp2tot1, -(skh - e2 - passo2), -rr1 - tws)
                     ElseIf Channel Then
-                        Gl.glTranslatef(-ngez - lp2tot1, -(skd - ngez2 - passo2), -rr1 - tf)
+                        Gl.glTranslatef(-e1 - lp2tot1, -(skd - e2 - passo2), -rr1 - tf)
                     ElseIf RHS Then
-                        Gl.glTranslatef(-ngez - lp2tot1, -(skd - ngez2 - passo2), -bd / 2 - rr1)
+                        Gl.glTranslatef(-e1 - lp2tot1, -(skd - e2 - passo2), -bd / 2 - rr1)
                     ElseIf CHS Then
-                        Gl.glTranslatef(-ngez - lp2tot1, -(skh - ngez2 - passo2), -rr1 - wd / 2)
+                        Gl.glTranslatef(-e1 - lp2tot1, -(skh - e2 - passo2), -rr1 - wd / 2)
                     End If
                     Gl.glColor3f(0.7F, 0.7F, 0.8F)
                     Glu.gluDisk(quad, 0, rdin2, 32, 32)
