@@ -18,12 +18,12 @@ Partial Public Class Form1
         ' Exact Double equality: endpoints that come from arithmetic and differ only by rounding
         ' fail this test, and then nothing is drawn and no error is raised.
         If x1 = x2 Then 'only do vertical scenario for now
-            ' rso is the tick length. At 10.2 it runs 4.1 past the relief circle of radius 6.1, so
+            ' tickLength is the tick length. At 10.2 it runs 4.1 past the relief circle of radius 6.1, so
             ' the ticks stay visible outside the shading.
-            Dim rso As Double = 10.2  'offset dimension height from steel vertex
-            ' rbw is both the relief circle radius and the radius of the yellow fan. Keep the
+            Dim tickLength As Double = 10.2  'offset dimension height from steel vertex
+            ' endRadius is both the relief circle radius and the radius of the yellow fan. Keep the
             ' circle and the rim points at the same value so the shading fills the circle exactly.
-            Dim rbw As Double = 6.1   'relief height, usually 0.25 if cannot find weld jig
+            Dim endRadius As Double = 6.1   'relief height, usually 0.25 if cannot find weld jig
 
             'draw line
             vDXF.BeginBlock("")
@@ -44,8 +44,8 @@ Partial Public Class Form1
             vData1.color = 2
             vData1.point.X = x1
             vData1.point.Y = y1
-            vData1.radius = rbw
-            ' The relief circle is centred on the endpoint with radius rbw. The yellow fan below
+            vData1.radius = endRadius
+            ' The relief circle is centred on the endpoint with radius endRadius. The yellow fan below
             ' fills this same circle.
             vDXF.AddCircle(vData1)
 
@@ -54,7 +54,7 @@ Partial Public Class Form1
             vData1.color = 2
             vData1.point.X = x2
             vData1.point.Y = y2
-            vData1.radius = rbw
+            vData1.radius = endRadius
             vDXF.AddCircle(vData1)
 
             'draw arrow at pt 1
@@ -63,15 +63,15 @@ Partial Public Class Form1
             vData1.point.X = x1
             vData1.point.Y = y1
             ' The left and right ticks at pt1 together form one horizontal stroke of length 2 *
-            ' rso = 20.4, centred on the endpoint.
-            vData1.point1.X = x1 - rso
+            ' tickLength = 20.4, centred on the endpoint.
+            vData1.point1.X = x1 - tickLength
             vData1.point1.Y = y1
             vDXF.AddLine(vData1)
             vData1.Clear()
             vData1.color = 2
             vData1.point.X = x1
             vData1.point.Y = y1
-            vData1.point1.X = x1 + rso
+            vData1.point1.X = x1 + tickLength
             vData1.point1.Y = y1
             vDXF.AddLine(vData1)
             vData1.Clear()
@@ -81,7 +81,7 @@ Partial Public Class Form1
             vData1.point1.X = x1
             ' The third tick at pt1 points down and the one at pt2 points up. They extend away
             ' from the span only when y1 is below y2; otherwise they point into the line.
-            vData1.point1.Y = y1 - rso
+            vData1.point1.Y = y1 - tickLength
             vDXF.AddLine(vData1)
 
             'draw arrows at pt 2
@@ -91,7 +91,7 @@ Partial Public Class Form1
             vData1.point.Y = y2
             vData1.point1.X = x2
             ' This tick points up from pt2, opposite to the down tick at pt1.
-            vData1.point1.Y = y2 + rso
+            vData1.point1.Y = y2 + tickLength
             vDXF.AddLine(vData1)
             vData1.Clear()
             vData1.color = 2
@@ -99,14 +99,14 @@ Partial Public Class Form1
             vData1.point.Y = y2
             ' The left and right ticks at pt2 match those at pt1, a 20.4-long horizontal stroke
             ' centred on the endpoint.
-            vData1.point1.X = x2 - rso
+            vData1.point1.X = x2 - tickLength
             vData1.point1.Y = y2
             vDXF.AddLine(vData1)
             vData1.Clear()
             vData1.color = 2
             vData1.point.X = x2
             vData1.point.Y = y2
-            vData1.point1.X = x2 + rso
+            vData1.point1.X = x2 + tickLength
             vData1.point1.Y = y2
             vDXF.AddLine(vData1)
 
@@ -154,12 +154,12 @@ Partial Public Class Form1
             ' separate objects in the list.
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 : vPt.Y = y1 + rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 : vPt.Y = y1 + endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            ' Only the rbw terms follow rbw. The X offsets 2 and 4 and the 2.5 at the 5.5 points
-            ' are fixed, so they trace a circle only while rbw is 6.1. Changing rbw moves the
+            ' Only the endRadius terms follow endRadius. The X offsets 2 and 4 and the 2.5 at the 5.5 points
+            ' are fixed, so they trace a circle only while endRadius is 6.1. Changing endRadius moves the
             ' relief circle but leaves these rim points where they are.
-            vPt.X = x1 - 2 : vPt.Y = y1 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 2 : vPt.Y = y1 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             ' style 0 is used for every triangle; keep all 32 the same so the fill looks uniform.
             vData1.style = 0
             vDXF.AddHatch(vData1)
@@ -173,9 +173,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 2 : vPt.Y = y1 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 2 : vPt.Y = y1 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 4 : vPt.Y = y1 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 4 : vPt.Y = y1 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -187,7 +187,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 4 : vPt.Y = y1 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 4 : vPt.Y = y1 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x1 - 5.5 : vPt.Y = y1 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -205,10 +205,10 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 - 5.5 : vPt.Y = y1 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            ' The last triangle of each quarter ends at (x1 - rbw, y1), on the horizontal tick.
+            ' The last triangle of each quarter ends at (x1 - endRadius, y1), on the horizontal tick.
             ' The two top quarters and two bottom quarters then meet along that tick without a
             ' gap.
-            vPt.X = x1 - rbw : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - endRadius : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -220,11 +220,11 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 : vPt.Y = y1 + rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 : vPt.Y = y1 + endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             ' The right-hand quarter mirrors the left one by changing the sign of the X offsets
             ' only.
-            vPt.X = x1 + 2 : vPt.Y = y1 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 2 : vPt.Y = y1 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -236,9 +236,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 2 : vPt.Y = y1 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 2 : vPt.Y = y1 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 4 : vPt.Y = y1 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 4 : vPt.Y = y1 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -250,7 +250,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 4 : vPt.Y = y1 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 4 : vPt.Y = y1 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x1 + 5.5 : vPt.Y = y1 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -266,14 +266,14 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 + 5.5 : vPt.Y = y1 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + rbw : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + endRadius : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
             'around the BOTTOM arrow on pt1
             vData1.Clear()
-            ' The bottom half mirrors the top half in Y: -rbw + 0.3, -rbw + 1.6 and -2.5 replace
-            ' +rbw - 0.3, +rbw - 1.6 and +2.5.
+            ' The bottom half mirrors the top half in Y: -endRadius + 0.3, -endRadius + 1.6 and -2.5 replace
+            ' +endRadius - 0.3, +endRadius - 1.6 and +2.5.
             vData1.color = DXF.DXFExport.ColorToDXF(Color.Yellow)
             vData1.count = 1
             vData1.points = New ArrayList
@@ -281,9 +281,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 : vPt.Y = y1 - rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 : vPt.Y = y1 - endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 2 : vPt.Y = y1 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 2 : vPt.Y = y1 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -295,9 +295,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 2 : vPt.Y = y1 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 2 : vPt.Y = y1 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 4 : vPt.Y = y1 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 4 : vPt.Y = y1 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -309,7 +309,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - 4 : vPt.Y = y1 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - 4 : vPt.Y = y1 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x1 - 5.5 : vPt.Y = y1 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -325,7 +325,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 - 5.5 : vPt.Y = y1 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 - rbw : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 - endRadius : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -337,9 +337,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 : vPt.Y = y1 - rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 : vPt.Y = y1 - endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 2 : vPt.Y = y1 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 2 : vPt.Y = y1 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -351,9 +351,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 2 : vPt.Y = y1 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 2 : vPt.Y = y1 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 4 : vPt.Y = y1 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 4 : vPt.Y = y1 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -365,7 +365,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + 4 : vPt.Y = y1 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + 4 : vPt.Y = y1 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x1 + 5.5 : vPt.Y = y1 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -381,7 +381,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x1 + 5.5 : vPt.Y = y1 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x1 + rbw : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x1 + endRadius : vPt.Y = y1 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -396,9 +396,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 : vPt.Y = y2 + rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 : vPt.Y = y2 + endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 2 : vPt.Y = y2 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 2 : vPt.Y = y2 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -410,9 +410,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 2 : vPt.Y = y2 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 2 : vPt.Y = y2 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 4 : vPt.Y = y2 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 4 : vPt.Y = y2 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -424,7 +424,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 4 : vPt.Y = y2 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 4 : vPt.Y = y2 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x2 - 5.5 : vPt.Y = y2 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -440,7 +440,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 - 5.5 : vPt.Y = y2 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - rbw : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - endRadius : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -452,9 +452,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 : vPt.Y = y2 + rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 : vPt.Y = y2 + endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 2 : vPt.Y = y2 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 2 : vPt.Y = y2 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -466,9 +466,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 2 : vPt.Y = y2 + rbw - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 2 : vPt.Y = y2 + endRadius - 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 4 : vPt.Y = y2 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 4 : vPt.Y = y2 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -480,7 +480,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 4 : vPt.Y = y2 + rbw - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 4 : vPt.Y = y2 + endRadius - 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x2 + 5.5 : vPt.Y = y2 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -496,7 +496,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 + 5.5 : vPt.Y = y2 + 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + rbw : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + endRadius : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -510,9 +510,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 : vPt.Y = y2 - rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 : vPt.Y = y2 - endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 2 : vPt.Y = y2 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 2 : vPt.Y = y2 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -524,9 +524,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 2 : vPt.Y = y2 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 2 : vPt.Y = y2 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 4 : vPt.Y = y2 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 4 : vPt.Y = y2 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -538,7 +538,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - 4 : vPt.Y = y2 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - 4 : vPt.Y = y2 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x2 - 5.5 : vPt.Y = y2 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -554,7 +554,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 - 5.5 : vPt.Y = y2 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 - rbw : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 - endRadius : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -566,9 +566,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 : vPt.Y = y2 - rbw : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 : vPt.Y = y2 - endRadius : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 2 : vPt.Y = y2 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 2 : vPt.Y = y2 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -580,9 +580,9 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 2 : vPt.Y = y2 - rbw + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 2 : vPt.Y = y2 - endRadius + 0.3 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 4 : vPt.Y = y2 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 4 : vPt.Y = y2 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
 
@@ -594,7 +594,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + 4 : vPt.Y = y2 - rbw + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + 4 : vPt.Y = y2 - endRadius + 1.6 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
             vPt.X = x2 + 5.5 : vPt.Y = y2 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
@@ -610,7 +610,7 @@ Partial Public Class Form1
             vPt = New DXF.DXFPoint
             vPt.X = x2 + 5.5 : vPt.Y = y2 - 2.5 : CType(vData1.points(0), ArrayList).Add(vPt)
             vPt = New DXF.DXFPoint
-            vPt.X = x2 + rbw : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
+            vPt.X = x2 + endRadius : vPt.Y = y2 : CType(vData1.points(0), ArrayList).Add(vPt)
             vData1.style = 0
             vDXF.AddHatch(vData1)
         End If
