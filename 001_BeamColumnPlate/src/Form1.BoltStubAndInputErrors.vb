@@ -144,12 +144,12 @@ Partial Public Class Form1
         Me.TabControl2.Location = New System.Drawing.Point(Me.Width - Me.SplitContainer1.Panel1.Width - Me.TabControl2.Width, Me.GroupBox2.Location.Y)
         Me.GroupBox4.Height = TabPage1.ClientSize.Height - Me.GroupBox3.Height - 20
     End Sub
-    Private time As Integer
+    Private errorPanelWidth As Integer
     Private Sub HideInputErrors()
         ShowErrors = False
-        ' Hiding starts the timer counter at 340 and showing starts it at 0, so the two run from
+        ' Hiding starts errorPanelWidth at 340 and showing starts it at 0, so the two run from
         ' opposite ends.
-        time = 340
+        errorPanelWidth = 340
         Me.Timer1.Start()
         If LanguageIsGreek = True Then
             Me.TabControl2.TabPages.Item(0).Text = "Σφάλματα"
@@ -161,7 +161,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Me.Timer1.Start()
         Me.TabControl2.TabPages.Item(0).Text = "X"
         Me.TabControl2.BringToFront()
