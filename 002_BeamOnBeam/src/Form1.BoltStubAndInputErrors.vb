@@ -83,7 +83,7 @@ Partial Public Class Form1
     End Function
 
 #Region " Input Errors Functions "
-    Dim time As Integer
+    Dim errorPanelWidth As Integer
     Dim ShowErrors As Boolean
     Private Sub GetInputErrors()
         Dim mydata As BeamOnBeamData = Connection.Data
@@ -199,7 +199,7 @@ Partial Public Class Form1
     Private Sub HideInputErrors()
         ShowErrors = False
         ' Hide and show start Timer1 from opposite values, 340 and 0.
-        time = 340
+        errorPanelWidth = 340
         Timer1.Start()
         If LanguageIsGreek Then
             TabControl2.TabPages(0).Text = "Σφάλματα"
@@ -210,7 +210,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Timer1.Start()
 
         TabControl2.TabPages(0).Text = "X"

@@ -683,26 +683,26 @@ Partial Public Class Form1
 
         If ShowErrors Then
 
-            time += 40
+            errorPanelWidth += 40
 
-            If time > 340 Then
-                time = 340
+            If errorPanelWidth > 340 Then
+                errorPanelWidth = 340
 
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point((SplitContainer1.Panel2.Width - time), TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point((SplitContainer1.Panel2.Width - errorPanelWidth), TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
 
         Else
-            time -= 40
+            errorPanelWidth -= 40
 
-            If time < 30 Then
-                time = 30
+            If errorPanelWidth < 30 Then
+                errorPanelWidth = 30
 
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point((SplitContainer1.Panel2.Width - time), TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point((SplitContainer1.Panel2.Width - errorPanelWidth), TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
 
         End If
     End Sub
