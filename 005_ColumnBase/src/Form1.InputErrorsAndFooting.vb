@@ -18,7 +18,7 @@ Partial Public Class Form1
 #Region " Fields "
 
     Private DataChanged As Boolean
-    Private time As Integer
+    Private errorPanelWidth As Integer
     Private ShowErrors As Boolean
     Private DrawForm As TaoForm
 
@@ -270,8 +270,7 @@ Partial Public Class Form1
     Private Sub HideInputErrors()
 
         ShowErrors = False
-        ' VB is case-insensitive, so Time is the time field.
-        Time = 340
+        errorPanelWidth = 340
         Timer1.Start()
 
         If (LanguageIsGreek) Then
@@ -286,7 +285,7 @@ Partial Public Class Form1
     Private Sub ShowInputErrors()
 
         ShowErrors = True
-        Time = 0
+        errorPanelWidth = 0
         Timer1.Start()
 
         TabControl2.TabPages(0).Text = "X"
