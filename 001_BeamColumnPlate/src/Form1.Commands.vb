@@ -151,14 +151,14 @@ Partial Public Class Form1
                         Exit Sub
                     End Try
 
-                    Dim FC As New WaitForm(LanguageIsGreek)
-                    FC.Show()
+                    Dim wait As New WaitForm(LanguageIsGreek)
+                    wait.Show()
                     Dim MDB As String = ""
                     If Me.OutFolder <> "" Then MDB = Me.OutFolder & "\" & "mdb" & "\" & Connection.ConnectionName & ".mdb"
                     Dim childform As New PrintForm( _
                             Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", _
                             LanguageIsGreek, MDB)
-                    FC.Close()
+                    wait.Close()
                     childform.Show()
                 End If
 
