@@ -367,8 +367,8 @@ Partial Public Class Form1
 
                     ' The wait form is open only while PrintForm is being constructed, and it is
                     ' closed before the report form is shown.
-                    Dim FC As New WaitForm(LanguageIsGreek)
-                    FC.Show()
+                    Dim wait As New WaitForm(LanguageIsGreek)
+                    wait.Show()
 
 
                     Dim MDB As String
@@ -383,7 +383,7 @@ Partial Public Class Form1
                             Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf(IO.Path.DirectorySeparatorChar)) & "\mdb_templates", _
                             LanguageIsGreek, MDB)
 
-                    FC.Close()
+                    wait.Close()
                     childform.Show()
 
                 End If
