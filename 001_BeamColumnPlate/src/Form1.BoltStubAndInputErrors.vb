@@ -53,22 +53,10 @@ Partial Public Class Form1
     ''' new y, so the two must change together.
     ''' </summary>
     Private Function Transform_x(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim xpc As Double = xp - xc
-        Dim ypc As Double = yp - yc
-        Dim x1 As Double = -ypc
-        Dim y1 As Double = xpc
-        Dim x1p As Double = x1 + xc
-        Dim y1p As Double = y1 + yc
-        Return x1p
+        Return -(yp - yc) + xc
     End Function
     Private Function Transform_y(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim xpc As Double = xp - xc
-        Dim ypc As Double = yp - yc
-        Dim x1 As Double = -ypc
-        Dim y1 As Double = xpc
-        Dim x1p As Double = x1 + xc
-        Dim y1p As Double = y1 + yc
-        Return y1p
+        Return xp - xc + yc
     End Function
     Private Sub GetInputErrors()
         Dim Data As EvlaVo.BeamColumnPlateData = Connection.Data
