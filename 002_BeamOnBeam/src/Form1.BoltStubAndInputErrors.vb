@@ -57,14 +57,7 @@ Partial Public Class Form1
     ''' Example: centre (0, 0), point (10, 0) gives (0, 10), so X is 0.
     ''' </summary>
     Private Function Transform_x(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim dx As Double = xp - xc
-        Dim rx As Double
-        Dim dy As Double = yp - yc
-        rx = -dy
-        Dim ry As Double = dx
-        Dim newX As Double = rx + xc
-        Dim newY As Double = ry + yc
-        Return newX
+        Return -(yp - yc) + xc
     End Function
 
     ''' <summary>
@@ -72,14 +65,7 @@ Partial Public Class Form1
     ''' points will skew.
     ''' </summary>
     Private Function Transform_y(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim dx As Double = xp - xc
-        Dim rx As Double
-        Dim dy As Double = yp - yc
-        rx = -dy
-        Dim ry As Double = dx
-        Dim newX As Double = rx + xc
-        Dim newY As Double = ry + yc
-        Return newY
+        Return xp - xc + yc
     End Function
 
 #Region " Input Errors Functions "
