@@ -51,8 +51,8 @@ Partial Public Class Form1
 
         Select Case cmd
             Case "NewFile"
-                ' s becomes True only on Cancel. No and Yes both go on to replace the connection.
-                Dim s As Boolean = False
+                ' cancelled becomes True only on Cancel. No and Yes both go on to replace the connection.
+                Dim cancelled As Boolean = False
                 If bModelOpened = True Then
                     If DataChanged = True Then
                         Select Case MessageBox.Show("Do you want to save the changes you made to your project", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -61,7 +61,7 @@ Partial Public Class Form1
                             Case DialogResult.No
 
                             Case DialogResult.Cancel
-                                s = True
+                                cancelled = True
                         End Select
                     End If
                 End If
@@ -75,12 +75,12 @@ Partial Public Class Form1
                                 ExecuteCommand("SaveFileAs")
                             Case DialogResult.No
                             Case DialogResult.Cancel
-                                s = True
+                                cancelled = True
                         End Select
                     End If
                 End If
 
-                If s = False Then
+                If cancelled = False Then
                     'remove any data bindings...
                     RemoveDataBindings()
                     ' The old bindings are removed first because they point at the previous
@@ -96,7 +96,7 @@ Partial Public Class Form1
 
             Case "OpenFile"
 
-                Dim s As Boolean = False
+                Dim cancelled As Boolean = False
 
                 If Me.LanguageIsGreek = True Then
                     If bModelOpened = True And DataChanged = True Then
@@ -107,7 +107,7 @@ Partial Public Class Form1
                             Case DialogResult.No
 
                             Case DialogResult.Cancel
-                                s = True
+                                cancelled = True
                         End Select
 
                     End If
@@ -119,7 +119,7 @@ Partial Public Class Form1
                             Case DialogResult.No
 
                             Case DialogResult.Cancel
-                                s = True
+                                cancelled = True
                         End Select
 
                     End If
@@ -136,7 +136,7 @@ Partial Public Class Form1
                                 Case DialogResult.No
 
                                 Case DialogResult.Cancel
-                                    s = True
+                                    cancelled = True
                             End Select
 
                         Else
@@ -148,14 +148,14 @@ Partial Public Class Form1
                                 Case DialogResult.No
 
                                 Case DialogResult.Cancel
-                                    s = True
+                                    cancelled = True
                             End Select
                         End If
 
                     End If
                 End If
 
-                If s = True Then
+                If cancelled = True Then
                     Exit Sub
                 End If
 
