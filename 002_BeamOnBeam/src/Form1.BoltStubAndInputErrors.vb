@@ -77,40 +77,40 @@ Partial Public Class Form1
         ' The list is rebuilt on every call so errors from earlier input do not pile up.
         InputErrors1.Lines = New ArrayList
         InputErrors1.Lines.Clear()
-        Dim coefX_Beam, coefY_Beam As Double
+        Dim p1_Beam, p2_Beam As Double
 
         If mydata.BoltsOnSec.Columns > 1 Then
             ' Column pitch is the width left after both edge distances, split over the gaps.
             ' Example: width 200, e1 40, e1tonos 40, 3 columns gives 60.
-            coefX_Beam = (mydata.BoltsOnSec.width - mydata.BoltsOnSec.e1 - mydata.BoltsOnSec.e1tonos) / (mydata.BoltsOnSec.Columns - 1)
+            p1_Beam = (mydata.BoltsOnSec.width - mydata.BoltsOnSec.e1 - mydata.BoltsOnSec.e1tonos) / (mydata.BoltsOnSec.Columns - 1)
         Else
             ' With zero or one column there is no pitch; the huge value keeps any spacing limit
             ' from firing, and the Columns > 1 flag tells the check the same.
-            coefX_Beam = 10000000000.0
+            p1_Beam = 10000000000.0
         End If
 
         If mydata.BoltsOnSec.Rows > 1 Then
-            coefY_Beam = (mydata.BoltsOnSec.height - mydata.BoltsOnSec.e2 - mydata.BoltsOnSec.e2tonos) / (mydata.BoltsOnSec.Rows - 1)
+            p2_Beam = (mydata.BoltsOnSec.height - mydata.BoltsOnSec.e2 - mydata.BoltsOnSec.e2tonos) / (mydata.BoltsOnSec.Rows - 1)
         Else
-            coefY_Beam = 10000000000.0
+            p2_Beam = 10000000000.0
         End If
 
-        Dim coefX_Support, coefY_Support As Double
+        Dim p1_Support, p2_Support As Double
 
         If mydata.BoltsOnMain.Columns > 1 Then
-            coefX_Support = (mydata.BoltsOnMain.width - mydata.BoltsOnMain.e1 - mydata.BoltsOnMain.e1tonos) / (mydata.BoltsOnMain.Columns - 1)
+            p1_Support = (mydata.BoltsOnMain.width - mydata.BoltsOnMain.e1 - mydata.BoltsOnMain.e1tonos) / (mydata.BoltsOnMain.Columns - 1)
         Else
-            coefX_Support = 10000000000.0
+            p1_Support = 10000000000.0
         End If
 
         If mydata.BoltsOnMain.Rows > 1 Then
-            coefY_Support = (mydata.BoltsOnMain.height - mydata.BoltsOnMain.e2 - mydata.BoltsOnMain.e2tonos) / (mydata.BoltsOnMain.Rows - 1)
+            p2_Support = (mydata.BoltsOnMain.height - mydata.BoltsOnMain.e2 - mydata.BoltsOnMain.e2tonos) / (mydata.BoltsOnMain.Rows - 1)
         Else
-            coefY_Support = 10000000000.0
+            p2_Support = 10000000000.0
         End If
 
-        Dim Errors_Beam As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnSec.e1, mydata.BoltsOnSec.e1tonos, mydata.BoltsOnSec.e2, mydata.BoltsOnSec.e2tonos, coefX_Beam, coefY_Beam, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnSec.thickness, LanguageIsGreek, (mydata.BoltsOnSec.Columns > 1), (mydata.BoltsOnSec.Rows > 1), False)
-        Dim Errors_Support As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnMain.e1, mydata.BoltsOnMain.e1tonos, mydata.BoltsOnMain.e2, mydata.BoltsOnMain.e2tonos, coefX_Support, coefY_Support, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnMain.thickness, LanguageIsGreek, (mydata.BoltsOnMain.Columns > 1), (mydata.BoltsOnMain.Rows > 1), False)
+        Dim Errors_Beam As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnSec.e1, mydata.BoltsOnSec.e1tonos, mydata.BoltsOnSec.e2, mydata.BoltsOnSec.e2tonos, p1_Beam, p2_Beam, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnSec.thickness, LanguageIsGreek, (mydata.BoltsOnSec.Columns > 1), (mydata.BoltsOnSec.Rows > 1), False)
+        Dim Errors_Support As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnMain.e1, mydata.BoltsOnMain.e1tonos, mydata.BoltsOnMain.e2, mydata.BoltsOnMain.e2tonos, p1_Support, p2_Support, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnMain.thickness, LanguageIsGreek, (mydata.BoltsOnMain.Columns > 1), (mydata.BoltsOnMain.Rows > 1), False)
 
         Dim temp1, temp2 As String
 
