@@ -112,29 +112,29 @@ Partial Public Class Form1
         Dim Errors_Beam As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnSec.e1, mydata.BoltsOnSec.e1tonos, mydata.BoltsOnSec.e2, mydata.BoltsOnSec.e2tonos, p1_Beam, p2_Beam, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnSec.thickness, LanguageIsGreek, (mydata.BoltsOnSec.Columns > 1), (mydata.BoltsOnSec.Rows > 1), False)
         Dim Errors_Support As ArrayList = GeneralMethods.GetErrors_BoltsOnPlate(mydata.BoltsOnMain.e1, mydata.BoltsOnMain.e1tonos, mydata.BoltsOnMain.e2, mydata.BoltsOnMain.e2tonos, p1_Support, p2_Support, mydata.Bolts.d, mydata.Bolts.d0, mydata.BoltsOnMain.thickness, LanguageIsGreek, (mydata.BoltsOnMain.Columns > 1), (mydata.BoltsOnMain.Rows > 1), False)
 
-        Dim temp1, temp2 As String
+        Dim secBeamSuffix, mainBeamSuffix As String
 
         If LanguageIsGreek Then
-            temp1 = "[επί δευτερ. δοκού]"
+            secBeamSuffix = "[επί δευτερ. δοκού]"
         Else
-            temp1 = "[on sec. beam]"
+            secBeamSuffix = "[on sec. beam]"
         End If
 
         If LanguageIsGreek Then
-            temp2 = "[επί κύριας δοκού]"
+            mainBeamSuffix = "[επί κύριας δοκού]"
         Else
-            temp2 = "[on main beam]"
+            mainBeamSuffix = "[on main beam]"
         End If
 
 
         ' Each message gets a suffix naming its plate, because both plates report the same kinds
         ' of error.
         For Each err As String In Errors_Beam
-            InputErrors1.Lines.Add(err & temp1)
+            InputErrors1.Lines.Add(err & secBeamSuffix)
         Next
 
         For Each err As String In Errors_Support
-            InputErrors1.Lines.Add(err & temp2)
+            InputErrors1.Lines.Add(err & mainBeamSuffix)
         Next
 
         'OTHER LIMITATIONS
