@@ -359,14 +359,14 @@ Partial Public Class Form1
         bLoading = False
 
 
-        Dim z As String() = System.Environment.GetCommandLineArgs()
+        Dim args As String() = System.Environment.GetCommandLineArgs()
 
         ' Element 0 is the executable. The remaining arguments are joined with single spaces, so a
         ' path that was split at its spaces comes back in one piece; the trailing space is dropped.
-        If z.GetLength(0) > 1 Then
+        If args.GetLength(0) > 1 Then
             str = ""
-            For i = 1 To z.GetLength(0) - 1
-                str = str & z(i) & " "
+            For i = 1 To args.GetLength(0) - 1
+                str = str & args(i) & " "
             Next
             str = str.TrimEnd(" "c)
 
@@ -456,7 +456,7 @@ Partial Public Class Form1
 
 
         ' The bundled example opens only on a plain start with no arguments.
-        If OutFolder = "" And z.GetLength(0) = 1 Then
+        If OutFolder = "" And args.GetLength(0) = 1 Then
 
             Dim strFile As String
             strFile = System.Windows.Forms.Application.StartupPath + "\" + "example" + FileExtension
