@@ -52,8 +52,8 @@ Partial Public Class Form1
             Dim FailCombo As Boolean = False
             ' Scans every load case, not only the selected one, and stops at the first with
             ' ComboFails set. FailureLabel is visible only when no case fails.
-            For Each Coll As ColumnBasePlateOutputs In Connection.Outputs
-                If Coll.ComboFails = True Then
+            For Each o As ColumnBasePlateOutputs In Connection.Outputs
+                If o.ComboFails = True Then
                     FailCombo = True
                     Exit For
                 End If
