@@ -22,7 +22,7 @@ Partial Public Class Form1
                       ByVal tw_bolt As Double, ByVal tn_bolt As Double, ByVal th_bolt As Double, _
                       ByVal x As Double, ByVal y As Double, ByVal x1 As Double, ByVal y1 As Double, ByVal xc As Double, ByVal yc As Double)
         Dim type As String
-        Dim mn, mk, mh As Double
+        Dim leftArcR, midArcR, rightArcR As Double
         Dim lv1, lv2, lv3, lv4, lv5, lv6, lv7, lv8, lv9 As Double
         Dim lh1, lh2, lh3, lh4, lh5, lh6 As Double
         Dim rv1, rv2, rv3, rv4, rv5, rv6, rv7, rv8, rv9 As Double
@@ -51,14 +51,14 @@ Partial Public Class Form1
         ' Only these eight exact strings set sizes. Any other value leaves every local Double at
         ' 0, so the arcs get radius 0 and the stem shrinks to lines on the head's top edge. Every
         ' size keeps lh1 = lh2, lh3 = lh4, rh1 = rh2, rh3 = rh4, kx1 = kx2, ky1 = ky3, ky2 = ky4 =
-        ' lv4 = lv7 and mh = mn. The drawing code below depends on those equalities.
+        ' lv4 = lv7 and rightArcR = leftArcR. The drawing code below depends on those equalities.
         If type = "M12" Then
-            mn = 3.8
-            ' mk and mn are set so the middle and side head arcs end at about the same height. For
+            leftArcR = 3.8
+            ' midArcR and leftArcR are set so the middle and side head arcs end at about the same height. For
             ' M12, 13.8 × (1 − cos22°) ≈ 1.00 and 3.8 × (1 − cos43°) ≈ 1.02 below the head's top
             ' edge.
-            mk = 13.8
-            mh = mn
+            midArcR = 13.8
+            rightArcR = leftArcR
             lv1 = 0.4
             lh1 = 0.9
             lv2 = 0.7
@@ -108,9 +108,9 @@ Partial Public Class Form1
             sy4 = 4.5
             sy5 = 5
         ElseIf type = "M16" Then
-            mn = 5.1
-            mk = 18.3
-            mh = mn
+            leftArcR = 5.1
+            midArcR = 18.3
+            rightArcR = leftArcR
             lv1 = 0.5
             lh1 = 1.3
             lv2 = 1
@@ -160,9 +160,9 @@ Partial Public Class Form1
             sy4 = 6.1
             sy5 = 6.7
         ElseIf type = "M20" Then
-            mn = 6.4
-            mk = 23.2
-            mh = mn
+            leftArcR = 6.4
+            midArcR = 23.2
+            rightArcR = leftArcR
             lv1 = 0.6
             lh1 = 1.6
             lv2 = 1.2
@@ -212,9 +212,9 @@ Partial Public Class Form1
             sy4 = 7.6
             sy5 = 8.4
         ElseIf type = "M22" Then
-            mn = 8.8
-            mk = 32.2
-            mh = mn
+            leftArcR = 8.8
+            midArcR = 32.2
+            rightArcR = leftArcR
             lv1 = 0.7
             lh1 = 1.7
             lv2 = 1.3
@@ -264,9 +264,9 @@ Partial Public Class Form1
             sy4 = 8.3
             sy5 = 9.2
         ElseIf type = "M24" Then
-            mn = 8.8
-            mk = 32.1
-            mh = mn
+            leftArcR = 8.8
+            midArcR = 32.1
+            rightArcR = leftArcR
             lv1 = 0.7
             lh1 = 1.9
             lv2 = 1.4
@@ -316,9 +316,9 @@ Partial Public Class Form1
             sy4 = 9.1
             sy5 = 10
         ElseIf type = "M27" Then
-            mn = 10
-            mk = 36.6
-            mh = mn
+            leftArcR = 10
+            midArcR = 36.6
+            rightArcR = leftArcR
             lv1 = 0.8
             lh1 = 2.1
             lv2 = 1.6
@@ -368,9 +368,9 @@ Partial Public Class Form1
             sy4 = 10.2
             sy5 = 11.3
         ElseIf type = "M30" Then
-            mn = 10.8
-            mk = 39.8
-            mh = mn
+            leftArcR = 10.8
+            midArcR = 39.8
+            rightArcR = leftArcR
             lv1 = 0.9
             lh1 = 2.4
             lv2 = 1.8
@@ -420,9 +420,9 @@ Partial Public Class Form1
             sy4 = 11.4
             sy5 = 12.6
         ElseIf type = "M36" Then
-            mn = 14.2
-            mk = 52.9
-            mh = mn
+            leftArcR = 14.2
+            midArcR = 52.9
+            rightArcR = leftArcR
             lv1 = 0.9
             lh1 = 2.4
             lv2 = 1.8
@@ -480,59 +480,59 @@ Partial Public Class Form1
         ' The edge lines treat dn_bolt as the width across flats: outer corners at ±dn_bolt/√3 and
         ' inner corners at ±dn_bolt/(2√3). Each side arc is centred halfway between them, at
         ' dn_bolt/(2√3) + dn_bolt/(4√3). For dn_bolt = 24 that is 6.93 + 3.46 = 10.39.
-        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mn, xc, yc)
-        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mn, xc, yc)
-        ' The arc ends land on the edge lines only while mn × sin43° equals dn_bolt/(4√3).
-        ' Changing dn_bolt for a size without changing mn moves the lines off the arc ends.
-        drw.radius = mn
+        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        ' The arc ends land on the edge lines only while leftArcR × sin43° equals dn_bolt/(4√3).
+        ' Changing dn_bolt for a size without changing leftArcR moves the lines off the arc ends.
+        drw.radius = leftArcR
         ' Angles are in degrees and symmetric about the arc axis, so the arc spans 86°. The centre
-        ' sits mn below the head's top edge, so the circle touches that edge.
+        ' sits leftArcR below the head's top edge, so the circle touches that edge.
         drw.startAngle = -43
         drw.endAngle = 43
         vDXF.AddArc(drw)
         drw.Clear()
         drw.color = 1
-        ' The middle arc spans ±22° on radius mk. For M12 its half-chord is 13.8 × sin22° ≈ 5.17.
-        drw.point.X = -Me.Transform_x(x, y + tw_bolt + tn_bolt - mk, xc, yc)
-        drw.point.Y = Me.Transform_y(x, y + tw_bolt + tn_bolt - mk, xc, yc)
+        ' The middle arc spans ±22° on radius midArcR. For M12 its half-chord is 13.8 × sin22° ≈ 5.17.
+        drw.point.X = -Me.Transform_x(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
         drw.startAngle = -22
         drw.endAngle = 22
-        drw.radius = mk
+        drw.radius = midArcR
         vDXF.AddArc(drw)
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mh, xc, yc)
-        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mh, xc, yc)
+        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
         drw.startAngle = -43
         drw.endAngle = 43
-        drw.radius = mh
+        drw.radius = rightArcR
         vDXF.AddArc(drw)
 
-        ' This is the lower set, mirroring the upper three. The centres sit mn or mk above y +
+        ' This is the lower set, mirroring the upper three. The centres sit leftArcR or midArcR above y +
         ' tw_bolt, and the angles are 180° ± 43° and 180° ± 22°.
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mn, xc, yc)
-        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mn, xc, yc)
+        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
         drw.startAngle = 137
         drw.endAngle = 223
-        drw.radius = mn
+        drw.radius = leftArcR
         vDXF.AddArc(drw)
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x, y + tw_bolt + mk, xc, yc)
-        drw.point.Y = Me.Transform_y(x, y + tw_bolt + mk, xc, yc)
+        drw.point.X = -Me.Transform_x(x, y + tw_bolt + midArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x, y + tw_bolt + midArcR, xc, yc)
         drw.startAngle = 158
         drw.endAngle = 202
-        drw.radius = mk
+        drw.radius = midArcR
         vDXF.AddArc(drw)
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mh, xc, yc)
-        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mh, xc, yc)
+        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
+        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
         drw.startAngle = 137
         drw.endAngle = 223
-        drw.radius = mh
+        drw.radius = rightArcR
         vDXF.AddArc(drw)
 
         ' This is the head's top edge. It runs only between the two side-arc centres, not out to
@@ -547,37 +547,37 @@ Partial Public Class Form1
         vDXF.AddLine(drw)
 
         ' Sin(a) / (√2 × √(1 − Cos(a))) equals Cos(a/2), since 1 − Cos(a) = 2 Sin²(a/2). With a =
-        ' 1.5009831567151235 rad (86°), this gives mn × cos43°. Each edge line therefore starts
+        ' 1.5009831567151235 rad (86°), this gives leftArcR × cos43°. Each edge line therefore starts
         ' and ends at the height of the side arcs' end points. For M12 that is 1.02 inside the top
         ' and bottom of the head.
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point.Y = Me.Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.X = -Me.Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.Y = Me.Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.X = -Me.Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.Y = Me.Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.X = -Me.Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.Y = Me.Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(drw)
         drw.Clear()
         drw.color = 1
         ' Inner corner lines at ±dn_bolt/(2√3) use the same end heights as the outer ones.
-        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.X = -Me.Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.Y = Me.Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(drw)
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.X = -Me.Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.Y = Me.Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(drw)
         drw.Clear()
         drw.color = 1
-        drw.point.X = -Me.Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point.Y = Me.Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mn + mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.X = -Me.Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        drw.point1.Y = Me.Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + mn - mn * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.X = -Me.Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point.Y = Me.Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.X = -Me.Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        drw.point1.Y = Me.Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - leftArcR * Sin(1.5009831567151235) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(drw)
 
         'стержень
