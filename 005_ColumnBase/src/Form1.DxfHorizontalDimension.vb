@@ -12,7 +12,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Writes one horizontal dimension into vDXF. A block holds the measured line, a circle of
-    ''' radius ltr at each end, a longer line that runs past both ends, a vertical tick through each
+    ''' the local radius at each end, a longer line that runs past both ends, a vertical tick through each
     ''' end and the centred label. After the block come 32 yellow triangles, 16 per end, that fill
     ''' the end circles.
     ''' </summary>
@@ -20,17 +20,15 @@ Partial Public Class Form1
         'this is procedure for drawing horizontal dimension lines
 
         Dim tmp As DXFData
-        ' om sets both how far the long line runs past each end and the half-height of each tick.
-        ' ltr sets the circle radius and the size of the yellow fill.
-        Dim om, ltr As Double
-        'om=offset between dimension line and text
-        'ltr=letter
-        om = 10.2
-        ' ltr is used in two ways: as the radius of both end circles, and as the axis corners of
+        ' msize sets both how far the long line runs past each end and the half-height of each tick.
+        ' radius sets the circle radius and the size of the yellow fill.
+        Dim msize, radius As Double
+        msize = 10.2
+        ' radius is used in two ways: as the radius of both end circles, and as the axis corners of
         ' the yellow fill. The other fill corners are fixed literals (2, 4, 5.5, 0.3, 1.6, 2.5)
-        ' that only lie near a circle of radius 6.1. If ltr changes, those literals must be
+        ' that only lie near a circle of radius 6.1. If radius changes, those literals must be
         ' rescaled with it, or the fill will no longer match the circles.
-        ltr = 6.1
+        radius = 6.1
         ' The test is exact equality on Double. Y values that differ only by rounding make the
         ' call return without writing anything, not even an empty block. Because y1 = y2 from here
         ' on, y1 and y2 are interchangeable below.
@@ -52,43 +50,43 @@ Partial Public Class Form1
         tmp.Clear() ' clean the data for next object
 
         tmp.color = 2
-        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.radius = ltr
+        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.radius = radius
         vDXF.AddCircle(tmp) ' left circle
 
         tmp.Clear() ' clean the data for next object
         tmp.color = 2
-        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.radius = ltr
+        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.radius = radius
         vDXF.AddCircle(tmp) ' right circle
 
         tmp.Clear() ' clean the data for next object
         tmp.color = 2
-        ' This second, longer line lies on the same y, from x1 - om to x2 + om, so it runs 10.2
+        ' This second, longer line lies on the same y, from x1 - msize to x2 + msize, so it runs 10.2
         ' past each end. Example: x1 = 0, x2 = 100 gives a line from -10.2 to 110.2. This depends
         ' on x1 <= x2. With x1 > x2 the line falls inside the main one and shows no overshoot.
-        tmp.point.X = x1 - om : tmp.point.Y = y1 : tmp.point1.X = x2 + om : tmp.point1.Y = y2 ' points left_low, right_up
+        tmp.point.X = x1 - msize : tmp.point.Y = y1 : tmp.point1.X = x2 + msize : tmp.point1.Y = y2 ' points left_low, right_up
         vDXF.AddLine(tmp) ' horizontal line
 
 
         tmp.Clear() ' clean the data for next object
         tmp.color = 2
-        ' The ticks: each end gets one segment of length om upwards and one downwards. Together
+        ' The ticks: each end gets one segment of length msize upwards and one downwards. Together
         ' they form a vertical mark 20.4 tall, centred on the end point.
-        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.point1.X = x1 : tmp.point1.Y = y1 + om ' points left_low, right_up
+        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.point1.X = x1 : tmp.point1.Y = y1 + msize ' points left_low, right_up
         vDXF.AddLine(tmp) ' vertical line
 
         tmp.Clear() ' clean the data for next object
         tmp.color = 2
-        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.point1.X = x1 : tmp.point1.Y = y1 - om ' points left_low, right_up
+        tmp.point.X = x1 : tmp.point.Y = y1 : tmp.point1.X = x1 : tmp.point1.Y = y1 - msize ' points left_low, right_up
         vDXF.AddLine(tmp) ' vertical line
 
         tmp.Clear() ' clean the data for next object
         tmp.color = 2
-        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.point1.X = x2 : tmp.point1.Y = y2 + om ' points left_low, right_up
+        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.point1.X = x2 : tmp.point1.Y = y2 + msize ' points left_low, right_up
         vDXF.AddLine(tmp) ' vertical line
 
         tmp.Clear()
         tmp.color = 2
-        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.point1.X = x2 : tmp.point1.Y = y2 - om ' points left_low, right_up
+        tmp.point.X = x2 : tmp.point.Y = y2 : tmp.point1.X = x2 : tmp.point1.Y = y2 - msize ' points left_low, right_up
         vDXF.AddLine(tmp) ' vertical line
 
         tmp.Clear() ' clean the data for next object
@@ -108,8 +106,8 @@ Partial Public Class Form1
 
 
         ' Each end point gets a fan of 16 solid triangles that all share the end point as one
-        ' corner. Relative to that point, their outer corners run (0, ltr), (±2, ltr-0.3), (±4,
-        ' ltr-1.6), (±5.5, ±2.5) and (±ltr, 0), mirrored below the line. With ltr = 6.1 all of
+        ' corner. Relative to that point, their outer corners run (0, radius), (±2, radius-0.3), (±4,
+        ' radius-1.6), (±5.5, ±2.5) and (±radius, 0), mirrored below the line. With radius = 6.1 all of
         ' them lie 6.0 to 6.14 from the centre, so the fan fills a 16-sided disc inside the end
         ' circle. Each triangle starts on the outer corner where the previous one ended, which is
         ' what keeps the fill free of gaps. These first four fill the upper-left quarter around
@@ -129,13 +127,13 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        ' This first outer corner, straight above the end point at distance ltr, is also the first
+        ' This first outer corner, straight above the end point at distance radius, is also the first
         ' outer corner of the upper-right quarter.
-        hatchpoint.X = x1 : hatchpoint.Y = y1 + ltr
+        hatchpoint.X = x1 : hatchpoint.Y = y1 + radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 + ltr - 0.3
+        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -151,11 +149,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 + ltr - 0.3
+        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 + ltr - 1.6
+        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -170,7 +168,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 + ltr - 1.6
+        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -193,9 +191,9 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        ' This closing corner lies on the line itself, at distance ltr to the left. The last
+        ' This closing corner lies on the line itself, at distance radius to the left. The last
         ' triangle of the lower-left quarter ends on the same point.
-        hatchpoint.X = x1 - ltr : hatchpoint.Y = y1
+        hatchpoint.X = x1 - radius : hatchpoint.Y = y1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -212,30 +210,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 : hatchpoint.Y = y1 + ltr
+        hatchpoint.X = x1 : hatchpoint.Y = y1 + radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 + ltr - 0.3
-        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
-        tmp.style = 0 ' solid hatch
-        vDXF.AddHatch(tmp) ' hatch of triangle
-
-        tmp.Clear() ' clean the data for next object  ' left_low
-        tmp.color = DXFExport.ColorToDXF(System.Drawing.Color.Yellow)
-        tmp.count = 1 ' one hatch border
-        tmp.points = New ArrayList
-        tmp.points.Add(New ArrayList)
-        hatchpoint = New DXFPoint
-        hatchpoint.X = x1 : hatchpoint.Y = y1
-        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
-        hatchpoint = New DXFPoint
-
-        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 + ltr - 0.3
-        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
-        hatchpoint = New DXFPoint
-
-        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 + ltr - 1.6
+        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -250,7 +229,26 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 + ltr - 1.6
+        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 + radius - 0.3
+        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
+        hatchpoint = New DXFPoint
+
+        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 + radius - 1.6
+        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
+        tmp.style = 0 ' solid hatch
+        vDXF.AddHatch(tmp) ' hatch of triangle
+
+        tmp.Clear() ' clean the data for next object  ' left_low
+        tmp.color = DXFExport.ColorToDXF(System.Drawing.Color.Yellow)
+        tmp.count = 1 ' one hatch border
+        tmp.points = New ArrayList
+        tmp.points.Add(New ArrayList)
+        hatchpoint = New DXFPoint
+        hatchpoint.X = x1 : hatchpoint.Y = y1
+        CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
+        hatchpoint = New DXFPoint
+
+        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -273,7 +271,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + ltr : hatchpoint.Y = y1
+        hatchpoint.X = x1 + radius : hatchpoint.Y = y1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -288,11 +286,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 : hatchpoint.Y = y1 - ltr
+        hatchpoint.X = x1 : hatchpoint.Y = y1 - radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 - ltr + 0.3
+        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -308,11 +306,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 - ltr + 0.3
+        hatchpoint.X = x1 - 2 : hatchpoint.Y = y1 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 - ltr + 1.6
+        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -327,7 +325,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 - ltr + 1.6
+        hatchpoint.X = x1 - 4 : hatchpoint.Y = y1 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -351,7 +349,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 - ltr : hatchpoint.Y = y1
+        hatchpoint.X = x1 - radius : hatchpoint.Y = y1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -367,11 +365,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 : hatchpoint.Y = y1 - ltr
+        hatchpoint.X = x1 : hatchpoint.Y = y1 - radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 - ltr + 0.3
+        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -387,11 +385,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 - ltr + 0.3
+        hatchpoint.X = x1 + 2 : hatchpoint.Y = y1 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 - ltr + 1.6
+        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -406,7 +404,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 - ltr + 1.6
+        hatchpoint.X = x1 + 4 : hatchpoint.Y = y1 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -429,7 +427,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x1 + ltr : hatchpoint.Y = y1
+        hatchpoint.X = x1 + radius : hatchpoint.Y = y1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -446,11 +444,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 : hatchpoint.Y = y2 + ltr
+        hatchpoint.X = x2 : hatchpoint.Y = y2 + radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 + ltr - 0.3
+        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -466,11 +464,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 + ltr - 0.3
+        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 + ltr - 1.6
+        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -485,7 +483,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 + ltr - 1.6
+        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -508,7 +506,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - ltr : hatchpoint.Y = y2
+        hatchpoint.X = x2 - radius : hatchpoint.Y = y2
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -524,11 +522,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 : hatchpoint.Y = y2 + ltr
+        hatchpoint.X = x2 : hatchpoint.Y = y2 + radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 + ltr - 0.3
+        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -544,11 +542,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 + ltr - 0.3
+        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 + radius - 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 + ltr - 1.6
+        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -563,7 +561,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 + ltr - 1.6
+        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 + radius - 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -586,7 +584,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + ltr : hatchpoint.Y = y2
+        hatchpoint.X = x2 + radius : hatchpoint.Y = y2
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -601,11 +599,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 : hatchpoint.Y = y2 - ltr
+        hatchpoint.X = x2 : hatchpoint.Y = y2 - radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 - ltr + 0.3
+        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -621,11 +619,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 - ltr + 0.3
+        hatchpoint.X = x2 - 2 : hatchpoint.Y = y2 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 - ltr + 1.6
+        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -640,7 +638,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 - ltr + 1.6
+        hatchpoint.X = x2 - 4 : hatchpoint.Y = y2 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -663,7 +661,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 - ltr : hatchpoint.Y = y2
+        hatchpoint.X = x2 - radius : hatchpoint.Y = y2
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -679,11 +677,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 : hatchpoint.Y = y2 - ltr
+        hatchpoint.X = x2 : hatchpoint.Y = y2 - radius
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 - ltr + 0.3
+        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -699,11 +697,11 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 - ltr + 0.3
+        hatchpoint.X = x2 + 2 : hatchpoint.Y = y2 - radius + 0.3
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 - ltr + 1.6
+        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
@@ -718,7 +716,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 - ltr + 1.6
+        hatchpoint.X = x2 + 4 : hatchpoint.Y = y2 - radius + 1.6
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
@@ -741,7 +739,7 @@ Partial Public Class Form1
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         hatchpoint = New DXFPoint
 
-        hatchpoint.X = x2 + ltr : hatchpoint.Y = y2
+        hatchpoint.X = x2 + radius : hatchpoint.Y = y2
         CType(tmp.points.Item(0), ArrayList).Add(hatchpoint)
         tmp.style = 0 ' solid hatch
         vDXF.AddHatch(tmp) ' hatch of triangle
