@@ -346,7 +346,7 @@ Partial Public Class Form1
         Dim Loads As UILibrary.LoadCase_biaxial
 
         'geotextile
-        Dim IGSEN, IFAXC, INUR, NFASTC, Q, IDGM, ipapar6, NSPScol As Integer
+        Dim IGSEN, IFAXC, INUR, NFASTC, IPREC, IDGM, IDRX, IDRY As Integer
         Dim NUMNF1, NUMNF2, NUMNFO, NUMNTF, NUMNW, NAK1, NAK2, NAKO, NDY, NDYXX, NDYX, NDYO, NROWSTEEL, NCOLSTEEL, NUMANCR As Integer
         Dim FSP, FSH, HELIN As Single
         Dim DIAA, AS1, EXAC1, AC1, WEAB, DIST, BEXCC, DBI, EXAC2, AC2, DMAB, DIST2, BEXCC2, DBI2, EWMAX As Single
@@ -403,9 +403,9 @@ Partial Public Class Form1
             End If
 
             If (.IPREC) Then
-                Q = 1
+                IPREC = 1
             Else
-                Q = 0
+                IPREC = 0
             End If
 
             If (.IDGM) Then
@@ -416,8 +416,8 @@ Partial Public Class Form1
 
 
             ' CInt rounds to the nearest integer, with halves going to the even one.
-            ipapar6 = CInt(.dbarx)
-            NSPScol = CInt(.dbary)
+            IDRX = CInt(.dbarx)
+            IDRY = CInt(.dbary)
 
 
             ' Only one column is passed, so every per-column array has a single entry at index 0.
@@ -562,7 +562,7 @@ Partial Public Class Form1
 
             ReDim NUMNTW(0 To 1)
 
-            Foot.FDIMEN(Ncase, llstep, lstep, IGSEN, IFAXC, INUR, NFASTC, Q, IDGM, NDXYCOL, ipapar6, NSPScol, NUMLS, _
+            Foot.FDIMEN(Ncase, llstep, lstep, IGSEN, IFAXC, INUR, NFASTC, IPREC, IDGM, NDXYCOL, IDRX, IDRY, NUMLS, _
                         NCASES, EQLOD, STACOM, LCASES, NSPSCO, NSPS, NSPRCOL, ACOL, AWEB, zeta1, _
                         zeta2, zeta3, zeta4, EXCL, eminx, eminy, tfmax, tfmin, D0max, Cover, fck, fyk, gammac, gammas, hcmax, hcmin, _
                         de, ds, dv, dM, db, IFALE, FF, rferom, _
