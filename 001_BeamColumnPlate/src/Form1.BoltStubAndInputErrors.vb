@@ -24,28 +24,28 @@ Partial Public Class Form1
 
     '==============================================================================
     Private Sub Bolt4(ByRef vDXF As DXF.DXFExport, ByVal d_bolt As Double, ByVal t_nut As Double, ByVal t_rodela As Double, ByVal x As Double, ByVal y As Double)
-        Dim Rectangle As New DXF.DXFData
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x
-        Rectangle.point.Y = y - (d_bolt + 17) / 2
-        Rectangle.point1.X = x - t_rodela
-        Rectangle.point1.Y = y + (d_bolt + 17) / 2
-        vDXF.AddRectangle(Rectangle)
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x - t_rodela
-        Rectangle.point.Y = y - (d_bolt + 8) / 2
-        Rectangle.point1.X = x - t_rodela - t_nut
-        Rectangle.point1.Y = y + (d_bolt + 8) / 2
-        vDXF.AddRectangle(Rectangle)
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x - t_rodela - t_nut
-        Rectangle.point.Y = y - d_bolt / 2
-        Rectangle.point1.X = x - t_rodela - t_nut - 25
-        Rectangle.point1.Y = y + d_bolt / 2
-        vDXF.AddRectangle(Rectangle)
+        Dim box As New DXF.DXFData
+        box.Clear()
+        box.color = 74
+        box.point.X = x
+        box.point.Y = y - (d_bolt + 17) / 2
+        box.point1.X = x - t_rodela
+        box.point1.Y = y + (d_bolt + 17) / 2
+        vDXF.AddRectangle(box)
+        box.Clear()
+        box.color = 74
+        box.point.X = x - t_rodela
+        box.point.Y = y - (d_bolt + 8) / 2
+        box.point1.X = x - t_rodela - t_nut
+        box.point1.Y = y + (d_bolt + 8) / 2
+        vDXF.AddRectangle(box)
+        box.Clear()
+        box.color = 74
+        box.point.X = x - t_rodela - t_nut
+        box.point.Y = y - d_bolt / 2
+        box.point1.X = x - t_rodela - t_nut - 25
+        box.point1.Y = y + d_bolt / 2
+        vDXF.AddRectangle(box)
     End Sub
     ''' <summary>
     ''' Rotates (xp, yp) 90 degrees counterclockwise about (xc, yc) and returns only the new x. For
