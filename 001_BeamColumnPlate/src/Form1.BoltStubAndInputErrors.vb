@@ -78,13 +78,13 @@ Partial Public Class Form1
         ErrorsList = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(Data.Plate.e1, Data.Plate.e1tonos, Data.Plate.e2, Data.Plate.e2tonos, _
                                                                            s1, s2, Data.Bolts.d, Data.Bolts.d0, Data.Plate.thickness, LanguageIsGreek, _
                                                                            (Data.Plate.Columns > 1), (Data.Plate.Rows > 1), False)
-        Dim Error1 As String
-        For Each Error1 In ErrorsList
-            Me.InputErrors1.Lines.Add(Error1)
+        Dim ErrorText As String
+        For Each ErrorText In ErrorsList
+            Me.InputErrors1.Lines.Add(ErrorText)
         Next
         ' The weld size is checked against the thinner of the plate and the beam flange.
-        Error1 = EvlaVo.GeneralMethods.Check_weld(Data.a, Math.Min(Data.Plate.thickness, Data.Beam.tf), LanguageIsGreek)
-        If Error1 IsNot Nothing Then Me.InputErrors1.Lines.Add(Error1)
+        ErrorText = EvlaVo.GeneralMethods.Check_weld(Data.a, Math.Min(Data.Plate.thickness, Data.Beam.tf), LanguageIsGreek)
+        If ErrorText IsNot Nothing Then Me.InputErrors1.Lines.Add(ErrorText)
         ' The plate must fit inside the beam depth less 2c.
         If Data.Beam.h - 2 * Data.Beam.c < Data.Plate.height Then
             If LanguageIsGreek Then
