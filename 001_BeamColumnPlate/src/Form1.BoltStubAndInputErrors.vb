@@ -24,28 +24,28 @@ Partial Public Class Form1
 
     '==============================================================================
     Private Sub Bolt4(ByRef vDXF As DXF.DXFExport, ByVal d_bolt As Double, ByVal t_nut As Double, ByVal t_rodela As Double, ByVal x As Double, ByVal y As Double)
-        Dim Rectangle As New DXF.DXFData
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x
-        Rectangle.point.Y = y - (d_bolt + 17) / 2
-        Rectangle.point1.X = x - t_rodela
-        Rectangle.point1.Y = y + (d_bolt + 17) / 2
-        vDXF.AddRectangle(Rectangle)
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x - t_rodela
-        Rectangle.point.Y = y - (d_bolt + 8) / 2
-        Rectangle.point1.X = x - t_rodela - t_nut
-        Rectangle.point1.Y = y + (d_bolt + 8) / 2
-        vDXF.AddRectangle(Rectangle)
-        Rectangle.Clear()
-        Rectangle.color = 74
-        Rectangle.point.X = x - t_rodela - t_nut
-        Rectangle.point.Y = y - d_bolt / 2
-        Rectangle.point1.X = x - t_rodela - t_nut - 25
-        Rectangle.point1.Y = y + d_bolt / 2
-        vDXF.AddRectangle(Rectangle)
+        Dim box As New DXF.DXFData
+        box.Clear()
+        box.color = 74
+        box.point.X = x
+        box.point.Y = y - (d_bolt + 17) / 2
+        box.point1.X = x - t_rodela
+        box.point1.Y = y + (d_bolt + 17) / 2
+        vDXF.AddRectangle(box)
+        box.Clear()
+        box.color = 74
+        box.point.X = x - t_rodela
+        box.point.Y = y - (d_bolt + 8) / 2
+        box.point1.X = x - t_rodela - t_nut
+        box.point1.Y = y + (d_bolt + 8) / 2
+        vDXF.AddRectangle(box)
+        box.Clear()
+        box.color = 74
+        box.point.X = x - t_rodela - t_nut
+        box.point.Y = y - d_bolt / 2
+        box.point1.X = x - t_rodela - t_nut - 25
+        box.point1.Y = y + d_bolt / 2
+        vDXF.AddRectangle(box)
     End Sub
     ''' <summary>
     ''' Rotates (xp, yp) 90 degrees counterclockwise about (xc, yc) and returns only the new x. For
@@ -53,22 +53,10 @@ Partial Public Class Form1
     ''' new y, so the two must change together.
     ''' </summary>
     Private Function Transform_x(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim xpc As Double = xp - xc
-        Dim ypc As Double = yp - yc
-        Dim x1 As Double = -ypc
-        Dim y1 As Double = xpc
-        Dim x1p As Double = x1 + xc
-        Dim y1p As Double = y1 + yc
-        Return x1p
+        Return -(yp - yc) + xc
     End Function
     Private Function Transform_y(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
-        Dim xpc As Double = xp - xc
-        Dim ypc As Double = yp - yc
-        Dim x1 As Double = -ypc
-        Dim y1 As Double = xpc
-        Dim x1p As Double = x1 + xc
-        Dim y1p As Double = y1 + yc
-        Return y1p
+        Return xp - xc + yc
     End Function
     Private Sub GetInputErrors()
         Dim Data As EvlaVo.BeamColumnPlateData = Connection.Data
@@ -90,13 +78,13 @@ Partial Public Class Form1
         ErrorsList = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(Data.Plate.e1, Data.Plate.e1tonos, Data.Plate.e2, Data.Plate.e2tonos, _
                                                                            s1, s2, Data.Bolts.d, Data.Bolts.d0, Data.Plate.thickness, LanguageIsGreek, _
                                                                            (Data.Plate.Columns > 1), (Data.Plate.Rows > 1), False)
-        Dim Error1 As String
-        For Each Error1 In ErrorsList
-            Me.InputErrors1.Lines.Add(Error1)
+        Dim ErrorText As String
+        For Each ErrorText In ErrorsList
+            Me.InputErrors1.Lines.Add(ErrorText)
         Next
         ' The weld size is checked against the thinner of the plate and the beam flange.
-        Error1 = EvlaVo.GeneralMethods.Check_weld(Data.a, Math.Min(Data.Plate.thickness, Data.Beam.tf), LanguageIsGreek)
-        If Error1 IsNot Nothing Then Me.InputErrors1.Lines.Add(Error1)
+        ErrorText = EvlaVo.GeneralMethods.Check_weld(Data.a, Math.Min(Data.Plate.thickness, Data.Beam.tf), LanguageIsGreek)
+        If ErrorText IsNot Nothing Then Me.InputErrors1.Lines.Add(ErrorText)
         ' The plate must fit inside the beam depth less 2c.
         If Data.Beam.h - 2 * Data.Beam.c < Data.Plate.height Then
             If LanguageIsGreek Then
@@ -144,12 +132,12 @@ Partial Public Class Form1
         Me.TabControl2.Location = New System.Drawing.Point(Me.Width - Me.SplitContainer1.Panel1.Width - Me.TabControl2.Width, Me.GroupBox2.Location.Y)
         Me.GroupBox4.Height = TabPage1.ClientSize.Height - Me.GroupBox3.Height - 20
     End Sub
-    Private time As Integer
+    Private errorPanelWidth As Integer
     Private Sub HideInputErrors()
         ShowErrors = False
-        ' Hiding starts the timer counter at 340 and showing starts it at 0, so the two run from
+        ' Hiding starts errorPanelWidth at 340 and showing starts it at 0, so the two run from
         ' opposite ends.
-        time = 340
+        errorPanelWidth = 340
         Me.Timer1.Start()
         If LanguageIsGreek = True Then
             Me.TabControl2.TabPages.Item(0).Text = "Σφάλματα"
@@ -161,7 +149,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Me.Timer1.Start()
         Me.TabControl2.TabPages.Item(0).Text = "X"
         Me.TabControl2.BringToFront()
