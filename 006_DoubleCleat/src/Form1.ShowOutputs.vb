@@ -17,16 +17,16 @@ Partial Public Class Form1
         Me.LoadCasesGrid1.SelectRow(SelectedLoadCaseRow)
 
         'criteria fail text box
-        Dim combopassed As Boolean = False
+        Dim comboFails As Boolean = False
 
         For Each Output1 As EvlaVo.BeamColumnDoubleCleatOutputs In Connection.Outputs
             If Output1.ComboFails Then
-                combopassed = True
+                comboFails = True
                 Exit For
             End If
         Next
 
-        FailureLabel.Visible = Not combopassed
+        FailureLabel.Visible = Not comboFails
 
         'output
         Dim Output As EvlaVo.BeamColumnDoubleCleatOutputs
