@@ -103,7 +103,7 @@ Partial Public Class Form1
 
         With Me.Connection.Data
 
-            Dim p1_e1, p1_e2, p2_e1, p2_e2 As Double
+            Dim p1OnBeam, p2OnColumn, p1OnColumn, p2OnBeam As Double
 
             ' A fresh list each call keeps errors from an earlier input out of the result.
             InputErrors1.Lines = New ArrayList
@@ -113,35 +113,35 @@ Partial Public Class Form1
             ' e1tonos = 30 and 3 columns give (100-60)/2 = 20. A single column or row gets a huge
             ' pitch so no spacing limit can trip, and it also avoids dividing by zero.
             If .BoltsOnBeam.Columns > 1 Then
-                p1_e1 = (.BoltsOnBeam.width - .BoltsOnBeam.e1 - .BoltsOnBeam.e1tonos) / (.BoltsOnBeam.Columns - 1)
+                p1OnBeam = (.BoltsOnBeam.width - .BoltsOnBeam.e1 - .BoltsOnBeam.e1tonos) / (.BoltsOnBeam.Columns - 1)
             Else
-                p1_e1 = 10000000000.0
+                p1OnBeam = 10000000000.0
 
             End If
 
             If .BoltsOnBeam.Rows > 1 Then
-                p2_e2 = (.BoltsOnBeam.height - .BoltsOnBeam.e2 - .BoltsOnBeam.e2tonos) / (.BoltsOnBeam.Rows - 1)
+                p2OnBeam = (.BoltsOnBeam.height - .BoltsOnBeam.e2 - .BoltsOnBeam.e2tonos) / (.BoltsOnBeam.Rows - 1)
 
             Else
-                p2_e2 = 10000000000.0
+                p2OnBeam = 10000000000.0
             End If
 
             If .BoltsOnColumn.Columns > 1 Then
-                p2_e1 = (.BoltsOnColumn.width - .BoltsOnColumn.e1 - .BoltsOnColumn.e1tonos) / (.BoltsOnColumn.Columns - 1)
+                p1OnColumn = (.BoltsOnColumn.width - .BoltsOnColumn.e1 - .BoltsOnColumn.e1tonos) / (.BoltsOnColumn.Columns - 1)
             Else
-                p2_e1 = 10000000000.0
+                p1OnColumn = 10000000000.0
             End If
             If .BoltsOnColumn.Rows > 1 Then
-                p1_e2 = (.BoltsOnColumn.height - .BoltsOnColumn.e2 - .BoltsOnColumn.e2tonos) / (.BoltsOnColumn.Rows - 1)
+                p2OnColumn = (.BoltsOnColumn.height - .BoltsOnColumn.e2 - .BoltsOnColumn.e2tonos) / (.BoltsOnColumn.Rows - 1)
             Else
-                p1_e2 = 10000000000.0
+                p2OnColumn = 10000000000.0
             End If
 
 
             If Me.Connection.BoltedConnectionOnBeam Then
                 'bolted connection on beam
                 AllErrors1 = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(.BoltsOnBeam.e1, .BoltsOnBeam.e1tonos, .BoltsOnBeam.e2, _
-                                                .BoltsOnBeam.e2tonos, p1_e1, p2_e2, .Bolts.d, .Bolts.d0, .BoltsOnBeam.thickness, LanguageIsGreek, .BoltsOnBeam.Columns > 1, .BoltsOnBeam.Rows > 1, False)
+                                                .BoltsOnBeam.e2tonos, p1OnBeam, p2OnBeam, .Bolts.d, .Bolts.d0, .BoltsOnBeam.thickness, LanguageIsGreek, .BoltsOnBeam.Columns > 1, .BoltsOnBeam.Rows > 1, False)
             Else
                 'welded connection on beam
                 AllErrors1 = New ArrayList
@@ -150,7 +150,7 @@ Partial Public Class Form1
             End If
 
             AllErrors2 = EvlaVo.GeneralMethods.GetErrors_BoltsOnPlate(.BoltsOnColumn.e1, .BoltsOnColumn.e1tonos, .BoltsOnColumn.e2, _
-                                                .BoltsOnColumn.e2tonos, p2_e1, p1_e2, .Bolts.d, .Bolts.d0, .BoltsOnColumn.thickness, LanguageIsGreek, .BoltsOnColumn.Columns > 1, .BoltsOnColumn.Rows > 1, False)
+                                                .BoltsOnColumn.e2tonos, p1OnColumn, p2OnColumn, .Bolts.d, .Bolts.d0, .BoltsOnColumn.thickness, LanguageIsGreek, .BoltsOnColumn.Columns > 1, .BoltsOnColumn.Rows > 1, False)
 
 
             ' The angle height must fit within the beam depth less 2c.
