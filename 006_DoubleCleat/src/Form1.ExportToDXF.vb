@@ -36,7 +36,7 @@ Partial Public Class Form1
         With Connection.Data
             Dim L As Double = .LegChannel.L
             Dim t As Double = .LegChannel.t
-            Dim tw As Double = .Beam.tw / 2
+            Dim halfTw As Double = .Beam.tw / 2
             Dim i, j As Integer
             Dim prb, pcb, prc, pcc As Double
             If .BoltsOnBeam.Rows > 1 Then prb = (L - .BoltsOnBeam.e2 - .BoltsOnBeam.e2tonos) / (.BoltsOnBeam.Rows - 1)
@@ -51,15 +51,15 @@ Partial Public Class Form1
             Line(-face, .Beam.h / 2 + 200, -face, -.Beam.h / 2 - 200)
             Line(face, .Beam.h / 2 + 200, face, -.Beam.h / 2 - 200)
             Column2(vDXF, .Beam.h, .Beam.b, .Beam.tw, .Beam.tf, .Beam.r, 0, 0)
-            Rect(tw, L / 2, tw + .LegChannel.d, -L / 2)
-            Rect(-tw, L / 2, -tw - .LegChannel.d, -L / 2)
+            Rect(halfTw, L / 2, halfTw + .LegChannel.d, -L / 2)
+            Rect(-halfTw, L / 2, -halfTw - .LegChannel.d, -L / 2)
             For i = 0 To .BoltsOnColumn.Rows - 1
                 For j = 0 To .BoltsOnColumn.Columns - 1
-                    Bolt1(vDXF, .Bolts.d, .Bolts.dw, .Bolts.dn, tw + .BoltsOnColumn.e1tonos + j * pcc, L / 2 - .BoltsOnColumn.e2 - i * prc)
-                    Bolt1(vDXF, .Bolts.d, .Bolts.dw, .Bolts.dn, -tw - .BoltsOnColumn.e1tonos - j * pcc, L / 2 - .BoltsOnColumn.e2 - i * prc)
+                    Bolt1(vDXF, .Bolts.d, .Bolts.dw, .Bolts.dn, halfTw + .BoltsOnColumn.e1tonos + j * pcc, L / 2 - .BoltsOnColumn.e2 - i * prc)
+                    Bolt1(vDXF, .Bolts.d, .Bolts.dw, .Bolts.dn, -halfTw - .BoltsOnColumn.e1tonos - j * pcc, L / 2 - .BoltsOnColumn.e2 - i * prc)
                 Next
             Next
-            HorDimLine(vDXF, tw, -.Beam.h / 2 - 60, tw + .LegChannel.d, -.Beam.h / 2 - 60, CStr(.LegChannel.d))
+            HorDimLine(vDXF, halfTw, -.Beam.h / 2 - 60, halfTw + .LegChannel.d, -.Beam.h / 2 - 60, CStr(.LegChannel.d))
             VerDimLine(vDXF, face + 60, -L / 2, face + 60, L / 2, CStr(L))
 
             '--- View 2: side of the beam web, the cleat leg on it with its bolts
@@ -91,11 +91,11 @@ Partial Public Class Form1
             End If
             Line(xf + 10, y3 + .Beam.b / 2, xf + 600, y3 + .Beam.b / 2)
             Line(xf + 10, y3 - .Beam.b / 2, xf + 600, y3 - .Beam.b / 2)
-            Line(xf + 10, y3 + tw, xf + 600, y3 + tw)
-            Line(xf + 10, y3 - tw, xf + 600, y3 - tw)
+            Line(xf + 10, y3 + halfTw, xf + 600, y3 + halfTw)
+            Line(xf + 10, y3 - halfTw, xf + 600, y3 - halfTw)
             For Each s As Integer In New Integer() {1, -1}
-                Rect(xf, y3 + s * tw, xf + t, y3 + s * (tw + .LegChannel.d))
-                Rect(xf, y3 + s * tw, xf + .LegChannel.b, y3 + s * (tw + t))
+                Rect(xf, y3 + s * halfTw, xf + t, y3 + s * (halfTw + .LegChannel.d))
+                Rect(xf, y3 + s * halfTw, xf + .LegChannel.b, y3 + s * (halfTw + t))
             Next
         End With
 
