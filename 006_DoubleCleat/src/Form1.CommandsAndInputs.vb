@@ -108,15 +108,15 @@ Partial Public Class Form1
                     OpenFileDialog.AddExtension = True
                     OpenFileDialog.Filter = "RennoNix3J files|*" + FileExtension
                     If OpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        Dim fl As BeamColumnDoubleCleatFileLoader
-                        fl = New BeamColumnDoubleCleatFileLoader
+                        Dim loader As BeamColumnDoubleCleatFileLoader
+                        loader = New BeamColumnDoubleCleatFileLoader
                         Try
                             ' The bindings are dropped before the loader fills Connection and are
                             ' always re-added in Finally. This way the controls never push stale
                             ' values into the object while it is being loaded, and they stay bound
                             ' even when the file is rejected.
                             RemoveDataBindings()
-                            fl.Open(OpenFileDialog.FileName, Connection)
+                            loader.Open(OpenFileDialog.FileName, Connection)
                             ' The title must already contain a four-space separator. Everything
                             ' after the last one is replaced by the path, so "Tool    a.x" becomes
                             ' "Tool    b.x". Without the separator, LastIndexOf returns -1 and
@@ -152,8 +152,8 @@ Partial Public Class Form1
                     ' changed.
                     bSaving = True
                     Try
-                        Dim Bc As New BeamColumnDoubleCleatFileExporter
-                        Bc.Save(CurrentFile, Connection)
+                        Dim exporter As New BeamColumnDoubleCleatFileExporter
+                        exporter.Save(CurrentFile, Connection)
                         Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + CurrentFile
                         DataChanged = False
                         ProjectTextBox.Modified = False
@@ -206,8 +206,8 @@ Partial Public Class Form1
                 If SaveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     bSaving = True
                     Try
-                        Dim fs As New BeamColumnDoubleCleatFileExporter()
-                        fs.Save(SaveFileDialog.FileName, Connection)
+                        Dim exporter As New BeamColumnDoubleCleatFileExporter()
+                        exporter.Save(SaveFileDialog.FileName, Connection)
                         Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + SaveFileDialog.FileName
                         bModelOpened = True
                         CurrentFile = SaveFileDialog.FileName
