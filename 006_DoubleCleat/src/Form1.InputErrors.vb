@@ -240,7 +240,7 @@ Partial Public Class Form1
     End Sub
     Private Sub HideInputErrors()
         ShowErrors = False
-        Me.time = 340
+        Me.errorPanelWidth = 340
         Me.Timer1.Start()
         If LanguageIsGreek Then
             Me.TabControl2.TabPages.Item(0).Text = "Σφάλματα"
@@ -253,7 +253,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        Me.time = 0
+        Me.errorPanelWidth = 0
         Me.Timer1.Start()
         Me.TabControl2.TabPages.Item(0).Text = "X"
         Me.TabControl2.BringToFront()

@@ -587,21 +587,21 @@ Partial Public Class Form1
             ' The panel widens 40 px per tick from 30 to 340. That is 70, 110, … 310, then 350,
             ' which is clamped to 340, so it takes 8 ticks. Closing runs the reverse, ending at
             ' 20, which is clamped back to 30.
-            time += 40
-            If time > 340 Then
-                time = 340
+            errorPanelWidth += 40
+            If errorPanelWidth > 340 Then
+                errorPanelWidth = 340
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
         Else
-            time -= 40
-            If time < 30 Then
-                time = 30
+            errorPanelWidth -= 40
+            If errorPanelWidth < 30 Then
+                errorPanelWidth = 30
                 Timer1.Stop()
             End If
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
         End If
     End Sub
     ''' <summary>

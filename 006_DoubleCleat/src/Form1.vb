@@ -38,7 +38,7 @@ Partial Public Class Form1
     ''' As an Integer field this starts at 0, the same value as the index of the first row.
     ''' </summary>
     Dim SelectedLoadCaseRow As Integer
-    Dim time As Integer
+    Dim errorPanelWidth As Integer
     Dim ShowErrors As Boolean
     Dim HaspOK As Boolean = True
     ''' <summary>
