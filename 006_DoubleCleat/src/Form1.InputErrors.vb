@@ -67,33 +67,14 @@ Partial Public Class Form1
     ''' </summary>
     Private Function Transform_x(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
         'Μετατόπιση σε σχέση με το (xc,yc)
-        Dim x1, y1 As Double
-        x1 = xp - xc
-        y1 = yp - yc
         'στροφή σε σχέση με το (xc,yc)
-        Dim y2 As Double
-        y2 = -y1
-        Dim x2 As Double
-        x2 = x1
-        x1 = y2 + xc
-        y1 = x2 + yc
-        Return x1
+        Return -(yp - yc) + xc
     End Function
 
     Private Function Transform_y(ByVal xp As Double, ByVal yp As Double, ByVal xc As Double, ByVal yc As Double) As Double
         'Μετατόπιση σε σχέση με το (xc,yc)
-        Dim x1, y1 As Double
-        x1 = xp - xc
-        y1 = yp - yc
         'στροφή σε σχέση με το (xc,yc)
-        Dim x2 As Double
-        Dim y2 As Double
-        y2 = -y1
-        x2 = x1
-
-        x1 = y2 + xc
-        y1 = x2 + yc
-        Return y1
+        Return xp - xc + yc
     End Function
     Private Sub GetInputErrors()
 
