@@ -68,7 +68,6 @@ Public Class CriticalMechanisms
         ' text.
         Dim pos As Integer = DataGrid1.ClientSize.Width - ts1.RowHeaderWidth - SystemInformation.VerticalScrollBarWidth
         Dim ProductCodeWidth As Integer = 50
-        Dim NumPagesWidth As Integer = pos - ProductCodeWidth
 
         Dim TextCol As DataGridTextBoxColumn
         TextCol = New DataGridTextBoxColumn()
