@@ -67,7 +67,7 @@ Public Class CriticalMechanisms
         ' pos - 110 and 60, which sum to pos. For example, pos 350 leaves 240 for the mechanism
         ' text.
         Dim pos As Integer = DataGrid1.ClientSize.Width - ts1.RowHeaderWidth - SystemInformation.VerticalScrollBarWidth
-        Dim ProductCodeWidth As Integer = 50
+        Dim RowColumnWidth As Integer = 50
 
         Dim TextCol As DataGridTextBoxColumn
         TextCol = New DataGridTextBoxColumn()
@@ -78,7 +78,7 @@ Public Class CriticalMechanisms
         Else
             TextCol.HeaderText = "Row"
         End If
-        TextCol.Width = ProductCodeWidth
+        TextCol.Width = RowColumnWidth
         ts1.GridColumnStyles.Add(TextCol)
 
         TextCol = New DataGridTextBoxColumn()
