@@ -88,7 +88,7 @@ Public Class CriticalMechanisms
         Else
             TextCol.HeaderText = "Critical mechanism"
         End If
-        TextCol.Width = pos - 50 - 60
+        TextCol.Width = pos - RowColumnWidth - 60
         ts1.GridColumnStyles.Add(TextCol)
 
         TextCol = New DataGridTextBoxColumn()
