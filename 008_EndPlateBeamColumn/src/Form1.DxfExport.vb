@@ -66,10 +66,10 @@ Partial Public Class Form1
             Dim xf As Double = xs2 + .EndPlateRight.width + 200
             vDXF.BeginBlock("")
             DxfRect(vDXF, xf - .EndPlateRight.width / 2, .EndPlateRight.h_over - .EndPlateRight.height, xf + .EndPlateRight.width / 2, .EndPlateRight.h_over, 4)
-            Dim a3() As Double = FindBoltsDistances_Endplate(.EndPlateRight, .BeamRight)
-            For i As Integer = 0 To a3.GetLength(0) - 1
+            Dim rowDistances() As Double = FindBoltsDistances_Endplate(.EndPlateRight, .BeamRight)
+            For i As Integer = 0 To rowDistances.GetLength(0) - 1
                 For Each xb As Double In BoltColumns(.EndPlateRight, .BeamRight, i)
-                    Bolt1(vDXF, .BoltsRight.d, .BoltsRight.dw, .BoltsRight.dn, xf + xb, .EndPlateRight.h_over - a3(i))
+                    Bolt1(vDXF, .BoltsRight.d, .BoltsRight.dw, .BoltsRight.dn, xf + xb, .EndPlateRight.h_over - rowDistances(i))
                 Next
             Next
             vDXF.EndBlock()
@@ -113,12 +113,12 @@ Partial Public Class Form1
             vDXF.EndBlock()
 
             'bolts in section through the end plate and the column flange (and backing plate)
-            Dim a3() As Double = FindBoltsDistances_Endplate(ep, beam)
+            Dim rowDistances() As Double = FindBoltsDistances_Endplate(ep, beam)
             Dim xa As Double = Min(x0 - s * tfc, x1)
             Dim xb As Double = Max(x0 - s * tfc, x1)
-            For i As Integer = 0 To a3.GetLength(0) - 1
+            For i As Integer = 0 To rowDistances.GetLength(0) - 1
                 vDXF.BeginBlock("")
-                Bolt3(vDXF, bolts.dw, bolts.dn, bolts.d, bolts.tw, bolts.th, bolts.tn, ep.h_over - a3(i), -xa, ep.h_over - a3(i), -xb, 0, 0, "M" & CStr(CInt(bolts.d)))
+                Bolt3(vDXF, bolts.dw, bolts.dn, bolts.d, bolts.tw, bolts.th, bolts.tn, ep.h_over - rowDistances(i), -xa, ep.h_over - rowDistances(i), -xb, 0, 0, "M" & CStr(CInt(bolts.d)))
                 vDXF.EndBlock()
             Next
 

@@ -23,7 +23,7 @@ Partial Public Class Form1
         Dim errorSuffix5 As String
         Dim errorSuffix6 As String
         Dim MinWidth, MinHeight, MaxWidth As Double
-        Dim a3() As Double
+        Dim rowDistances() As Double
 
         Dim Dtemp, DMaxUp, DMaxDown As Double
         Dim delta_over, delta_over_bp As Double
@@ -162,12 +162,12 @@ Partial Public Class Form1
                 'απόσταση τελευταίας σειράς κοχλιών από άκρο μετωπική
                 'δεξί
 
-                a3 = FindBoltsDistances_Endplate(.EndPlateRight, .BeamRight)
+                rowDistances = FindBoltsDistances_Endplate(.EndPlateRight, .BeamRight)
 
                 If .BackingPlateUp_right Then
-                    ' ebp is added to a3(0), so the top edge distance of the upper backing plate
+                    ' ebp is added to rowDistances(0), so the top edge distance of the upper backing plate
                     ' counts the part of the plate that extends beyond the end plate top.
-                    If .ebp + a3(0) < 2 * .BoltsRight.d Then
+                    If .ebp + rowDistances(0) < 2 * .BoltsRight.d Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Άνω ακραία απόσταση τελευταίας σειράς κοχλιών στο άνω δεξιά έλασμα όπισθεν του πέλματος πολύ μικρή, ελάχιστη = " & Math.Round(2 * .BoltsRight.d, 0) & " mm")
                         Else
@@ -185,10 +185,10 @@ Partial Public Class Form1
                     ' rows at 50, 120 and 210, DMaxUp = 180 − 120 = 60, which is checked against
                     ' 2d. With no row below the plate the last row is the lowest; with the first row
                     ' already below it no row is on the plate.
-                    DMaxUp = Dtemp - a3(a3.GetLength(0) - 1)
-                    For i1 As Integer = 0 To a3.GetLength(0) - 1
-                        If a3(i1) > Dtemp Then
-                            If i1 > 0 Then DMaxUp = Dtemp - a3(i1 - 1) Else DMaxUp = Double.MaxValue
+                    DMaxUp = Dtemp - rowDistances(rowDistances.GetLength(0) - 1)
+                    For i1 As Integer = 0 To rowDistances.GetLength(0) - 1
+                        If rowDistances(i1) > Dtemp Then
+                            If i1 > 0 Then DMaxUp = Dtemp - rowDistances(i1 - 1) Else DMaxUp = Double.MaxValue
                             Exit For
                         End If
                     Next
@@ -205,7 +205,7 @@ Partial Public Class Form1
 
                 If .BackingPlateDown_right Then
                     'κάτω δεξί
-                    If .ebp + (.EndPlateRight.height - a3(a3.GetLength(0) - 1)) < 2 * .BoltsRight.d Then
+                    If .ebp + (.EndPlateRight.height - rowDistances(rowDistances.GetLength(0) - 1)) < 2 * .BoltsRight.d Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Κάτω ακραία απόσταση τελευταίας σειράς κοχλιών στο κάτω δεξιά έλασμα όπισθεν του πέλματος πολύ μικρή, ελάχιστη = " & Math.Round(2 * .BoltsRight.d, 0) & " mm")
                         Else
@@ -224,10 +224,10 @@ Partial Public Class Form1
                     ' example, height = 500 and delta_below = 180 with rows at 50, 120, 380 and
                     ' 450: stop at 120 (500 − 120 = 380 ≥ 180), so DMaxDown = 180 − 500 + 380 =
                     ' 60.
-                    For i0 As Integer = a3.GetLength(0) - 1 To 0 Step -1
-                        If i0 + 1 <= a3.GetLength(0) - 1 Then
-                            If .EndPlateRight.height - a3(i0) >= delta_below Then
-                                DMaxDown = delta_below - .EndPlateRight.height + a3(i0 + 1)
+                    For i0 As Integer = rowDistances.GetLength(0) - 1 To 0 Step -1
+                        If i0 + 1 <= rowDistances.GetLength(0) - 1 Then
+                            If .EndPlateRight.height - rowDistances(i0) >= delta_below Then
+                                DMaxDown = delta_below - .EndPlateRight.height + rowDistances(i0 + 1)
                                 flag_bp = True
                                 Exit For
                             End If
@@ -247,10 +247,10 @@ Partial Public Class Form1
 
                 'LEFT
 
-                a3 = FindBoltsDistances_Endplate(.EndPlateLeft, .BeamLeft)
+                rowDistances = FindBoltsDistances_Endplate(.EndPlateLeft, .BeamLeft)
 
                 If .BackingPlateUp_left Then
-                    If .ebp + a3(0) < 2 * .BoltsLeft.d Then
+                    If .ebp + rowDistances(0) < 2 * .BoltsLeft.d Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Άνω ακραία απόσταση τελευταίας σειράς κοχλιών στο άνω αριστερά έλασμα όπισθεν του πέλματος πολύ μικρή, ελάχιστη = " & Math.Round(2 * .BoltsLeft.d, 0) & " mm")
                         Else
@@ -262,10 +262,10 @@ Partial Public Class Form1
 
                     ' This is the same search as for the upper right plate, applied to the left
                     ' bolt rows.
-                    delta_over = delta_over_bp - a3(a3.GetLength(0) - 1)
-                    For i01 As Integer = 0 To a3.GetLength(0) - 1
-                        If a3(i01) > delta_over_bp Then
-                            If i01 > 0 Then delta_over = delta_over_bp - a3(i01 - 1) Else delta_over = Double.MaxValue
+                    delta_over = delta_over_bp - rowDistances(rowDistances.GetLength(0) - 1)
+                    For i01 As Integer = 0 To rowDistances.GetLength(0) - 1
+                        If rowDistances(i01) > delta_over_bp Then
+                            If i01 > 0 Then delta_over = delta_over_bp - rowDistances(i01 - 1) Else delta_over = Double.MaxValue
                             Exit For
                         End If
                     Next
@@ -282,7 +282,7 @@ Partial Public Class Form1
 
                 If .BackingPlateDown_left Then
                     'κάτω αριστερό
-                    If .ebp + (.EndPlateLeft.height - a3(a3.GetLength(0) - 1)) < 2 * .BoltsLeft.d Then
+                    If .ebp + (.EndPlateLeft.height - rowDistances(rowDistances.GetLength(0) - 1)) < 2 * .BoltsLeft.d Then
                         If LanguageIsGreek Then
                             InputErrors1.Lines.Add("Κάτω ακραία απόσταση τελευταίας σειράς κοχλιών στο κάτω αριστερά έλασμα όπισθεν του πέλματος πολύ μικρή, ελάχιστη = " & Math.Round(2 * .BoltsLeft.d, 0) & " mm")
                         Else
@@ -295,10 +295,10 @@ Partial Public Class Form1
                     flag_bp2 = False
                     ' This mirrors the lower right search. It writes its result into delta_below,
                     ' whose right-side value has already been used.
-                    For i02 As Integer = a3.GetLength(0) - 1 To 0 Step -1
-                        If i02 + 1 <= a3.GetLength(0) - 1 Then
-                            If .EndPlateLeft.height - a3(i02) >= delta_below_bp Then
-                                delta_below = delta_below_bp - .EndPlateLeft.height + a3(i02 + 1)
+                    For i02 As Integer = rowDistances.GetLength(0) - 1 To 0 Step -1
+                        If i02 + 1 <= rowDistances.GetLength(0) - 1 Then
+                            If .EndPlateLeft.height - rowDistances(i02) >= delta_below_bp Then
+                                delta_below = delta_below_bp - .EndPlateLeft.height + rowDistances(i02 + 1)
                                 flag_bp2 = True
                                 Exit For
                             End If
