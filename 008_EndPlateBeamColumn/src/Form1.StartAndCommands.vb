@@ -217,8 +217,8 @@ Partial Public Class Form1
 
             Case Is = "SaveFile"
                 If bModelOpened Then
-                    Dim cm As New EndPlateBeamColumnFileExporter
-                    cm.Save(CurrentFile, Connection)
+                    Dim exporter As New EndPlateBeamColumnFileExporter
+                    exporter.Save(CurrentFile, Connection)
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + CurrentFile
                     DataChanged = False
                     ClearModified(Me)
@@ -239,8 +239,8 @@ Partial Public Class Form1
                 SaveFileDialog.AddExtension = True
                 SaveFileDialog.Filter = "End plate beam-column files|*" + FileExtension
                 If SaveFileDialog.ShowDialog() = DialogResult.OK Then
-                    Dim cm As New EndPlateBeamColumnFileExporter
-                    cm.Save(SaveFileDialog.FileName, Connection)
+                    Dim exporter As New EndPlateBeamColumnFileExporter
+                    exporter.Save(SaveFileDialog.FileName, Connection)
                     Me.Text = Me.Text.Remove(Me.Text.LastIndexOf("    "), Me.Text.Length - Me.Text.LastIndexOf("    ")) + "    " + SaveFileDialog.FileName
                     bModelOpened = True
                     CurrentFile = SaveFileDialog.FileName
