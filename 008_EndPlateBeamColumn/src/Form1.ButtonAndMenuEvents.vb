@@ -125,23 +125,23 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.ShowErrors Then
-            Me.time += 40
-            If time > 340 Then
-                time = 340
+            Me.errorPanelWidth += 40
+            If errorPanelWidth > 340 Then
+                errorPanelWidth = 340
                 Me.Timer1.Stop()
             End If
-            ' Setting X to Panel2.Width - time keeps the panel's right edge flush with Panel2
+            ' Setting X to Panel2.Width - errorPanelWidth keeps the panel's right edge flush with Panel2
             ' while its width changes.
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
         Else
-            Me.time -= 40
-            If time < 30 Then
-                time = 30
+            Me.errorPanelWidth -= 40
+            If errorPanelWidth < 30 Then
+                errorPanelWidth = 30
                 Me.Timer1.Stop()
             End If
-            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - time, TabControl2.Location.Y)
-            TabControl2.Size = New Size(time, 160)
+            TabControl2.Location = New Point(SplitContainer1.Panel2.Width - errorPanelWidth, TabControl2.Location.Y)
+            TabControl2.Size = New Size(errorPanelWidth, 160)
         End If
     End Sub
 

@@ -38,7 +38,7 @@ Partial Public Class Form1
     Private Sub HideInputErrors()
         ShowErrors = False
         ' State is set before the timer starts, so the first tick sees it.
-        time = 340
+        errorPanelWidth = 340
         Timer1.Start()
         If LanguageIsGreek Then
             TabControl2.TabPages.Item(0).Text = "Σφάλματα"
@@ -49,7 +49,7 @@ Partial Public Class Form1
     End Sub
     Private Sub ShowInputErrors()
         ShowErrors = True
-        time = 0
+        errorPanelWidth = 0
         Timer1.Start()
 
         ' While errors show, the tab caption becomes "X"; hiding restores the language caption.

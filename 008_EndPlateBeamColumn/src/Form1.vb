@@ -38,7 +38,7 @@ Partial Public Class Form1
     ''' value alone can't tell no selection from the first row selected.
     ''' </summary>
     Dim SelectedLoadCaseRow As Integer
-    Dim time As Integer
+    Dim errorPanelWidth As Integer
     Dim ShowErrors As Boolean
     Dim HaspOK As Boolean
     Dim DEMO As Boolean
