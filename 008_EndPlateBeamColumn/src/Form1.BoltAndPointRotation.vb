@@ -48,41 +48,14 @@ Partial Public Class Form1
 #Region "TransformPoint"
     'Cambiar el nulo y valor de coordenada
     Private Function Transform_x(xp As Double, yp As Double, xc As Double, yc As Double) As Double
-        Dim a As Double
-        Dim b As Double
-        Dim c As Double
-        Dim d As Double
-        Dim e As Double
-        Dim f As Double
-
         ' Quarter turn counterclockwise of (xp, yp) about (xc, yc): x' = xc - (yp - yc). E.g. (3,
         ' 1) about (1, 1) gives x' = 1.
-        a = xp - xc
-        c = yp - yc
-        b = -c
-        d = a
-        e = b + xc
-        f = d + yc
-
-        Return e
+        Return -(yp - yc) + xc
     End Function
     Private Function Transform_y(xp As Double, yp As Double, xc As Double, yc As Double) As Double
-        Dim a As Double
-        Dim b As Double
-        Dim c As Double
-        Dim d As Double
-        Dim e As Double
-        Dim f As Double
-
         ' Same quarter turn as Transform_x, returning y' = yc + (xp - xc). E.g. (3, 1) about (1,
         ' 1) gives y' = 3.
-        a = xp - xc
-        c = yp - yc
-        b = -c
-        d = a
-        e = b + xc
-        f = d + yc
-        Return f
+        Return xp - xc + yc
     End Function
 #End Region
 
