@@ -43,17 +43,17 @@ Partial Public Class Form1
         dTemp.point1.Y = Transform_y(x + dw_bolt / 2, y, xc, yc)
         vDXF.AddRectangle(dTemp)
 
-        Dim mtemp As Double
-        Dim ntemp As Double
-        Dim aa As Double
+        Dim leftArcR As Double
+        Dim midArcR As Double
+        Dim rightArcR As Double
 
         ' Only these eight exact strings are handled. Any other value leaves every offset at zero,
         ' so the arcs get radius 0 and the shank outline collapses to zero-length lines; nothing
         ' reports it. All values are fixed lengths per size and are not scaled by d_bolt or
-        ' dn_bolt. M22 and M24 share mtemp 8.8, and M36 repeats the M30 offsets apart from mtemp
-        ' and ntemp.
+        ' dn_bolt. M22 and M24 share leftArcR 8.8, and M36 repeats the M30 offsets apart from leftArcR
+        ' and midArcR.
         If Bolt_Type = "M12" Then
-            mtemp = 3.8 : ntemp = 13.8 : aa = mtemp
+            leftArcR = 3.8 : midArcR = 13.8 : rightArcR = leftArcR
             ly1 = 0.4 : lx2 = 0.9 : ly2 = 0.7 : lx3 = 0.9 : ly3 = 1.1 : ly4 = 0.5 : lx5 = 0.9 : ly5 = 0.7
             lx6 = 0.9 : ly6 = 1.1 : ly7 = 0.5 : lx8 = 0.9 : ly8 = 0.7 : lx9 = 0.7 : ly9 = 1.2
             sw = 8.7
@@ -62,7 +62,7 @@ Partial Public Class Form1
             tl1 = 4.2 : tl2 = 2.6 : tl3 = 0.5 : tl4 = 7.7 : tl5 = 1.6 : tl6 = 0.5 : tl7 = 7.7 : tl8 = 1.6 : tl9 = 0.5
             tl10 = 1.9 : tl11 = 4.2 : tl12 = 1.8 : tl13 = 0.5 : tl14 = 2.3 : tl15 = 2.8 : tl16 = 4.5 : tl17 = 5.0
         ElseIf Bolt_Type = "M16" Then
-            mtemp = 5.1 : ntemp = 18.3 : aa = mtemp
+            leftArcR = 5.1 : midArcR = 18.3 : rightArcR = leftArcR
             ly1 = 0.5 : lx2 = 1.3 : ly2 = 1.0 : lx3 = 1.3 : ly3 = 1.4 : ly4 = 0.6 : lx5 = 1.3 : ly5 = 1.0
             lx6 = 1.3 : ly6 = 1.4 : ly7 = 0.6 : lx8 = 1.3 : ly8 = 1.0 : lx9 = 0.9 : ly9 = 1.6
             sw = 11.7
@@ -71,7 +71,7 @@ Partial Public Class Form1
             tl1 = 5.6 : tl2 = 3.4 : tl3 = 0.6 : tl4 = 10.3 : tl5 = 2.1 : tl6 = 0.6 : tl7 = 10.3 : tl8 = 2.1 : tl9 = 0.6
             tl10 = 2.6 : tl11 = 5.6 : tl12 = 2.3 : tl13 = 0.6 : tl14 = 3.0 : tl15 = 3.7 : tl16 = 6.1 : tl17 = 6.7
         ElseIf Bolt_Type = "M20" Then
-            mtemp = 6.4 : ntemp = 23.2 : aa = mtemp
+            leftArcR = 6.4 : midArcR = 23.2 : rightArcR = leftArcR
             ly1 = 0.6 : lx2 = 1.6 : ly2 = 1.2 : lx3 = 1.6 : ly3 = 1.8 : ly4 = 0.8 : lx5 = 1.6 : ly5 = 1.2
             lx6 = 1.6 : ly6 = 1.8 : ly7 = 0.8 : lx8 = 1.6 : ly8 = 1.2 : lx9 = 1.1 : ly9 = 2.0
             sw = 14.6
@@ -80,7 +80,7 @@ Partial Public Class Form1
             tl1 = 7.0 : tl2 = 4.3 : tl3 = 0.8 : tl4 = 12.8 : tl5 = 2.6 : tl6 = 0.8 : tl7 = 12.8 : tl8 = 2.6 : tl9 = 0.8
             tl10 = 3.2 : tl11 = 7.0 : tl12 = 2.9 : tl13 = 0.8 : tl14 = 3.8 : tl15 = 4.6 : tl16 = 7.6 : tl17 = 8.4
         ElseIf Bolt_Type = "M22" Then
-            mtemp = 8.8 : ntemp = 32.2 : aa = mtemp
+            leftArcR = 8.8 : midArcR = 32.2 : rightArcR = leftArcR
             ly1 = 0.7 : lx2 = 1.7 : ly2 = 1.3 : lx3 = 1.7 : ly3 = 2.0 : ly4 = 0.9 : lx5 = 1.7 : ly5 = 1.3
             lx6 = 1.7 : ly6 = 2.0 : ly7 = 0.9 : lx8 = 1.7 : ly8 = 1.3 : lx9 = 1.2 : ly9 = 2.2
             sw = 16.1
@@ -89,7 +89,7 @@ Partial Public Class Form1
             tl1 = 7.7 : tl2 = 4.7 : tl3 = 0.9 : tl4 = 14.1 : tl5 = 2.8 : tl6 = 0.9 : tl7 = 14.1 : tl8 = 2.8 : tl9 = 0.9
             tl10 = 3.6 : tl11 = 7.7 : tl12 = 3.2 : tl13 = 0.9 : tl14 = 4.2 : tl15 = 5.1 : tl16 = 8.3 : tl17 = 9.2
         ElseIf Bolt_Type = "M24" Then
-            mtemp = 8.8 : ntemp = 32.1 : aa = mtemp
+            leftArcR = 8.8 : midArcR = 32.1 : rightArcR = leftArcR
             ly1 = 0.7 : lx2 = 1.9 : ly2 = 1.4 : lx3 = 1.9 : ly3 = 2.1 : ly4 = 1.0 : lx5 = 1.9 : ly5 = 1.4
             lx6 = 1.9 : ly6 = 2.1 : ly7 = 1.0 : lx8 = 1.9 : ly8 = 1.4 : lx9 = 1.4 : ly9 = 2.4
             sw = 17.5
@@ -98,7 +98,7 @@ Partial Public Class Form1
             tl1 = 8.3 : tl2 = 3.9 : tl3 = 1.0 : tl4 = 14.1 : tl5 = 3.1 : tl6 = 1.0 : tl7 = 14.1 : tl8 = 3.1 : tl9 = 1.0
             tl10 = 3.9 : tl11 = 8.3 : tl12 = 3.5 : tl13 = 1.0 : tl14 = 4.5 : tl15 = 5.5 : tl16 = 9.1 : tl17 = 10.0
         ElseIf Bolt_Type = "M27" Then
-            mtemp = 10.0 : ntemp = 36.6 : aa = mtemp
+            leftArcR = 10.0 : midArcR = 36.6 : rightArcR = leftArcR
             ly1 = 0.8 : lx2 = 2.1 : ly2 = 1.6 : lx3 = 2.1 : ly3 = 2.4 : ly4 = 1.1 : lx5 = 2.1 : ly5 = 1.6
             lx6 = 2.1 : ly6 = 2.4 : ly7 = 1.1 : lx8 = 2.1 : ly8 = 1.6 : lx9 = 1.5 : ly9 = 2.7
             sw = 19.7
@@ -107,7 +107,7 @@ Partial Public Class Form1
             tl1 = 9.4 : tl2 = 5.8 : tl3 = 1.1 : tl4 = 17.3 : tl5 = 3.5 : tl6 = 1.1 : tl7 = 17.3 : tl8 = 3.5 : tl9 = 1.1
             tl10 = 4.4 : tl11 = 9.4 : tl12 = 3.9 : tl13 = 1.1 : tl14 = 5.1 : tl15 = 6.2 : tl16 = 10.2 : tl17 = 11.3
         ElseIf Bolt_Type = "M30" Then
-            mtemp = 10.8 : ntemp = 39.8 : aa = mtemp
+            leftArcR = 10.8 : midArcR = 39.8 : rightArcR = leftArcR
             ly1 = 0.9 : lx2 = 2.4 : ly2 = 1.8 : lx3 = 2.4 : ly3 = 2.7 : ly4 = 1.2 : lx5 = 2.4 : ly5 = 1.8
             lx6 = 2.4 : ly6 = 2.7 : ly7 = 1.2 : lx8 = 2.4 : ly8 = 1.8 : lx9 = 1.7 : ly9 = 3.1
             sw = 21.9
@@ -116,7 +116,7 @@ Partial Public Class Form1
             tl1 = 10.4 : tl2 = 6.4 : tl3 = 1.2 : tl4 = 19.2 : tl5 = 3.9 : tl6 = 1.2 : tl7 = 19.2 : tl8 = 3.9 : tl9 = 1.2
             tl10 = 4.8 : tl11 = 10.4 : tl12 = 4.4 : tl13 = 1.2 : tl14 = 5.7 : tl15 = 6.9 : tl16 = 11.4 : tl17 = 12.6
         ElseIf Bolt_Type = "M36" Then
-            mtemp = 14.2 : ntemp = 52.9 : aa = mtemp
+            leftArcR = 14.2 : midArcR = 52.9 : rightArcR = leftArcR
             ly1 = 0.9 : lx2 = 2.4 : ly2 = 1.8 : lx3 = 2.4 : ly3 = 2.7 : ly4 = 1.2 : lx5 = 2.4 : ly5 = 1.8
             lx6 = 2.4 : ly6 = 2.7 : ly7 = 1.2 : lx8 = 2.4 : ly8 = 1.8 : lx9 = 1.7 : ly9 = 3.1
             sw = 21.9
@@ -134,65 +134,65 @@ Partial Public Class Form1
         ' The small arcs are centred midway across each outer face, at dn/(2*Sqrt(3)) +
         ' dn/(4*Sqrt(3)) = 3*dn/(4*Sqrt(3)) from the axis. This is the mean of the two edge-line
         ' offsets used below. With dn_bolt = 30 that is 8.66 + 4.33 = 12.99.
-        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp, xc, yc)
-        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp, xc, yc)
-        ' aa is always set equal to mtemp, so the right-hand small arcs always have the same
+        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR, xc, yc)
+        ' rightArcR is always set equal to leftArcR, so the right-hand small arcs always have the same
         ' radius as the left-hand ones.
-        dTemp.radius = mtemp
+        dTemp.radius = leftArcR
         dTemp.startAngle = 137
         dTemp.endAngle = 223
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        ' The large arc is centred on the axis, ntemp below the far face, so a larger ntemp
+        ' The large arc is centred on the axis, midArcR below the far face, so a larger midArcR
         ' flattens the curve across the middle face.
-        dTemp.point.X = Transform_x(x, y + tw_bolt + tn_bolt - ntemp, xc, yc)
-        dTemp.point.Y = Transform_y(x, y + tw_bolt + tn_bolt - ntemp, xc, yc)
+        dTemp.point.X = Transform_x(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x, y + tw_bolt + tn_bolt - midArcR, xc, yc)
         dTemp.startAngle = 158
         dTemp.endAngle = 202
-        dTemp.radius = ntemp
+        dTemp.radius = midArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - aa, xc, yc)
-        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - aa, xc, yc)
+        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + tn_bolt - rightArcR, xc, yc)
         dTemp.startAngle = 137
         dTemp.endAngle = 223
-        dTemp.radius = aa
+        dTemp.radius = rightArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mtemp, xc, yc)
-        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + mtemp, xc, yc)
+        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y + tw_bolt + leftArcR, xc, yc)
         ' 403 is 43 plus a full turn, so this arc runs from 317 through 0 to 43, the same 86
         ' degree sweep as the upper pair (137 to 223) turned by 180 degrees. Writing the end above
         ' the start keeps end minus start equal to the sweep.
         dTemp.startAngle = 317
         dTemp.endAngle = 403
-        dTemp.radius = mtemp
+        dTemp.radius = leftArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x, y + tw_bolt + ntemp, xc, yc)
-        dTemp.point.Y = Transform_y(x, y + tw_bolt + ntemp, xc, yc)
+        dTemp.point.X = Transform_x(x, y + tw_bolt + midArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x, y + tw_bolt + midArcR, xc, yc)
         ' 382 is 22 plus a full turn, giving the same 44 degree sweep as the upper large arc (158
         ' to 202), turned by 180 degrees.
         dTemp.startAngle = 338
         dTemp.endAngle = 382
-        dTemp.radius = ntemp
+        dTemp.radius = midArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + aa, xc, yc)
-        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + aa, xc, yc)
+        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y + tw_bolt + rightArcR, xc, yc)
         dTemp.startAngle = 317
         dTemp.endAngle = 403
-        dTemp.radius = aa
+        dTemp.radius = rightArcR
         vDXF.AddArc(dTemp)
 
         '-------------------------------------------------------------------------
@@ -215,12 +215,12 @@ Partial Public Class Form1
         ' The factor Sin(t) / (Sqrt(2) * Sqrt(1 - Cos(t))) reduces to Cos(t / 2), since 1 - Cos(t)
         ' = 2 * Sin(t / 2)^2. t is in radians because Math.Sin and Math.Cos take radians; the
         ' literal equals 86 degrees, the sweep of the small arcs. Each edge line therefore stops
-        ' mtemp * (1 - Cos(43 deg)), about 0.269 * mtemp, inside both head faces. For M20 that is
+        ' leftArcR * (1 - Cos(43 deg)), about 0.269 * leftArcR, inside both head faces. For M20 that is
         ' 6.4 * 0.269, about 1.72.
-        dTemp.point.X = Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x - dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x - dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
@@ -228,26 +228,26 @@ Partial Public Class Form1
         ' The edge lines sit at +-dn/Sqrt(3) and +-dn/(2*Sqrt(3)), the outer and inner edges of a
         ' hexagon with dn_bolt across flats. With dn_bolt = 30 these are 17.32 and 8.66 from the
         ' axis.
-        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x - dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x + dn_bolt / (2 * Sqrt(3)), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + tn_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x + dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x + dn_bolt / Sqrt(3), y + tw_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         'BOLT SHANK SECTION
@@ -568,21 +568,21 @@ Partial Public Class Form1
         ' These values repeat the first table, and nothing in between changes them. Edit both
         ' tables together, or the nut and the head will be drawn with different arcs.
         If Bolt_Type = "M12" Then
-            mtemp = 3.8 : ntemp = 13.8 : aa = mtemp
+            leftArcR = 3.8 : midArcR = 13.8 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M16" Then
-            mtemp = 5.1 : ntemp = 18.3 : aa = mtemp
+            leftArcR = 5.1 : midArcR = 18.3 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M20" Then
-            mtemp = 6.4 : ntemp = 23.2 : aa = mtemp
+            leftArcR = 6.4 : midArcR = 23.2 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M22" Then
-            mtemp = 8.8 : ntemp = 32.2 : aa = mtemp
+            leftArcR = 8.8 : midArcR = 32.2 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M24" Then
-            mtemp = 8.8 : ntemp = 32.1 : aa = mtemp
+            leftArcR = 8.8 : midArcR = 32.1 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M27" Then
-            mtemp = 10.0 : ntemp = 36.6 : aa = mtemp
+            leftArcR = 10.0 : midArcR = 36.6 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M30" Then
-            mtemp = 10.8 : ntemp = 39.8 : aa = mtemp
+            leftArcR = 10.8 : midArcR = 39.8 : rightArcR = leftArcR
         ElseIf Bolt_Type = "M36" Then
-            mtemp = 14.2 : ntemp = 52.9 : aa = mtemp
+            leftArcR = 14.2 : midArcR = 52.9 : rightArcR = leftArcR
         End If
 
         '------------------------------------------------------------------------
@@ -592,59 +592,59 @@ Partial Public Class Form1
         dTemp.color = 1
         ' The nut's near face is at y1 - tw_bolt and its far face at y1 - tw_bolt - th_bolt. The
         ' nut depth comes from th_bolt, whereas the head depth comes from tn_bolt. The upper pair
-        ' of arcs is centred mtemp below the near face.
-        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - mtemp, xc, yc)
-        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - mtemp, xc, yc)
-        dTemp.radius = mtemp
+        ' of arcs is centred leftArcR below the near face.
+        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - leftArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - leftArcR, xc, yc)
+        dTemp.radius = leftArcR
         dTemp.startAngle = 137
         dTemp.endAngle = 223
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1, y1 - tw_bolt - ntemp, xc, yc)
-        dTemp.point.Y = Transform_y(x1, y1 - tw_bolt - ntemp, xc, yc)
+        dTemp.point.X = Transform_x(x1, y1 - tw_bolt - midArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1, y1 - tw_bolt - midArcR, xc, yc)
         dTemp.startAngle = 158
         dTemp.endAngle = 202
-        dTemp.radius = ntemp
+        dTemp.radius = midArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - aa, xc, yc)
-        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - aa, xc, yc)
+        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - rightArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - rightArcR, xc, yc)
         dTemp.startAngle = 137
         dTemp.endAngle = 223
-        dTemp.radius = aa
+        dTemp.radius = rightArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        ' The lower pair is centred mtemp above the nut's far face, mirroring the head's lower
+        ' The lower pair is centred leftArcR above the nut's far face, mirroring the head's lower
         ' pair.
-        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp, xc, yc)
-        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp, xc, yc)
+        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)) - dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR, xc, yc)
         dTemp.startAngle = 317
         dTemp.endAngle = 403
-        dTemp.radius = mtemp
+        dTemp.radius = leftArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + ntemp, xc, yc)
-        dTemp.point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + ntemp, xc, yc)
+        dTemp.point.X = Transform_x(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1, y1 - tw_bolt - th_bolt + midArcR, xc, yc)
         dTemp.startAngle = 338
         dTemp.endAngle = 382
-        dTemp.radius = ntemp
+        dTemp.radius = midArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + aa, xc, yc)
-        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + aa, xc, yc)
+        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
+        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)) + dn_bolt / (4 * Sqrt(3)), y1 - tw_bolt - th_bolt + rightArcR, xc, yc)
         dTemp.startAngle = 317
         dTemp.endAngle = 403
-        dTemp.radius = aa
+        dTemp.radius = rightArcR
         vDXF.AddArc(dTemp)
 
         dTemp.Clear()
@@ -662,35 +662,35 @@ Partial Public Class Form1
         dTemp.Clear()
         dTemp.color = 1
         ' This uses the same Cos(t / 2) inset as the head edges, with the far-face end given
-        ' first, so each line stops about 0.269 * mtemp inside both nut faces.
-        dTemp.point.X = Transform_x(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        ' first, so each line stops about 0.269 * leftArcR inside both nut faces.
+        dTemp.point.X = Transform_x(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x1 - dn_bolt / Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x1 - dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x1 + dn_bolt / (2 * Sqrt(3)), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         dTemp.Clear()
         dTemp.color = 1
-        dTemp.point.X = Transform_x(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point.Y = Transform_y(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + mtemp - (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.X = Transform_x(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
-        dTemp.point1.Y = Transform_y(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - mtemp + (mtemp * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.X = Transform_x(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point.Y = Transform_y(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - th_bolt + leftArcR - (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.X = Transform_x(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
+        dTemp.point1.Y = Transform_y(x1 + dn_bolt / Sqrt(3), y1 - tw_bolt - leftArcR + (leftArcR * Sin(1.5009831567151235)) / (Sqrt(2) * Sqrt(1 - Cos(1.5009831567151235))), xc, yc)
         vDXF.AddLine(dTemp)
 
         'BOLT SHANK BETWEEN THE PLATES
