@@ -19,17 +19,17 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub HorDimLine(ByRef vDXF As DXFExport, _
             ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal text As String)
-        Dim dx As Double, Shift As Double, P As Object, D As DXFData
+        Dim endRadius As Double, tickLength As Double, P As Object, D As DXFData
         ' This is an exact Double comparison, so any difference in y, however small, returns
         ' before anything is written, not even an empty block. Callers must pass the same y value
         ' for both ends.
         If y1 <> y2 Then Exit Sub
-        ' Shift is both how far the overshoot line runs past each end and the half-length of each
+        ' tickLength is both how far the overshoot line runs past each end and the half-length of each
         ' tick, so every tick is 2 * 10.2 = 20.4 units tall.
-        Shift = 10.2
-        ' dx is the radius of the end circles and of the filled discs. The fan vertices below use
-        ' fixed offsets sized for 6.1, so changing dx alone leaves the discs out of round.
-        dx = 6.1
+        tickLength = 10.2
+        ' endRadius is the radius of the end circles and of the filled discs. The fan vertices below use
+        ' fixed offsets sized for 6.1, so changing endRadius alone leaves the discs out of round.
+        endRadius = 6.1
         ' Everything up to EndBlock goes into one unnamed block.
         vDXF.BeginBlock("")
         ' D is reused for every entity, so each later one starts from Clear() and sets its colour
@@ -47,21 +47,21 @@ Partial Public Class Form1
         D.color = 2
         D.point.X = x1
         D.point.Y = y1
-        D.radius = dx
+        D.radius = endRadius
         vDXF.AddCircle(D)
         D.Clear()
         D.color = 2
         D.point.X = x2
         D.point.Y = y2
-        D.radius = dx
+        D.radius = endRadius
         vDXF.AddCircle(D)
         D.Clear()
         D.color = 2
         ' This line covers the measured segment plus 10.2 past each end. It only reaches outward
         ' when x1 < x2; with x1 > x2 it stops short inside the segment instead.
-        D.point.X = x1 - Shift
+        D.point.X = x1 - tickLength
         D.point.Y = y1
-        D.point1.X = x2 + Shift
+        D.point1.X = x2 + tickLength
         D.point1.Y = y2
         vDXF.AddLine(D)
         D.Clear()
@@ -70,28 +70,28 @@ Partial Public Class Form1
         D.point.X = x1
         D.point.Y = y1
         D.point1.X = x1
-        D.point1.Y = y1 + Shift
+        D.point1.Y = y1 + tickLength
         vDXF.AddLine(D)
         D.Clear()
         D.color = 2
         D.point.X = x1
         D.point.Y = y1
         D.point1.X = x1
-        D.point1.Y = y1 - Shift
+        D.point1.Y = y1 - tickLength
         vDXF.AddLine(D)
         D.Clear()
         D.color = 2
         D.point.X = x2
         D.point.Y = y2
         D.point1.X = x2
-        D.point1.Y = y2 + Shift
+        D.point1.Y = y2 + tickLength
         vDXF.AddLine(D)
         D.Clear()
         D.color = 2
         D.point.X = x2
         D.point.Y = y2
         D.point1.X = x2
-        D.point1.Y = y2 - Shift
+        D.point1.Y = y2 - tickLength
         vDXF.AddLine(D)
         D.Clear()
         D.color = 2
@@ -110,7 +110,7 @@ Partial Public Class Form1
         P = New DXFPoint
         D.Clear()
         ' Each end gets 16 triangle fans from the end point, four per quadrant, which together
-        ' approximate a filled disc of radius dx over the end circle. This is the first triangle
+        ' approximate a filled disc of radius endRadius over the end circle. This is the first triangle
         ' of the upper-left quadrant at x1.
         D.color = DXFExport.ColorToDXF(Color.Yellow)
         ' Each hatch has a single boundary path, held as the point list in D.points(0).
@@ -123,14 +123,14 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1
-        P.Y = y1 + dx
+        P.Y = y1 + endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         ' The rim vertices (0, 6.1), (-2, 5.8), (-4, 4.5), (-5.5, 2.5) and (-6.1, 0), relative to
         ' the end point, all lie about 6.0 to 6.1 from it, so the fan follows the circle. Example:
         ' (-4, 4.5) is sqrt(16 + 20.25), about 6.02 away.
         P.X = x1 - 2
-        P.Y = y1 + dx - 0.3
+        P.Y = y1 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -145,11 +145,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 2
-        P.Y = y1 + dx - 0.3
+        P.Y = y1 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 4
-        P.Y = y1 + dx - 1.6
+        P.Y = y1 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -164,7 +164,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 4
-        P.Y = y1 + dx - 1.6
+        P.Y = y1 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 5.5
@@ -186,7 +186,7 @@ Partial Public Class Form1
         P.Y = y1 + 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x1 - dx
+        P.X = x1 - endRadius
         P.Y = y1
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -204,11 +204,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1
-        P.Y = y1 + dx
+        P.Y = y1 + endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 2
-        P.Y = y1 + dx - 0.3
+        P.Y = y1 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -223,11 +223,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 2
-        P.Y = y1 + dx - 0.3
+        P.Y = y1 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 4
-        P.Y = y1 + dx - 1.6
+        P.Y = y1 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -242,7 +242,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 4
-        P.Y = y1 + dx - 1.6
+        P.Y = y1 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 5.5
@@ -264,7 +264,7 @@ Partial Public Class Form1
         P.Y = y1 + 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x1 + dx
+        P.X = x1 + endRadius
         P.Y = y1
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -282,11 +282,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1
-        P.Y = y1 - dx
+        P.Y = y1 - endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 2
-        P.Y = y1 - dx + 0.3
+        P.Y = y1 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -301,11 +301,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 2
-        P.Y = y1 - dx + 0.3
+        P.Y = y1 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 4
-        P.Y = y1 - dx + 1.6
+        P.Y = y1 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -320,7 +320,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 4
-        P.Y = y1 - dx + 1.6
+        P.Y = y1 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 - 5.5
@@ -342,7 +342,7 @@ Partial Public Class Form1
         P.Y = y1 - 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x1 - dx
+        P.X = x1 - endRadius
         P.Y = y1
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -358,11 +358,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1
-        P.Y = y1 - dx
+        P.Y = y1 - endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 2
-        P.Y = y1 - dx + 0.3
+        P.Y = y1 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -377,11 +377,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 2
-        P.Y = y1 - dx + 0.3
+        P.Y = y1 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 4
-        P.Y = y1 - dx + 1.6
+        P.Y = y1 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -396,7 +396,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 4
-        P.Y = y1 - dx + 1.6
+        P.Y = y1 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x1 + 5.5
@@ -418,7 +418,7 @@ Partial Public Class Form1
         P.Y = y1 - 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x1 + dx
+        P.X = x1 + endRadius
         P.Y = y1
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -435,11 +435,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2
-        P.Y = y2 + dx
+        P.Y = y2 + endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 2
-        P.Y = y2 + dx - 0.3
+        P.Y = y2 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -454,11 +454,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 2
-        P.Y = y2 + dx - 0.3
+        P.Y = y2 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 4
-        P.Y = y2 + dx - 1.6
+        P.Y = y2 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -473,7 +473,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 4
-        P.Y = y2 + dx - 1.6
+        P.Y = y2 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 5.5
@@ -495,7 +495,7 @@ Partial Public Class Form1
         P.Y = y2 + 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x2 - dx
+        P.X = x2 - endRadius
         P.Y = y2
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -511,11 +511,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2
-        P.Y = y2 + dx
+        P.Y = y2 + endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 2
-        P.Y = y2 + dx - 0.3
+        P.Y = y2 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -530,11 +530,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 2
-        P.Y = y2 + dx - 0.3
+        P.Y = y2 + endRadius - 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 4
-        P.Y = y2 + dx - 1.6
+        P.Y = y2 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -549,7 +549,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 4
-        P.Y = y2 + dx - 1.6
+        P.Y = y2 + endRadius - 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 5.5
@@ -571,7 +571,7 @@ Partial Public Class Form1
         P.Y = y2 + 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x2 + dx
+        P.X = x2 + endRadius
         P.Y = y2
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -587,11 +587,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2
-        P.Y = y2 - dx
+        P.Y = y2 - endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 2
-        P.Y = y2 - dx + 0.3
+        P.Y = y2 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -606,11 +606,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 2
-        P.Y = y2 - dx + 0.3
+        P.Y = y2 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 4
-        P.Y = y2 - dx + 1.6
+        P.Y = y2 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -625,7 +625,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 4
-        P.Y = y2 - dx + 1.6
+        P.Y = y2 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 - 5.5
@@ -647,7 +647,7 @@ Partial Public Class Form1
         P.Y = y2 - 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x2 - dx
+        P.X = x2 - endRadius
         P.Y = y2
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
@@ -663,11 +663,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2
-        P.Y = y2 - dx
+        P.Y = y2 - endRadius
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 2
-        P.Y = y2 - dx + 0.3
+        P.Y = y2 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -682,11 +682,11 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 2
-        P.Y = y2 - dx + 0.3
+        P.Y = y2 - endRadius + 0.3
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 4
-        P.Y = y2 - dx + 1.6
+        P.Y = y2 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
         vDXF.AddHatch(D)
@@ -701,7 +701,7 @@ Partial Public Class Form1
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 4
-        P.Y = y2 - dx + 1.6
+        P.Y = y2 - endRadius + 1.6
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
         P.X = x2 + 5.5
@@ -723,7 +723,7 @@ Partial Public Class Form1
         P.Y = y2 - 2.5
         CType(D.points(0), ArrayList).Add(P)
         P = New DXFPoint
-        P.X = x2 + dx
+        P.X = x2 + endRadius
         P.Y = y2
         CType(D.points(0), ArrayList).Add(P)
         D.style = 0
