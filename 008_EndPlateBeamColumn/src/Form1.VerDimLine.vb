@@ -3,7 +3,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Draws a vertical dimension between (x1, y1) and (x2, y2). It adds a line, a circle of radius
-    ''' rr at each end, horizontal and vertical ticks at each end, and a label left of the line's
+    ''' endRadius at each end, horizontal and vertical ticks at each end, and a label left of the line's
     ''' midpoint. Each end circle is then filled in yellow.
     ''' </summary>
     Private Sub VerDimLine(ByRef vDXF As DXF.DXFExport, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal text As String)
@@ -16,11 +16,11 @@ Partial Public Class Form1
         ' point is typed Object, so the X and Y assignments below are late-bound. This compiles
         ' only with Option Strict Off.
         Dim point As Object
-        ' rr is the radius of both end circles and of the filled discs inside them. L is the
-        ' length of the tick lines drawn from each end. With L = 10.2 and rr = 6.1, every tick
+        ' endRadius is the radius of both end circles and of the filled discs inside them. tickLength is the
+        ' length of the tick lines drawn from each end. With tickLength = 10.2 and endRadius = 6.1, every tick
         ' reaches 4.1 beyond its circle.
-        Dim rr As Double = 6.1
-        Dim L As Double = 10.2
+        Dim endRadius As Double = 6.1
+        Dim tickLength As Double = 10.2
         ' The block holds the line, both circles, the six ticks and the label. The fills are added
         ' only after EndBlock.
         vDXF.BeginBlock("")
@@ -39,21 +39,21 @@ Partial Public Class Form1
         data.color = 2
         data.point.X = x1
         data.point.Y = y1
-        data.radius = rr
+        data.radius = endRadius
         vDXF.AddCircle(data)
         data.Clear()
         data.color = 2
         data.point.X = x2
         data.point.Y = y2
-        data.radius = rr
+        data.radius = endRadius
         vDXF.AddCircle(data)
         data.Clear()
         data.color = 2
         data.point.X = x1
         data.point.Y = y1
-        ' Horizontal ticks run both ways from each end, for a total span of 2 * L = 20.4 across
+        ' Horizontal ticks run both ways from each end, for a total span of 2 * tickLength = 20.4 across
         ' the point.
-        data.point1.X = x1 - L
+        data.point1.X = x1 - tickLength
         data.point1.Y = y1
 
         vDXF.AddLine(data)
@@ -61,7 +61,7 @@ Partial Public Class Form1
         data.color = 2
         data.point.X = x1
         data.point.Y = y1
-        data.point1.X = x1 + L
+        data.point1.X = x1 + tickLength
         data.point1.Y = y1
 
         vDXF.AddLine(data)
@@ -73,7 +73,7 @@ Partial Public Class Form1
         ' At the first point the vertical tick runs toward -Y, and at the second point toward +Y.
         ' Both therefore point away from the measured segment only when y1 < y2. With the points
         ' the other way round, both ticks point into the segment.
-        data.point1.Y = y1 - L
+        data.point1.Y = y1 - tickLength
         vDXF.AddLine(data)
 
 
@@ -82,14 +82,14 @@ Partial Public Class Form1
         data.point.X = x2
         data.point.Y = y2
         data.point1.X = x2
-        data.point1.Y = y2 + L
+        data.point1.Y = y2 + tickLength
         vDXF.AddLine(data)
 
         data.Clear()
         data.color = 2
         data.point.X = x2
         data.point.Y = y2
-        data.point1.X = x2 - L
+        data.point1.X = x2 - tickLength
         data.point1.Y = y2
         vDXF.AddLine(data)
 
@@ -97,7 +97,7 @@ Partial Public Class Form1
         data.color = 2
         data.point.X = x2
         data.point.Y = y2
-        data.point1.X = x2 + L
+        data.point1.X = x2 + tickLength
         data.point1.Y = y2
         vDXF.AddLine(data)
 
@@ -110,14 +110,14 @@ Partial Public Class Form1
         data.point.X = (x1 + x2) / 2 - 10 - (text.Length * 10)
         data.point.Y = (y1 + y2) / 2
         data.text = text
-        ' The label height of 12 is in drawing units, the same units as rr and L.
+        ' The label height of 12 is in drawing units, the same units as endRadius and tickLength.
         data.height = 12
         vDXF.AddText(data)
         vDXF.EndBlock()
 
         ' Everything below fills the two end circles. Each end gets 16 yellow triangles fanning
         ' out from its centre: four per quarter, each spanning two neighbouring rim points.
-        ' Together they make a 16-sided polygon close to the circle of radius rr. With 16
+        ' Together they make a 16-sided polygon close to the circle of radius endRadius. With 16
         ' triangles at each of two ends, 32 hatches are added, all after EndBlock, so they are not
         ' part of the block.
         point = New DXF.DXFPoint
@@ -134,15 +134,15 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1
-        ' Only the rim vertices written with rr follow the radius. The fixed offsets (2 and 0.3, 4
-        ' and 1.6, 5.5 and 2.5) are tuned for rr = 6.1. For example, (-4, 4.5) from the centre is
-        ' about 6.02 away and (-2, 5.8) about 6.13. If rr changes, these numbers must be rescaled
+        ' Only the rim vertices written with endRadius follow the radius. The fixed offsets (2 and 0.3, 4
+        ' and 1.6, 5.5 and 2.5) are tuned for endRadius = 6.1. For example, (-4, 4.5) from the centre is
+        ' about 6.02 away and (-2, 5.8) about 6.13. If endRadius changes, these numbers must be rescaled
         ' in all 32 triangles, or the fill will no longer match the circle.
-        point.Y = y1 + rr
+        point.Y = y1 + endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 2
-        point.Y = y1 + rr - 0.3
+        point.Y = y1 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -158,11 +158,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 2
-        point.Y = y1 + rr - 0.3
+        point.Y = y1 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 4
-        point.Y = y1 + rr - 1.6
+        point.Y = y1 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -178,7 +178,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 4
-        point.Y = y1 + rr - 1.6
+        point.Y = y1 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 5.5
@@ -201,7 +201,7 @@ Partial Public Class Form1
         point.Y = y1 + 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x1 - rr
+        point.X = x1 - endRadius
         point.Y = y1
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -220,11 +220,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1
-        point.Y = y1 + rr
+        point.Y = y1 + endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 2
-        point.Y = y1 + rr - 0.3
+        point.Y = y1 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -240,11 +240,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 2
-        point.Y = y1 + rr - 0.3
+        point.Y = y1 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 4
-        point.Y = y1 + rr - 1.6
+        point.Y = y1 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -260,7 +260,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 4
-        point.Y = y1 + rr - 1.6
+        point.Y = y1 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 5.5
@@ -283,14 +283,14 @@ Partial Public Class Form1
         point.Y = y1 + 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x1 + rr
+        point.X = x1 + endRadius
         point.Y = y1
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
 
         ' The lower half mirrors the upper half with the Y offsets negated. The 0.3 and 1.6 are
-        ' therefore added to -rr instead of subtracted from +rr.
+        ' therefore added to -endRadius instead of subtracted from +endRadius.
         data.Clear()
         data.color = DXF.DXFExport.ColorToDXF(Color.Yellow)
         data.count = 1
@@ -302,11 +302,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1
-        point.Y = y1 - rr
+        point.Y = y1 - endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 2
-        point.Y = y1 - rr + 0.3
+        point.Y = y1 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -322,11 +322,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 2
-        point.Y = y1 - rr + 0.3
+        point.Y = y1 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 4
-        point.Y = y1 - rr + 1.6
+        point.Y = y1 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -342,7 +342,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 4
-        point.Y = y1 - rr + 1.6
+        point.Y = y1 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 - 5.5
@@ -365,7 +365,7 @@ Partial Public Class Form1
         point.Y = y1 - 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x1 - rr
+        point.X = x1 - endRadius
         point.Y = y1
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -382,11 +382,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1
-        point.Y = y1 - rr
+        point.Y = y1 - endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 2
-        point.Y = y1 - rr + 0.3
+        point.Y = y1 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -402,11 +402,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 2
-        point.Y = y1 - rr + 0.3
+        point.Y = y1 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 4
-        point.Y = y1 - rr + 1.6
+        point.Y = y1 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -422,7 +422,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 4
-        point.Y = y1 - rr + 1.6
+        point.Y = y1 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x1 + 5.5
@@ -445,7 +445,7 @@ Partial Public Class Form1
         point.Y = y1 - 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x1 + rr
+        point.X = x1 + endRadius
         point.Y = y1
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -464,11 +464,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2
-        point.Y = y2 + rr
+        point.Y = y2 + endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 2
-        point.Y = y2 + rr - 0.3
+        point.Y = y2 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -484,11 +484,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 2
-        point.Y = y2 + rr - 0.3
+        point.Y = y2 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 4
-        point.Y = y2 + rr - 1.6
+        point.Y = y2 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -504,7 +504,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 4
-        point.Y = y2 + rr - 1.6
+        point.Y = y2 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 5.5
@@ -527,7 +527,7 @@ Partial Public Class Form1
         point.Y = y2 + 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x2 - rr
+        point.X = x2 - endRadius
         point.Y = y2
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -544,11 +544,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2
-        point.Y = y2 + rr
+        point.Y = y2 + endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 2
-        point.Y = y2 + rr - 0.3
+        point.Y = y2 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -564,11 +564,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 2
-        point.Y = y2 + rr - 0.3
+        point.Y = y2 + endRadius - 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 4
-        point.Y = y2 + rr - 1.6
+        point.Y = y2 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -584,7 +584,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 4
-        point.Y = y2 + rr - 1.6
+        point.Y = y2 + endRadius - 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 5.5
@@ -607,7 +607,7 @@ Partial Public Class Form1
         point.Y = y2 + 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x2 + rr
+        point.X = x2 + endRadius
         point.Y = y2
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -624,11 +624,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2
-        point.Y = y2 - rr
+        point.Y = y2 - endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 2
-        point.Y = y2 - rr + 0.3
+        point.Y = y2 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -644,11 +644,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 2
-        point.Y = y2 - rr + 0.3
+        point.Y = y2 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 4
-        point.Y = y2 - rr + 1.6
+        point.Y = y2 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -664,7 +664,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 4
-        point.Y = y2 - rr + 1.6
+        point.Y = y2 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 - 5.5
@@ -687,7 +687,7 @@ Partial Public Class Form1
         point.Y = y2 - 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x2 - rr
+        point.X = x2 - endRadius
         point.Y = y2
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
@@ -704,11 +704,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2
-        point.Y = y2 - rr
+        point.Y = y2 - endRadius
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 2
-        point.Y = y2 - rr + 0.3
+        point.Y = y2 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -724,11 +724,11 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 2
-        point.Y = y2 - rr + 0.3
+        point.Y = y2 - endRadius + 0.3
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 4
-        point.Y = y2 - rr + 1.6
+        point.Y = y2 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
         vDXF.AddHatch(data)
@@ -744,7 +744,7 @@ Partial Public Class Form1
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 4
-        point.Y = y2 - rr + 1.6
+        point.Y = y2 - endRadius + 1.6
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
         point.X = x2 + 5.5
@@ -767,7 +767,7 @@ Partial Public Class Form1
         point.Y = y2 - 2.5
         CType(data.points(0), ArrayList).Add(point)
         point = New DXF.DXFPoint
-        point.X = x2 + rr
+        point.X = x2 + endRadius
         point.Y = y2
         CType(data.points(0), ArrayList).Add(point)
         data.style = 0
