@@ -185,27 +185,27 @@ Partial Public Class Form1
                     ' bSaving keeps Draw from running while the file is written.
                     bSaving = True
                     Try
-                    Dim a As New FlangeWebPlatesBeamsFileExporter
-                    a.Save(CurrentFile, Connection)
-                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) & "    " & CurrentFile
-                    DataChanged = False
+                        Dim a As New FlangeWebPlatesBeamsFileExporter
+                        a.Save(CurrentFile, Connection)
+                        Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) & "    " & CurrentFile
+                        DataChanged = False
 
-                    ' Modified flags are cleared so the LostFocus handlers do not treat the saved
-                    ' text as a new edit and set DataChanged again.
-                    aflTextBox.Modified = False
-                    awTextBox.Modified = False
-                    ProjectTextBox.Modified = False
-                    ConnectionTextBox.Modified = False
-                    gapTextBox.Modified = False
-                    aplate_flangeTextBox.Modified = False
-                    bplate_flangeTextBox.Modified = False
-                    tplate_flangeTextBox.Modified = False
+                        ' Modified flags are cleared so the LostFocus handlers do not treat the saved
+                        ' text as a new edit and set DataChanged again.
+                        aflTextBox.Modified = False
+                        awTextBox.Modified = False
+                        ProjectTextBox.Modified = False
+                        ConnectionTextBox.Modified = False
+                        gapTextBox.Modified = False
+                        aplate_flangeTextBox.Modified = False
+                        bplate_flangeTextBox.Modified = False
+                        tplate_flangeTextBox.Modified = False
 
-                    aplate_webTextBox.Modified = False
-                    bplate_webTextBox.Modified = False
-                    tplate_webTextBox.Modified = False
+                        aplate_webTextBox.Modified = False
+                        bplate_webTextBox.Modified = False
+                        tplate_webTextBox.Modified = False
                     Finally
-                    bSaving = False
+                        bSaving = False
                     End Try
 
                     ' A database copy is written only when OutFolder is set. It goes to
@@ -249,27 +249,27 @@ Partial Public Class Form1
                     bSaving = True
                     Try
 
-                    Dim a As New FlangeWebPlatesBeamsFileExporter
-                    a.Save(SaveFileDialog.FileName, Connection)
-                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) & "    " & SaveFileDialog.FileName
-                    bModelOpened = True
-                    CurrentFile = SaveFileDialog.FileName
-                    DataChanged = False
+                        Dim a As New FlangeWebPlatesBeamsFileExporter
+                        a.Save(SaveFileDialog.FileName, Connection)
+                        Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) & "    " & SaveFileDialog.FileName
+                        bModelOpened = True
+                        CurrentFile = SaveFileDialog.FileName
+                        DataChanged = False
 
-                    aflTextBox.Modified = False
-                    awTextBox.Modified = False
-                    ProjectTextBox.Modified = False
-                    ConnectionTextBox.Modified = False
-                    gapTextBox.Modified = False
-                    aplate_flangeTextBox.Modified = False
-                    bplate_flangeTextBox.Modified = False
-                    tplate_flangeTextBox.Modified = False
+                        aflTextBox.Modified = False
+                        awTextBox.Modified = False
+                        ProjectTextBox.Modified = False
+                        ConnectionTextBox.Modified = False
+                        gapTextBox.Modified = False
+                        aplate_flangeTextBox.Modified = False
+                        bplate_flangeTextBox.Modified = False
+                        tplate_flangeTextBox.Modified = False
 
-                    aplate_webTextBox.Modified = False
-                    bplate_webTextBox.Modified = False
-                    tplate_webTextBox.Modified = False
+                        aplate_webTextBox.Modified = False
+                        bplate_webTextBox.Modified = False
+                        tplate_webTextBox.Modified = False
                     Finally
-                    bSaving = False
+                        bSaving = False
                     End Try
 
                 End If
