@@ -183,9 +183,9 @@ Public Class GeneralMethods
             p1 = p2
             p2 = p1_temp
 
-            Dim chnageCheckp As Boolean = checkp1
+            Dim checkp1_temp As Boolean = checkp1
             checkp1 = checkp2
-            checkp2 = chnageCheckp
+            checkp2 = checkp1_temp
 
         End If
 
