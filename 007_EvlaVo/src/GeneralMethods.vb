@@ -1171,7 +1171,7 @@ Public Class GeneralMethods
     ''' </summary>
     Public Shared Function PointInLine(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal xp As Double, ByVal yp As Double, ByVal zp As Double, ByVal InLine As Boolean) As Boolean
 
-        Dim exit_do As Boolean
+        Dim passesBetween As Boolean
         Dim xl As Double
         Dim xm As Double
         Dim yl As Double
@@ -1207,17 +1207,17 @@ Public Class GeneralMethods
         ym = Math.Max(y1, y2)
         zm = Math.Max(z1, z2)
 
-        exit_do = False
+        passesBetween = False
 
         If InLine Then
             If (xp > xl And xp < xm) Or (yp > yl And yp < ym) Or (zp > zl And zp < zm) Then
-                exit_do = True
+                passesBetween = True
             End If
         End If
 
-        If InLine = False Then exit_do = True
+        If InLine = False Then passesBetween = True
 
-        Return InLineInX And InLineInY And InLineInZ And exit_do
+        Return InLineInX And InLineInY And InLineInZ And passesBetween
 
     End Function
 
