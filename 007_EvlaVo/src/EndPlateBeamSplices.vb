@@ -101,7 +101,7 @@
             ' Index into Me.LoadCases for each output. This assumes con.Outputs returns one entry
             ' per load case in the same order; otherwise Sj pairs with the wrong moment or the
             ' index runs past the list.
-            Dim si As Int32 = 0
+            Dim loadCaseIndex As Int32 = 0
             Me.Outputs = New ArrayList
             For Each o As EndPlateBeamColumnOutputs In con.Outputs
                 Dim outp As New EndPlateBeamSplicesOutputs
@@ -116,14 +116,14 @@
                 ' Initial stiffness as |Med / rotation|, e.g. 100 / 0.002 = 50 000 moment units
                 ' per radian. A zero rotation gives Infinity, and zero moment with zero rotation
                 ' gives NaN.
-                outp.Sj = Math.Abs(CType(Me.LoadCases(si), UILibrary.LoadCaseMNV).Med / o.Rotation_right)
+                outp.Sj = Math.Abs(CType(Me.LoadCases(loadCaseIndex), UILibrary.LoadCaseMNV).Med / o.Rotation_right)
                 ' A case fails on the axial bound or on any usage ratio above 1; exactly 1 still
                 ' passes.
                 If outp.AxialExceedsUpperBound Or outp.InteractionCapacity > 1 Or outp.MomentCapacity > 1 Or outp.ShearCapacity > 1 Or outp.WeldCapacity > 1 Then
                     outp.ComboFails = True
                 End If
                 Me.Outputs.Add(outp)
-                si += 1
+                loadCaseIndex += 1
             Next
         End With
     End Sub
