@@ -305,13 +305,13 @@
 
 
                     'STRENGTH OF WELDS
-                    Dim secondpart As Double = .Beam.fu / (Math.Sqrt(3) * bw * .gamaM2)
+                    Dim weldStrength As Double = .Beam.fu / (Math.Sqrt(3) * bw * .gamaM2)
                     ' 2 * aplate_flange / 2 reduces to aplate_flange, so the stress is
                     ' resultantflange / (aplate_flange * afl).
                     Dim duo As Double = resultantflange / (2 * .aplate_flange / 2 * .afl)
 
-                    Outs.FlangeWeldStrength = secondpart
-                    Outs.FlangeWeldCapacity = System.Math.Abs(duo / secondpart)
+                    Outs.FlangeWeldStrength = weldStrength
+                    Outs.FlangeWeldCapacity = System.Math.Abs(duo / weldStrength)
 
                     Dim Zpieweb As Double = .aplate_web ^ 2 / 4 * .aw / (.aplate_web * .aw + .bplate_web * .aw)
                     Dim Iweb As Double = (.bplate_web / 2) ^ 2 * .aw * .aplate_web / 2 * 2 + .aw * .bplate_web ^ 3 / 12
@@ -322,8 +322,8 @@
                     Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
                     Dim result As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
-                    Outs.WebWeldStrength = secondpart
-                    Outs.WebWeldCapacity = System.Math.Abs(result / secondpart)
+                    Outs.WebWeldStrength = weldStrength
+                    Outs.WebWeldCapacity = System.Math.Abs(result / weldStrength)
                 End If
 
                 'ends of welds capacity calculation
