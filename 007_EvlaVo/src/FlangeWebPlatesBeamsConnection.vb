@@ -308,10 +308,10 @@
                     Dim weldStrength As Double = .Beam.fu / (Math.Sqrt(3) * bw * .gamaM2)
                     ' 2 * aplate_flange / 2 reduces to aplate_flange, so the stress is
                     ' resultantflange / (aplate_flange * afl).
-                    Dim duo As Double = resultantflange / (2 * .aplate_flange / 2 * .afl)
+                    Dim flangeWeldStress As Double = resultantflange / (2 * .aplate_flange / 2 * .afl)
 
                     Outs.FlangeWeldStrength = weldStrength
-                    Outs.FlangeWeldCapacity = System.Math.Abs(duo / weldStrength)
+                    Outs.FlangeWeldCapacity = System.Math.Abs(flangeWeldStress / weldStrength)
 
                     Dim Zpieweb As Double = .aplate_web ^ 2 / 4 * .aw / (.aplate_web * .aw + .bplate_web * .aw)
                     Dim Iweb As Double = (.bplate_web / 2) ^ 2 * .aw * .aplate_web / 2 * 2 + .aw * .bplate_web ^ 3 / 12
