@@ -320,10 +320,10 @@
                     Dim forcewy As Double = forcex + Ved * (.aplate_web / 2 - Zpieweb)
                     Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
                     Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
-                    Dim result As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
+                    Dim webWeldStress As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
                     Outs.WebWeldStrength = weldStrength
-                    Outs.WebWeldCapacity = System.Math.Abs(result / weldStrength)
+                    Outs.WebWeldCapacity = System.Math.Abs(webWeldStress / weldStrength)
                 End If
 
                 'ends of welds capacity calculation
