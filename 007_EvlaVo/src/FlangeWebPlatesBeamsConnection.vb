@@ -77,8 +77,8 @@
                 Dim Nu_flange As Double 'ultimate axial strength of flange
                 Dim Nu_web As Double 'ultimate axial strength of web
 
-                Dim forcex As Double
-                Dim forcey As Double
+                Dim webMoment As Double
+                Dim flangeMoment As Double
                 Dim forcexweb As Double
 
                 Dim aflc As Double
@@ -199,11 +199,11 @@
                 Dim Iflp As Double = 2 * .bplate_flange * .tplate_flange * (.Beam.h / 2 + .tplate_flange / 2) ^ 2 'moment of inertia of flange plate
                 ' The moment is split between web and flange plates in proportion to their
                 ' inertias.
-                forcex = Med * Ip / (Ip + Iflp) 'moment resistance to web plate
-                forcey = Med - forcex 'moment resistance to flange plate
+                webMoment = Med * Ip / (Ip + Iflp) 'moment resistance to web plate
+                flangeMoment = Med - webMoment 'moment resistance to flange plate
                 ' Flange plate force is the flange moment divided by the lever arm h +
                 ' tplate_flange.
-                dxw = forcey / (.Beam.h + .tplate_flange)
+                dxw = flangeMoment / (.Beam.h + .tplate_flange)
                 ' The flange plates take a share of half the axial force equal to their share of
                 ' the plate area.
                 dyw = 2 * .tplate_flange * .bplate_flange / (2 * .tplate_flange * .bplate_flange + 2 * .tplate_web * .bplate_web) * Ned / 2
@@ -252,7 +252,7 @@
 
                 ' Adds the moment from the shear acting at the offset width - xKB from the bolt
                 ' group centre.
-                forcexweb = System.Math.Abs(forcex - Ved * (.WebPlate.width - .WebPlate.xKB))
+                forcexweb = System.Math.Abs(webMoment - Ved * (.WebPlate.width - .WebPlate.xKB))
                 Dim ab As Double = .WebPlate.width - .WebPlate.e1tonos 'distance from rotation center of plate
                 Dim bc As Double = .WebPlate.height - .WebPlate.e2 'distance from rotation center of plate
 
@@ -317,7 +317,7 @@
                     Dim Iweb As Double = (.bplate_web / 2) ^ 2 * .aw * .aplate_web / 2 * 2 + .aw * .bplate_web ^ 3 / 12
                     Dim Imyaso As Double = .bplate_web * .aw * Zpieweb ^ 2 + 1 / 6 * .aw * (.aplate_web / 2) ^ 3 + 2 * .aplate_web / 2 * .aw * (.aplate_web / 4 - Zpieweb) ^ 2
 
-                    Dim forcewy As Double = forcex + Ved * (.aplate_web / 2 - Zpieweb)
+                    Dim forcewy As Double = webMoment + Ved * (.aplate_web / 2 - Zpieweb)
                     Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
                     Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
                     Dim webWeldStress As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
