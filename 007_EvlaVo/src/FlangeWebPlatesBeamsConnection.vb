@@ -79,7 +79,7 @@
 
                 Dim webMoment As Double
                 Dim flangeMoment As Double
-                Dim forcexweb As Double
+                Dim webBoltMoment As Double
 
                 Dim aflc As Double
                 Dim topside As Boolean
@@ -252,14 +252,14 @@
 
                 ' Adds the moment from the shear acting at the offset width - xKB from the bolt
                 ' group centre.
-                forcexweb = System.Math.Abs(webMoment - Ved * (.WebPlate.width - .WebPlate.xKB))
+                webBoltMoment = System.Math.Abs(webMoment - Ved * (.WebPlate.width - .WebPlate.xKB))
                 Dim ab As Double = .WebPlate.width - .WebPlate.e1tonos 'distance from rotation center of plate
                 Dim bc As Double = .WebPlate.height - .WebPlate.e2 'distance from rotation center of plate
 
                 ' Each component is the rotational share, force times lever arm over WebPlate.Ip,
                 ' plus the direct force spread evenly over all bolts.
-                dx = forcexweb * Math.Abs(bc) / .WebPlate.Ip + rest / (.WebPlate.Columns * .WebPlate.Rows)
-                dy = forcexweb * Math.Abs(ab) / .WebPlate.Ip + (Ved) / (.WebPlate.Columns * .WebPlate.Rows)
+                dx = webBoltMoment * Math.Abs(bc) / .WebPlate.Ip + rest / (.WebPlate.Columns * .WebPlate.Rows)
+                dy = webBoltMoment * Math.Abs(ab) / .WebPlate.Ip + (Ved) / (.WebPlate.Columns * .WebPlate.Rows)
 
                 resultantweb = System.Math.Sqrt(dx ^ 2 + dy ^ 2)
 
@@ -317,9 +317,9 @@
                     Dim Iweb As Double = (.bplate_web / 2) ^ 2 * .aw * .aplate_web / 2 * 2 + .aw * .bplate_web ^ 3 / 12
                     Dim Imyaso As Double = .bplate_web * .aw * Zpieweb ^ 2 + 1 / 6 * .aw * (.aplate_web / 2) ^ 3 + 2 * .aplate_web / 2 * .aw * (.aplate_web / 4 - Zpieweb) ^ 2
 
-                    Dim forcewy As Double = webMoment + Ved * (.aplate_web / 2 - Zpieweb)
-                    Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
-                    Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
+                    Dim webWeldMoment As Double = webMoment + Ved * (.aplate_web / 2 - Zpieweb)
+                    Dim dxweld As Double = webWeldMoment * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
+                    Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + webWeldMoment * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
                     Dim webWeldStress As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
                     Outs.WebWeldStrength = weldStrength
