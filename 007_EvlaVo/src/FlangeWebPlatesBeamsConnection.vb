@@ -89,8 +89,8 @@
                 Dim dy As Double 'bolt group parameters
                 Dim resultantweb As Double 'bolt group parameters
 
-                Dim dxw As Double 'bolt group parameters
-                Dim dyw As Double 'bolt group parameters
+                Dim flangeCoupleForce As Double 'bolt group parameters
+                Dim flangeAxialForce As Double 'bolt group parameters
                 Dim resultantflange As Double 'bolt group parameters
 
                 Dim PBValues As UILibrary.PlateBoltsValues 'plate bolts values obj
@@ -203,17 +203,17 @@
                 flangeMoment = Med - webMoment 'moment resistance to flange plate
                 ' Flange plate force is the flange moment divided by the lever arm h +
                 ' tplate_flange.
-                dxw = flangeMoment / (.Beam.h + .tplate_flange)
+                flangeCoupleForce = flangeMoment / (.Beam.h + .tplate_flange)
                 ' The flange plates take a share of half the axial force equal to their share of
                 ' the plate area.
-                dyw = 2 * .tplate_flange * .bplate_flange / (2 * .tplate_flange * .bplate_flange + 2 * .tplate_web * .bplate_web) * Ned / 2
+                flangeAxialForce = 2 * .tplate_flange * .bplate_flange / (2 * .tplate_flange * .bplate_flange + 2 * .tplate_web * .bplate_web) * Ned / 2
 
-                Dim rest As Double = (Ned - 2 * dyw) / 2
+                Dim rest As Double = (Ned - 2 * flangeAxialForce) / 2
 
                 ' The couple adds to the axial force on one flange and subtracts on the other. The
                 ' larger magnitude governs.
-                dx = dyw - dxw
-                dy = dyw + dxw
+                dx = flangeAxialForce - flangeCoupleForce
+                dy = flangeAxialForce + flangeCoupleForce
                 resultantflange = Math.Max(Math.Abs(dx), Math.Abs(dy)) 'design force
 
                 Outs.FlangeBoltsShearStrength = .FlangePlate.Columns * .FlangePlate.Rows * GeneralMethods.BoltShearStrength(.FlangeBolts, .gamaM2)
