@@ -314,11 +314,11 @@ Imports UILibrary
                     ' Shifts the stiffener distance by half the depth difference and the flange
                     ' half-thicknesses. Example: right depth 400, left depth 500, both flanges 15:
                     ' dist_st_fbeam drops by 50 for the left solve.
-                    Dim temp3 As Double = .dist_st_fbeam
-                    temp3 -= .BeamRight.tf / 2
-                    temp3 -= (.BeamLeft.h - .BeamRight.h) / 2
-                    temp3 += .BeamLeft.tf / 2
-                    .dist_st_fbeam = temp3
+                    Dim dist_st_fbeam_left As Double = .dist_st_fbeam
+                    dist_st_fbeam_left -= .BeamRight.tf / 2
+                    dist_st_fbeam_left -= (.BeamLeft.h - .BeamRight.h) / 2
+                    dist_st_fbeam_left += .BeamLeft.tf / 2
+                    .dist_st_fbeam = dist_st_fbeam_left
                     'Now exchange the stiffeners when beam is in negative moment
                     so = .Stiffener_over
                     sb = .Stiffener_below
