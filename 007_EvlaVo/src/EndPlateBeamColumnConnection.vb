@@ -289,8 +289,6 @@ Imports UILibrary
                     End If
                 End If
 
-                Dim so As Boolean = .Stiffener_over
-                Dim sb As Boolean = .Stiffener_below
                 ' Swaps the stiffener flags for the right solve, so that "over" names the
                 ' stiffener at the tension flange. They are swapped back straight afterwards,
                 ' before the left side reads them.
@@ -320,8 +318,6 @@ Imports UILibrary
                     dist_st_fbeam_left += .BeamLeft.tf / 2
                     .dist_st_fbeam = dist_st_fbeam_left
                     'Now exchange the stiffeners when beam is in negative moment
-                    so = .Stiffener_over
-                    sb = .Stiffener_below
                     If NegativeMoment_left Then
                         Dim exchb As Boolean = .Stiffener_over
                         .Stiffener_over = .Stiffener_below
