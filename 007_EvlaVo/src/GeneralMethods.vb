@@ -501,7 +501,7 @@ Public Class GeneralMethods
 
         Dim alfb As Double
         Dim row, column As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, f3_temp As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -547,12 +547,12 @@ Public Class GeneralMethods
                 ' spacing (1.4 * p / d0 - 1.7), both capped at 2.5. With one column, column 1
                 ' takes the e1 branch.
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.Columns Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (plate.Columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 ' alfb is further capped by fub / fu and by 1.
@@ -560,7 +560,7 @@ Public Class GeneralMethods
 
                 ' Example: k1 = 2.5, alfb = 40 / (3 * 22) = 0.606, fu = 0.36, d = 20, t = 10 and
                 ' gamaM2 = 1.25 give about 87.3 per bolt.
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -586,7 +586,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, f3_temp As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -636,17 +636,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum1 = Sum1 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum1 = Sum1 + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum1
 
@@ -680,17 +680,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum2 = Sum2 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum2 = Sum2 + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum2
 
@@ -722,17 +722,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum3 = Sum3 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum3 = Sum3 + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum3
 
@@ -761,7 +761,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, f3_temp As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -800,17 +800,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -828,17 +828,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -856,17 +856,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
 
             Next
         Next
