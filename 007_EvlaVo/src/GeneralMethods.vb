@@ -501,7 +501,7 @@ Public Class GeneralMethods
 
         Dim alfb As Double
         Dim row, column As Integer
-        Dim k1, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -556,11 +556,11 @@ Public Class GeneralMethods
                 End If
 
                 ' alfb is further capped by fub / fu and by 1.
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
                 ' Example: k1 = 2.5, alfb = 40 / (3 * 22) = 0.606, fu = 0.36, d = 20, t = 10 and
                 ' gamaM2 = 1.25 give about 87.3 per bolt.
-                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -586,7 +586,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim k1, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -644,9 +644,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum1 = Sum1 + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum1 = Sum1 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum1
 
@@ -688,9 +688,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum2 = Sum2 + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum2 = Sum2 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum2
 
@@ -730,9 +730,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum3 = Sum3 + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum3 = Sum3 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum3
 
@@ -761,7 +761,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim k1, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -808,9 +808,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -836,9 +836,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -864,9 +864,9 @@ Public Class GeneralMethods
                     k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + k1 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
