@@ -91,7 +91,7 @@ Public Class BeamOnBeamConnection
 
             Dim lc As LoadCaseV
 
-            Dim Shmain, Msecb, SHsecb As Double
+            Dim Msecb, SHsecb As Double
             Dim p2, p3 As Double
             Dim Ymaxb, Xmaxb As Double
             Dim Mhb, Mvb, Z As Double
@@ -114,7 +114,6 @@ Public Class BeamOnBeamConnection
                 Else
                     Z = .Bolts.BoltArea()
                 End If
-                Shmain = Vb / (2 * .BoltsOnMain.Columns * .BoltsOnMain.Rows)
 
                 out.ShearStrengthMain = 2 * .BoltsOnMain.Rows * .BoltsOnMain.Columns _
                 * GeneralMethods.BoltShearStrength(.Bolts, .gamaM2)
