@@ -56,7 +56,7 @@ Public Class BracingConnection
 
             Dim lc As LoadCaseN
             Dim Vb As Double
-            Dim width As PlateBoltsValues
+            Dim reversedPlate As PlateBoltsValues
 
             Dim p2, p3 As Double
             Dim p1 As Double
@@ -147,11 +147,11 @@ Public Class BracingConnection
                     VedRestrained = VedRestrained * .acd
                 End If
 
-                width = New PlateBoltsValues
-                ' Both bearing checks use width, which has ReverseDims applied, not .Plate
+                reversedPlate = New PlateBoltsValues
+                ' Both bearing checks use reversedPlate, which has ReverseDims applied, not .Plate
                 ' directly.
-                .Plate.CopyTo(width)
-                width.ReverseDims()
+                .Plate.CopyTo(reversedPlate)
+                reversedPlate.ReverseDims()
                 If .Brace.L Or .Brace.L2 Then
                     CLR = .Brace.d
                 ElseIf .Brace.U Or .Brace.U2 Then
@@ -162,7 +162,7 @@ Public Class BracingConnection
                     CLR = .Brace.t
                 End If
 
-                BearingBrace = GeneralMethods.BearingStrengthBoltGroup(width, .Bolts, Nn, .gamaM2, CLR, CLR, .Brace.fu, .Brace.fu)
+                BearingBrace = GeneralMethods.BearingStrengthBoltGroup(reversedPlate, .Bolts, Nn, .gamaM2, CLR, CLR, .Brace.fu, .Brace.fu)
                 Shcdv = GeneralMethods.BoltShearStrength(.Bolts, .gamaM2)
                 ' Two-part and hollow sections double both the bearing and the per-bolt shear
                 ' strength.
@@ -172,7 +172,7 @@ Public Class BracingConnection
                 End If
 
                 ' The plate is checked with -Nn, the opposite direction to the brace.
-                BearingPlate = GeneralMethods.BearingStrengthBoltGroup(width, .Bolts, -Nn, .gamaM2, .Plate.thickness, .Plate.thickness, .Plate.fu, .Plate.fu)
+                BearingPlate = GeneralMethods.BearingStrengthBoltGroup(reversedPlate, .Bolts, -Nn, .gamaM2, .Plate.thickness, .Plate.thickness, .Plate.fu, .Plate.fu)
 
                 'Bolts Strength - Minimum bearing on brace and on plate
                 Shcdn = Math.Min(BearingBrace, BearingPlate)
