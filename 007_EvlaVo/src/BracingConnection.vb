@@ -267,11 +267,11 @@ Public Class BracingConnection
                     GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 End If
 
-                Dim DuctileUnityCheckFailure, DuctileTensionFailure As Boolean
+                Dim NonDuctileBoltsFailure, NonDuctileTensionFailure As Boolean
                 ' Under DuctilityDesign, a non-ductile bolt or tension result fails the load case
                 ' outright.
-                DuctileUnityCheckFailure = Me.Data.DuctilityDesign And (Not out.DuctileBoltsFailure)
-                DuctileTensionFailure = Me.Data.DuctilityDesign And (Not out.DuctileTensionFailure)
+                NonDuctileBoltsFailure = Me.Data.DuctilityDesign And (Not out.DuctileBoltsFailure)
+                NonDuctileTensionFailure = Me.Data.DuctilityDesign And (Not out.DuctileTensionFailure)
                 ' Bolt checks are skipped for welded connections, and the beam weld when a2 ≤ 0.
                 ' Weld outputs of types not selected stay 0 and never trip.
                 If (Not .WeldedConnection And out.BearingCapacity > 1.0) _
@@ -285,8 +285,8 @@ Public Class BracingConnection
                     Or out.NormalStressWeldCapacity_1_col > 1.0 _
                     Or out.NormalStressWeldCapacity_2 > 1.0 _
                     Or out.NormalStressWeldCapacity_3 > 1.0 _
-                    Or DuctileUnityCheckFailure _
-                    Or DuctileTensionFailure _
+                    Or NonDuctileBoltsFailure _
+                    Or NonDuctileTensionFailure _
                     Or out.WeldCapacity_nobolts > 1.0 _
                     Then
                     out.ComboFails = True
