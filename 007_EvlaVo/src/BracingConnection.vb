@@ -60,7 +60,7 @@ Public Class BracingConnection
 
             Dim p2, p3 As Double
             Dim p1 As Double
-            Dim p4, p6 As Double
+            Dim p4, gussetWeldStress As Double
             Dim Shcdn, Shcdv, Bbd1, Bbd2, BearingBrace, BearingPlate, CombineMWelding As Double
             Dim out As BracingOutputs
             Dim Ag, An, Nn As Double
@@ -257,14 +257,14 @@ Public Class BracingConnection
                 If (.Type1 Or .Type1b) Then
                     ' Half of Vb·sin(Angle) over throat aMember times the plate width. p4 only
                     ' receives the normal-stress results, which are not stored.
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 ElseIf .Type2 Then
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 ElseIf .Type3 Then
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 End If
 
                 Dim NonDuctileBoltsFailure, NonDuctileTensionFailure As Boolean
