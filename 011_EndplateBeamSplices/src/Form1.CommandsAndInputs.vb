@@ -432,11 +432,11 @@ Partial Public Class Form1
     ''' bindings are removed.
     ''' </summary>
     Private Sub ThetaTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThetaTextBox.LostFocus
-        Dim k As Double = Connection.Data.Theta
+        Dim Theta_old As Double = Connection.Data.Theta
         If Me.ThetaTextBox.DataBindings.Count > 0 Then
             Me.ThetaTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
         End If
-        If (Connection.Data.Theta = k) And (Not Me.ThetaTextBox.Modified) Then Exit Sub
+        If (Connection.Data.Theta = Theta_old) And (Not Me.ThetaTextBox.Modified) Then Exit Sub
         Me.ThetaTextBox.Modified = False
         Me.DataChanged = True
         Me.GetInputErrors()
@@ -447,11 +447,11 @@ Partial Public Class Form1
     ''' as well as the Modified flag.
     ''' </summary>
     Private Sub ah_fcolTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ah_fcolTextBox.LostFocus
-        Dim k As Double = Connection.Data.ah_fcol
+        Dim ah_fcol_old As Double = Connection.Data.ah_fcol
         If Me.ah_fcolTextBox.DataBindings.Count > 0 Then
             Me.ah_fcolTextBox.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
         End If
-        If (Connection.Data.ah_fcol = k) And (Not Me.ah_fcolTextBox.Modified) Then Exit Sub
+        If (Connection.Data.ah_fcol = ah_fcol_old) And (Not Me.ah_fcolTextBox.Modified) Then Exit Sub
         Me.ah_fcolTextBox.Modified = False
         Me.DataChanged = True
         Me.GetInputErrors()
