@@ -53,7 +53,7 @@ Public Class BeamColumnDoubleCleatMDB_Exporter
 
         connection = _connection
 
-        Dim _soureFile As String = workDir + "\" + tmplFilename
+        Dim _sourceFile As String = workDir + "\" + tmplFilename
         Dim _dbFile As String
         ' FileName is used only together with OutputDir. Without OutputDir the copy goes
         ' beside the template and is replaced on every export.
@@ -65,12 +65,12 @@ Public Class BeamColumnDoubleCleatMDB_Exporter
 
         ' Checked before copying so a missing template raises a message that names the full
         ' path.
-        If Not File.Exists(_soureFile) Then
-            Throw New ApplicationException(_soureFile + " template file was not found in application directory.")
+        If Not File.Exists(_sourceFile) Then
+            Throw New ApplicationException(_sourceFile + " template file was not found in application directory.")
         End If
         ' Overwrite is on, so an existing file at the target is replaced and each instance
         ' starts from the template contents, not from a previous export.
-        File.Copy(_soureFile, _dbFile, True)
+        File.Copy(_sourceFile, _dbFile, True)
         dbFile = _dbFile
     End Sub
 
