@@ -218,13 +218,13 @@ Public Class ColumnBasePlateConnection
                 ' and gamaM0 1.0 give 20 × sqrt(0.235 / 0.0624) ≈ 38.8.
                 afT = .BasePlate.thickness * Math.Sqrt(.BasePlate.fy / (3 * cc * .gamaM0))
 
-                Dim AddedAtZero, AddedBtZero As Boolean
-                AddedAtZero = False : AddedBtZero = False
+                Dim MedyWasZero, MedzWasZero As Boolean
+                MedyWasZero = False : MedzWasZero = False
                 ' Zero moments become 0.001 so that lamda = −Medy / Medz stays finite; the
                 ' flags put the zeros back before the anchorage and weld checks. With Medy 50
                 ' and Medz 0, lamda becomes −50000.
-                If L.Medz = 0 Then L.Medz = 0.001 : AddedBtZero = True
-                If L.Medy = 0 Then L.Medy = 0.001 : AddedAtZero = True
+                If L.Medz = 0 Then L.Medz = 0.001 : MedzWasZero = True
+                If L.Medy = 0 Then L.Medy = 0.001 : MedyWasZero = True
 
                 lamda = -L.Medy / L.Medz  ' tanθ='λ'
                 Dim LeftLimitOfCalculating As Double
@@ -576,8 +576,8 @@ Public Class ColumnBasePlateConnection
                 PointsToPlot.Add(ITEM)
                 ' Restored before CheckAnchorage and Welds so that they use the zero moments
                 ' rather than 0.001.
-                If AddedAtZero Then L.Medy = 0
-                If AddedBtZero Then L.Medz = 0
+                If MedyWasZero Then L.Medy = 0
+                If MedzWasZero Then L.Medz = 0
 
                 CheckAnchorage(MaxTensionForceOfOneBolt, TotalTensionForceOfBolts, L.Vedz, L.Vedy)
 
