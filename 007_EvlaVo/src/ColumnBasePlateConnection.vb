@@ -1097,22 +1097,22 @@ Public Class ColumnBasePlateConnection
                 End If
                 tstub = TStub_bolt(last_1, last_2, outter_first_row, False, True, False, False, stiffened_web_bolts, FRt, _m)
             End If
-            Dim leff1, tmin, Bp As Double
+            Dim leff1, elongationLength, Bp As Double
             leff1 = 8 * .Bolts.d
 
             ' Bolt elongation length is 8d plus tg, the plate thickness, Bolts.tw and half of
             ' Bolts.tn. d 20, tg 30, plate 20, tw 4 and tn 16 give 160 + 30 + 20 + 4 + 8 =
             ' 222.
-            tmin = leff1 + .tg + .BasePlate.thickness + .Bolts.tw + (.Bolts.tn / 2)
+            elongationLength = leff1 + .tg + .BasePlate.thickness + .Bolts.tw + (.Bolts.tn / 2)
             Bp = 8.8 * _m ^ 3 * .Bolts.BoltEffectiveArea / (tstub * .BasePlate.thickness ^ 3)
             ' When this length does not exceed Bp, the plate and bolt coefficients take 0.85
             ' and 1.6; otherwise 0.425 and 2.
-            If tmin <= Bp Then
+            If elongationLength <= Bp Then
                 k15 = 0.85 * tstub * .BasePlate.thickness ^ 3 / _m ^ 3
-                k16 = 1.6 * .Bolts.BoltEffectiveArea / tmin
+                k16 = 1.6 * .Bolts.BoltEffectiveArea / elongationLength
             Else
                 k15 = 0.425 * tstub * .BasePlate.thickness ^ 3 / _m ^ 3
-                k16 = 2 * .Bolts.BoltEffectiveArea / tmin
+                k16 = 2 * .Bolts.BoltEffectiveArea / elongationLength
             End If
             Return FRt
         End With
@@ -1251,7 +1251,7 @@ Public Class ColumnBasePlateConnection
             Dim MPL_t2 As Double
             MPL_t2 = 0.25 * leff12 * .BasePlate.thickness ^ 2 * .BasePlate.fy / .gamaM0
 
-            Dim FmaxPl, Ftbf, FmaxBf, tmin, Bp As Double
+            Dim FmaxPl, Ftbf, FmaxBf, elongationLength, Bp As Double
             FmaxPl = 4 * MPL_t / p
             ' Bolt tension resistance: fub 0.8 and area 245 give 0.9 × 0.8 × 245 / 1.25 ≈ 141.
             Ftbf = 0.9 * .Bolts.fub * .Bolts.BoltEffectiveArea / .gamaM2
@@ -1260,12 +1260,12 @@ Public Class ColumnBasePlateConnection
             leff2 = Math.Min(leff1TStub, leff12)
             leff1 = 8 * .Bolts.d
 
-            tmin = leff1 + .tg + .BasePlate.thickness + .Bolts.tw + (.Bolts.tn / 2)
+            elongationLength = leff1 + .tg + .BasePlate.thickness + .Bolts.tw + (.Bolts.tn / 2)
             Bp = 8.8 * p ^ 3 * .Bolts.BoltEffectiveArea / (leff2 * .BasePlate.thickness ^ 3)
             ' With an elongation length above Bp there is no prying, and the smaller of 2Mpl /
             ' p and the bolt resistance applies. Otherwise the smallest of the plate, mixed
             ' and bolt modes applies.
-            If tmin > Bp Then
+            If elongationLength > Bp Then
                 Ft = Math.Min(2 * MPL_t / p, Ftbf)
             Else
                 Ft = Math.Min(Math.Min(FmaxPl, FmaxBf), Ftbf)
