@@ -326,7 +326,7 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim P As TabPage
         Dim i As Integer
-        Dim sFileName As String
+        Dim sArguments As String
 
         SwitchToGreek()
 
@@ -387,14 +387,14 @@ Partial Public Class Form1
         oArgs = System.Environment.GetCommandLineArgs
 
         If oArgs.GetLength(0) > 1 Then
-            sFileName = ""
+            sArguments = ""
             ' Arguments are rejoined with one space after each. This rebuilds a path the shell
             ' split at its spaces: "-p", "C:\My", "beam.bsp" gives "-p C:\My beam.bsp ", trailing
             ' space included; it is cut from the file name, as Windows cuts it.
             For i = 1 To oArgs.GetLength(0) - 1
-                sFileName = sFileName + oArgs(i) + " "
+                sArguments = sArguments + oArgs(i) + " "
             Next
-            If sFileName.StartsWith("-p ") Then
+            If sArguments.StartsWith("-p ") Then
                 bOpening = True
                 Dim cFileLoader As FlangeWebPlatesBeamsFileLoader
 
@@ -404,16 +404,16 @@ Partial Public Class Form1
                     ' Open and LoadData run with bindings removed and bOpening True. Finally
                     ' re-adds the bindings even when Open throws.
                     RemoveDataBindings()
-                    cFileLoader.Open(sFileName.Remove(0, 3).TrimEnd(), Connection)
+                    cFileLoader.Open(sArguments.Remove(0, 3).TrimEnd(), Connection)
                     LoadData()
-                    CurrentFile = sFileName.Remove(0, 3).TrimEnd()
+                    CurrentFile = sArguments.Remove(0, 3).TrimEnd()
                     bModelOpened = True
                     DataChanged = False
                     ' The title from SwitchToGreek or SwitchToEnglish always ends in four spaces.
                     ' Everything from the last four-space run onward is cut, then four spaces and
                     ' the path are added back. Opening another file therefore replaces the old
                     ' name instead of stacking names.
-                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + sFileName.Remove(0, 3).TrimEnd()
+                    Text = Text.Remove(Text.LastIndexOf("    "), Text.Length - Text.LastIndexOf("    ")) + "    " + sArguments.Remove(0, 3).TrimEnd()
                 Catch
                     ' On failure, CurrentFile, bModelOpened and the title keep their previous
                     ' values.
@@ -433,16 +433,16 @@ Partial Public Class Form1
                 ' An argument line not starting with "-p " is split at its first "#". Example:
                 ' "xC:\m.bsp#C:\out " gives sOne "xC:\m.bsp", which becomes sModelFile "C:\m.bsp".
                 ' Without a "#", the whole line is the model file.
-                If sFileName.IndexOf("#") < 0 Then
-                    sModelFile = sFileName.TrimEnd()
+                If sArguments.IndexOf("#") < 0 Then
+                    sModelFile = sArguments.TrimEnd()
                 Else
-                    sOne = sFileName.Remove(sFileName.IndexOf("#"), sFileName.Length - sFileName.IndexOf("#"))
+                    sOne = sArguments.Remove(sArguments.IndexOf("#"), sArguments.Length - sArguments.IndexOf("#"))
 
                     sModelFile = sOne.Remove(0, 1).TrimEnd()
                     ' Everything from the first "#" is taken, every "#" is stripped, and so are the
                     ' spaces around the folder. "#C:\out " becomes "C:\out"; spaces inside the
                     ' folder path stay.
-                    OutFolder = sFileName.Substring(sFileName.IndexOf("#"), sFileName.Length - (sFileName.IndexOf("#"))).Replace("#", "")
+                    OutFolder = sArguments.Substring(sArguments.IndexOf("#"), sArguments.Length - (sArguments.IndexOf("#"))).Replace("#", "")
                     OutFolder = OutFolder.Trim()
                 End If
 
