@@ -427,18 +427,18 @@ Partial Public Class Form1
                 End Try
                 bOpening = False
             Else
-                Dim sOne As String
+                Dim sBeforeHash As String
                 Dim sModelFile As String
 
                 ' An argument line not starting with "-p " is split at its first "#". Example:
-                ' "xC:\m.bsp#C:\out " gives sOne "xC:\m.bsp", which becomes sModelFile "C:\m.bsp".
+                ' "xC:\m.bsp#C:\out " gives sBeforeHash "xC:\m.bsp", which becomes sModelFile "C:\m.bsp".
                 ' Without a "#", the whole line is the model file.
                 If sArguments.IndexOf("#") < 0 Then
                     sModelFile = sArguments.TrimEnd()
                 Else
-                    sOne = sArguments.Remove(sArguments.IndexOf("#"), sArguments.Length - sArguments.IndexOf("#"))
+                    sBeforeHash = sArguments.Remove(sArguments.IndexOf("#"), sArguments.Length - sArguments.IndexOf("#"))
 
-                    sModelFile = sOne.Remove(0, 1).TrimEnd()
+                    sModelFile = sBeforeHash.Remove(0, 1).TrimEnd()
                     ' Everything from the first "#" is taken, every "#" is stripped, and so are the
                     ' spaces around the folder. "#C:\out " becomes "C:\out"; spaces inside the
                     ' folder path stay.
