@@ -448,7 +448,7 @@ Partial Public Class Form1
 
             Else
                 Dim filenameC As String
-                Dim filenamea As String
+                Dim beforeHash As String
                 ' Any other argument form is split at the first "#": the text before it, minus its
                 ' first character, is the file to open, and the text after it becomes OutFolder.
                 ' The arguments were joined with single spaces, so "Xa.ext" "#C:\out" gives path
@@ -457,8 +457,8 @@ Partial Public Class Form1
                 If path.IndexOf("#") < 0 Then
                     filenameC = path.TrimEnd()
                 Else
-                    filenamea = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
-                    filenameC = filenamea.Remove(0, 1).TrimEnd()
+                    beforeHash = path.Remove(path.IndexOf("#"), path.Length - path.IndexOf("#"))
+                    filenameC = beforeHash.Remove(0, 1).TrimEnd()
                     OutFolder = path.Substring(path.IndexOf("#"), path.Length - path.IndexOf("#")).Replace("#", "")
                     ' Spaces around the folder are stripped; spaces inside the folder name stay.
                     OutFolder = OutFolder.Trim()
