@@ -517,7 +517,7 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         ' The sign of Ved decides which end row bears towards a free edge. Positive loads the last
         ' row against e2tonos, otherwise the first row against e2. Only that row uses the
@@ -525,17 +525,17 @@ Public Class GeneralMethods
         ' formula.
         If Ved > 0 Then
             row_index = plate.Rows
-            last = plate.e2tonos
+            endDistance = plate.e2tonos
         Else
             row_index = 1
-            last = plate.e2
+            endDistance = plate.e2
         End If
 
         For row = 1 To plate.Rows
             For column = 1 To plate.Columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     ' Reached only when Rows >= 2, so this never divides by zero.
                     Dim bet_bolts As Double = (plate.height - plate.e2 - plate.e2tonos) / (plate.Rows - 1)
@@ -600,16 +600,16 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         ' With Ved > 0 the end row is the last row of all three groups, measured against
         ' e2tonosbelow. Otherwise it is the first row, measured against e2up.
         If Ved > 0 Then
             row_index = plate.RowsUp + plate.RowsBeside + plate.RowsBelow
-            last = plate.e2tonosbelow
+            endDistance = plate.e2tonosbelow
         Else
             row_index = 1
-            last = plate.e2up
+            endDistance = plate.e2up
         End If
 
         rows = plate.RowsUp
@@ -619,7 +619,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -665,7 +665,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -707,7 +707,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -775,14 +775,14 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         If Ved > 0 Then
             row_index = plate.RowsUp + plate.RowsBeside + plate.RowsBelow
-            last = plate.e2tonosbelow
+            endDistance = plate.e2tonosbelow
         Else
             row_index = 1
-            last = plate.e2up
+            endDistance = plate.e2up
         End If
 
         rows = plate.RowsUp
@@ -791,7 +791,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     ' distances(row) must exist for every non-end row, so distances needs at least
                     ' one entry more than the largest group's row count.
@@ -821,7 +821,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double = distances(row) - distances(row - 1)
                     alfb = bet_bolts / (3 * bolt.d0) - 0.25
@@ -849,7 +849,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double = distances(row) - distances(row - 1)
                     alfb = bet_bolts / (3 * bolt.d0) - 0.25
