@@ -56,11 +56,11 @@ Public Class BracingConnection
 
             Dim lc As LoadCaseN
             Dim Vb As Double
-            Dim width As PlateBoltsValues
+            Dim reversedPlate As PlateBoltsValues
 
             Dim p2, p3 As Double
             Dim p1 As Double
-            Dim p4, p6 As Double
+            Dim p4, gussetWeldStress As Double
             Dim Shcdn, Shcdv, Bbd1, Bbd2, BearingBrace, BearingPlate, CombineMWelding As Double
             Dim out As BracingOutputs
             Dim Ag, An, Nn As Double
@@ -147,11 +147,11 @@ Public Class BracingConnection
                     VedRestrained = VedRestrained * .acd
                 End If
 
-                width = New PlateBoltsValues
-                ' Both bearing checks use width, which has ReverseDims applied, not .Plate
+                reversedPlate = New PlateBoltsValues
+                ' Both bearing checks use reversedPlate, which has ReverseDims applied, not .Plate
                 ' directly.
-                .Plate.CopyTo(width)
-                width.ReverseDims()
+                .Plate.CopyTo(reversedPlate)
+                reversedPlate.ReverseDims()
                 If .Brace.L Or .Brace.L2 Then
                     CLR = .Brace.d
                 ElseIf .Brace.U Or .Brace.U2 Then
@@ -162,7 +162,7 @@ Public Class BracingConnection
                     CLR = .Brace.t
                 End If
 
-                BearingBrace = GeneralMethods.BearingStrengthBoltGroup(width, .Bolts, Nn, .gamaM2, CLR, CLR, .Brace.fu, .Brace.fu)
+                BearingBrace = GeneralMethods.BearingStrengthBoltGroup(reversedPlate, .Bolts, Nn, .gamaM2, CLR, CLR, .Brace.fu, .Brace.fu)
                 Shcdv = GeneralMethods.BoltShearStrength(.Bolts, .gamaM2)
                 ' Two-part and hollow sections double both the bearing and the per-bolt shear
                 ' strength.
@@ -172,7 +172,7 @@ Public Class BracingConnection
                 End If
 
                 ' The plate is checked with -Nn, the opposite direction to the brace.
-                BearingPlate = GeneralMethods.BearingStrengthBoltGroup(width, .Bolts, -Nn, .gamaM2, .Plate.thickness, .Plate.thickness, .Plate.fu, .Plate.fu)
+                BearingPlate = GeneralMethods.BearingStrengthBoltGroup(reversedPlate, .Bolts, -Nn, .gamaM2, .Plate.thickness, .Plate.thickness, .Plate.fu, .Plate.fu)
 
                 'Bolts Strength - Minimum bearing on brace and on plate
                 Shcdn = Math.Min(BearingBrace, BearingPlate)
@@ -257,21 +257,21 @@ Public Class BracingConnection
                 If (.Type1 Or .Type1b) Then
                     ' Half of Vb·sin(Angle) over throat aMember times the plate width. p4 only
                     ' receives the normal-stress results, which are not stored.
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 ElseIf .Type2 Then
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 ElseIf .Type3 Then
-                    p6 = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
-                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, p6, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
+                    gussetWeldStress = ((Vb / 2 * Math.Sin(.Angle * Math.PI / 180.0)) / (.aMember * .Plate.width))
+                    GeneralMethods.CheckFillet(Math.Min(.Column.fy, .Plate.fy), Math.Min(.Brace.fu, .Plate.fu), 0.0, 0.0, gussetWeldStress, .gamaM2, out.WeldStrength_nobolts, out.WeldCapacity_nobolts, p4, p4)
                 End If
 
-                Dim DuctileUnityCheckFailure, DuctileTensionFailure As Boolean
+                Dim NonDuctileBoltsFailure, NonDuctileTensionFailure As Boolean
                 ' Under DuctilityDesign, a non-ductile bolt or tension result fails the load case
                 ' outright.
-                DuctileUnityCheckFailure = Me.Data.DuctilityDesign And (Not out.DuctileBoltsFailure)
-                DuctileTensionFailure = Me.Data.DuctilityDesign And (Not out.DuctileTensionFailure)
+                NonDuctileBoltsFailure = Me.Data.DuctilityDesign And (Not out.DuctileBoltsFailure)
+                NonDuctileTensionFailure = Me.Data.DuctilityDesign And (Not out.DuctileTensionFailure)
                 ' Bolt checks are skipped for welded connections, and the beam weld when a2 ≤ 0.
                 ' Weld outputs of types not selected stay 0 and never trip.
                 If (Not .WeldedConnection And out.BearingCapacity > 1.0) _
@@ -285,8 +285,8 @@ Public Class BracingConnection
                     Or out.NormalStressWeldCapacity_1_col > 1.0 _
                     Or out.NormalStressWeldCapacity_2 > 1.0 _
                     Or out.NormalStressWeldCapacity_3 > 1.0 _
-                    Or DuctileUnityCheckFailure _
-                    Or DuctileTensionFailure _
+                    Or NonDuctileBoltsFailure _
+                    Or NonDuctileTensionFailure _
                     Or out.WeldCapacity_nobolts > 1.0 _
                     Then
                     out.ComboFails = True

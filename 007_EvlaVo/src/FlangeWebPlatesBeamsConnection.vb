@@ -77,9 +77,9 @@
                 Dim Nu_flange As Double 'ultimate axial strength of flange
                 Dim Nu_web As Double 'ultimate axial strength of web
 
-                Dim forcex As Double
-                Dim forcey As Double
-                Dim forcexweb As Double
+                Dim webMoment As Double
+                Dim flangeMoment As Double
+                Dim webBoltMoment As Double
 
                 Dim aflc As Double
                 Dim topside As Boolean
@@ -89,8 +89,8 @@
                 Dim dy As Double 'bolt group parameters
                 Dim resultantweb As Double 'bolt group parameters
 
-                Dim dxw As Double 'bolt group parameters
-                Dim dyw As Double 'bolt group parameters
+                Dim flangeCoupleForce As Double 'bolt group parameters
+                Dim flangeAxialForce As Double 'bolt group parameters
                 Dim resultantflange As Double 'bolt group parameters
 
                 Dim PBValues As UILibrary.PlateBoltsValues 'plate bolts values obj
@@ -199,21 +199,21 @@
                 Dim Iflp As Double = 2 * .bplate_flange * .tplate_flange * (.Beam.h / 2 + .tplate_flange / 2) ^ 2 'moment of inertia of flange plate
                 ' The moment is split between web and flange plates in proportion to their
                 ' inertias.
-                forcex = Med * Ip / (Ip + Iflp) 'moment resistance to web plate
-                forcey = Med - forcex 'moment resistance to flange plate
+                webMoment = Med * Ip / (Ip + Iflp) 'moment resistance to web plate
+                flangeMoment = Med - webMoment 'moment resistance to flange plate
                 ' Flange plate force is the flange moment divided by the lever arm h +
                 ' tplate_flange.
-                dxw = forcey / (.Beam.h + .tplate_flange)
+                flangeCoupleForce = flangeMoment / (.Beam.h + .tplate_flange)
                 ' The flange plates take a share of half the axial force equal to their share of
                 ' the plate area.
-                dyw = 2 * .tplate_flange * .bplate_flange / (2 * .tplate_flange * .bplate_flange + 2 * .tplate_web * .bplate_web) * Ned / 2
+                flangeAxialForce = 2 * .tplate_flange * .bplate_flange / (2 * .tplate_flange * .bplate_flange + 2 * .tplate_web * .bplate_web) * Ned / 2
 
-                Dim rest As Double = (Ned - 2 * dyw) / 2
+                Dim rest As Double = (Ned - 2 * flangeAxialForce) / 2
 
                 ' The couple adds to the axial force on one flange and subtracts on the other. The
                 ' larger magnitude governs.
-                dx = dyw - dxw
-                dy = dyw + dxw
+                dx = flangeAxialForce - flangeCoupleForce
+                dy = flangeAxialForce + flangeCoupleForce
                 resultantflange = Math.Max(Math.Abs(dx), Math.Abs(dy)) 'design force
 
                 Outs.FlangeBoltsShearStrength = .FlangePlate.Columns * .FlangePlate.Rows * GeneralMethods.BoltShearStrength(.FlangeBolts, .gamaM2)
@@ -252,14 +252,14 @@
 
                 ' Adds the moment from the shear acting at the offset width - xKB from the bolt
                 ' group centre.
-                forcexweb = System.Math.Abs(forcex - Ved * (.WebPlate.width - .WebPlate.xKB))
+                webBoltMoment = System.Math.Abs(webMoment - Ved * (.WebPlate.width - .WebPlate.xKB))
                 Dim ab As Double = .WebPlate.width - .WebPlate.e1tonos 'distance from rotation center of plate
                 Dim bc As Double = .WebPlate.height - .WebPlate.e2 'distance from rotation center of plate
 
                 ' Each component is the rotational share, force times lever arm over WebPlate.Ip,
                 ' plus the direct force spread evenly over all bolts.
-                dx = forcexweb * Math.Abs(bc) / .WebPlate.Ip + rest / (.WebPlate.Columns * .WebPlate.Rows)
-                dy = forcexweb * Math.Abs(ab) / .WebPlate.Ip + (Ved) / (.WebPlate.Columns * .WebPlate.Rows)
+                dx = webBoltMoment * Math.Abs(bc) / .WebPlate.Ip + rest / (.WebPlate.Columns * .WebPlate.Rows)
+                dy = webBoltMoment * Math.Abs(ab) / .WebPlate.Ip + (Ved) / (.WebPlate.Columns * .WebPlate.Rows)
 
                 resultantweb = System.Math.Sqrt(dx ^ 2 + dy ^ 2)
 
@@ -305,25 +305,25 @@
 
 
                     'STRENGTH OF WELDS
-                    Dim secondpart As Double = .Beam.fu / (Math.Sqrt(3) * bw * .gamaM2)
+                    Dim weldStrength As Double = .Beam.fu / (Math.Sqrt(3) * bw * .gamaM2)
                     ' 2 * aplate_flange / 2 reduces to aplate_flange, so the stress is
                     ' resultantflange / (aplate_flange * afl).
-                    Dim duo As Double = resultantflange / (2 * .aplate_flange / 2 * .afl)
+                    Dim flangeWeldStress As Double = resultantflange / (2 * .aplate_flange / 2 * .afl)
 
-                    Outs.FlangeWeldStrength = secondpart
-                    Outs.FlangeWeldCapacity = System.Math.Abs(duo / secondpart)
+                    Outs.FlangeWeldStrength = weldStrength
+                    Outs.FlangeWeldCapacity = System.Math.Abs(flangeWeldStress / weldStrength)
 
                     Dim Zpieweb As Double = .aplate_web ^ 2 / 4 * .aw / (.aplate_web * .aw + .bplate_web * .aw)
                     Dim Iweb As Double = (.bplate_web / 2) ^ 2 * .aw * .aplate_web / 2 * 2 + .aw * .bplate_web ^ 3 / 12
                     Dim Imyaso As Double = .bplate_web * .aw * Zpieweb ^ 2 + 1 / 6 * .aw * (.aplate_web / 2) ^ 3 + 2 * .aplate_web / 2 * .aw * (.aplate_web / 4 - Zpieweb) ^ 2
 
-                    Dim forcewy As Double = forcex + Ved * (.aplate_web / 2 - Zpieweb)
-                    Dim dxweld As Double = forcewy * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
-                    Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + forcewy * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
-                    Dim result As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
+                    Dim webWeldMoment As Double = webMoment + Ved * (.aplate_web / 2 - Zpieweb)
+                    Dim dxweld As Double = webWeldMoment * (.bplate_web / 2) / ((Iweb + Imyaso) * 2) + Ned / (2 * .aw * .WebPlate.width)
+                    Dim dyweld As Double = (Ved) / (2 * (.aplate_web + .bplate_web) * .aw) + webWeldMoment * (.aplate_web / 2 - Zpieweb) / (2 * (Iweb + Imyaso))
+                    Dim webWeldStress As Double = System.Math.Sqrt(dxweld ^ 2 + dyweld ^ 2)
 
-                    Outs.WebWeldStrength = secondpart
-                    Outs.WebWeldCapacity = System.Math.Abs(result / secondpart)
+                    Outs.WebWeldStrength = weldStrength
+                    Outs.WebWeldCapacity = System.Math.Abs(webWeldStress / weldStrength)
                 End If
 
                 'ends of welds capacity calculation

@@ -183,9 +183,9 @@ Public Class GeneralMethods
             p1 = p2
             p2 = p1_temp
 
-            Dim chnageCheckp As Boolean = checkp1
+            Dim checkp1_temp As Boolean = checkp1
             checkp1 = checkp2
-            checkp2 = chnageCheckp
+            checkp2 = checkp1_temp
 
         End If
 
@@ -501,7 +501,7 @@ Public Class GeneralMethods
 
         Dim alfb As Double
         Dim row, column As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -517,7 +517,7 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         ' The sign of Ved decides which end row bears towards a free edge. Positive loads the last
         ' row against e2tonos, otherwise the first row against e2. Only that row uses the
@@ -525,17 +525,17 @@ Public Class GeneralMethods
         ' formula.
         If Ved > 0 Then
             row_index = plate.Rows
-            last = plate.e2tonos
+            endDistance = plate.e2tonos
         Else
             row_index = 1
-            last = plate.e2
+            endDistance = plate.e2
         End If
 
         For row = 1 To plate.Rows
             For column = 1 To plate.Columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     ' Reached only when Rows >= 2, so this never divides by zero.
                     Dim bet_bolts As Double = (plate.height - plate.e2 - plate.e2tonos) / (plate.Rows - 1)
@@ -547,20 +547,20 @@ Public Class GeneralMethods
                 ' spacing (1.4 * p / d0 - 1.7), both capped at 2.5. With one column, column 1
                 ' takes the e1 branch.
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.Columns Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (plate.Columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
                 ' alfb is further capped by fub / fu and by 1.
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
                 ' Example: k1 = 2.5, alfb = 40 / (3 * 22) = 0.606, fu = 0.36, d = 20, t = 10 and
                 ' gamaM2 = 1.25 give about 87.3 per bolt.
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -586,7 +586,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -600,16 +600,16 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         ' With Ved > 0 the end row is the last row of all three groups, measured against
         ' e2tonosbelow. Otherwise it is the first row, measured against e2up.
         If Ved > 0 Then
             row_index = plate.RowsUp + plate.RowsBeside + plate.RowsBelow
-            last = plate.e2tonosbelow
+            endDistance = plate.e2tonosbelow
         Else
             row_index = 1
-            last = plate.e2up
+            endDistance = plate.e2up
         End If
 
         rows = plate.RowsUp
@@ -619,7 +619,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -636,17 +636,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum1 = Sum1 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum1 = Sum1 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum1
 
@@ -665,7 +665,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -680,17 +680,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum2 = Sum2 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum2 = Sum2 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum2
 
@@ -707,7 +707,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double
 
@@ -722,17 +722,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum3 = Sum3 + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum3 = Sum3 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
                 Sum = Sum + Sum3
 
@@ -761,7 +761,7 @@ Public Class GeneralMethods
         Dim alfb As Double
         Dim row, column As Integer
         Dim rows, columns As Integer
-        Dim f3, f3_temp As Double
+        Dim k1, alfb_capped As Double
 
         Dim Sum As Double = 0
         Dim fu, t As Double
@@ -775,14 +775,14 @@ Public Class GeneralMethods
         End If
 
         Dim row_index As Integer
-        Dim last As Double
+        Dim endDistance As Double
 
         If Ved > 0 Then
             row_index = plate.RowsUp + plate.RowsBeside + plate.RowsBelow
-            last = plate.e2tonosbelow
+            endDistance = plate.e2tonosbelow
         Else
             row_index = 1
-            last = plate.e2up
+            endDistance = plate.e2up
         End If
 
         rows = plate.RowsUp
@@ -791,7 +791,7 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     ' distances(row) must exist for every non-end row, so distances needs at least
                     ' one entry more than the largest group's row count.
@@ -800,17 +800,17 @@ Public Class GeneralMethods
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -821,24 +821,24 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double = distances(row) - distances(row - 1)
                     alfb = bet_bolts / (3 * bolt.d0) - 0.25
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -849,24 +849,24 @@ Public Class GeneralMethods
             For column = 1 To columns
 
                 If row = row_index Then
-                    alfb = last / (3 * bolt.d0)
+                    alfb = endDistance / (3 * bolt.d0)
                 Else
                     Dim bet_bolts As Double = distances(row) - distances(row - 1)
                     alfb = bet_bolts / (3 * bolt.d0) - 0.25
                 End If
 
                 If column = 1 Then
-                    f3 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
                 ElseIf column = plate.ColumnsUp Then
-                    f3 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
-                    f3 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
+                    k1 = Math.Min(1.4 * kat_bolts / bolt.d0 - 1.7, 2.5)
                 End If
 
-                f3_temp = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
+                alfb_capped = Math.Min(Math.Min(alfb, bolt.fub / fu), 1)
 
-                Sum = Sum + f3 * f3_temp * fu * bolt.d * t / gamaM2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
         Next
@@ -1171,7 +1171,7 @@ Public Class GeneralMethods
     ''' </summary>
     Public Shared Function PointInLine(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal xp As Double, ByVal yp As Double, ByVal zp As Double, ByVal InLine As Boolean) As Boolean
 
-        Dim exit_do As Boolean
+        Dim passesBetween As Boolean
         Dim xl As Double
         Dim xm As Double
         Dim yl As Double
@@ -1207,17 +1207,17 @@ Public Class GeneralMethods
         ym = Math.Max(y1, y2)
         zm = Math.Max(z1, z2)
 
-        exit_do = False
+        passesBetween = False
 
         If InLine Then
             If (xp > xl And xp < xm) Or (yp > yl And yp < ym) Or (zp > zl And zp < zm) Then
-                exit_do = True
+                passesBetween = True
             End If
         End If
 
-        If InLine = False Then exit_do = True
+        If InLine = False Then passesBetween = True
 
-        Return InLineInX And InLineInY And InLineInZ And exit_do
+        Return InLineInX And InLineInY And InLineInZ And passesBetween
 
     End Function
 
