@@ -45,6 +45,7 @@ Partial Public Class Form1
                     bOpening = True
                     RemoveDataBindings()
                     Connection = New BeamColumnDoubleCleatConnection
+                    knot.connection = Connection
                     LoadData()
                     AddDataBindings()
                     bOpening = False

@@ -50,6 +50,7 @@ Partial Public Class Form1
                     ' binding to a control without clearing first throws an ArgumentException.
                     RemoveDataBindings()
                     Connection = New EvlaVo.EndPlateBeamSplicesConnection
+                    knot.connection = Connection
                     bModelOpened = False
                     CurrentFile = ""
                     AddDataBindings()

@@ -66,6 +66,7 @@ Partial Public Class Form1
                     RemoveDataBindings()
                     '1.Create a new FlangeWebPlatesBeamConnection
                     Connection = New FlangeWebPlatesBeamsConnection
+                    knot.connection = Connection
                     bModelOpened = False
                     CurrentFile = ""
 
