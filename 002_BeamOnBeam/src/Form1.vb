@@ -406,7 +406,7 @@ Partial Public Class Form1
                 ' This form expects one leading character, then the file path, then "#", then the
                 ' output folder. Without a "#", the whole argument is taken as the file path.
                 If str.IndexOf("#") < 0 Then
-                    file = str.TrimEnd()
+                    file = str
                 Else
                     file = str.Remove(str.IndexOf("#"), str.Length - str.IndexOf("#"))
                     file = file.Remove(0, 1)
