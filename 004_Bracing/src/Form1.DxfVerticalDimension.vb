@@ -18,7 +18,7 @@ Partial Public Class Form1
         ' Exact Double equality: endpoints that come from arithmetic and differ only by rounding
         ' fail this test, and then nothing is drawn and no error is raised.
         If x1 = x2 Then 'only do vertical scenario for now
-            ' tickLength is the tick length. At 10.2 it runs 4.1 past the relief circle of radius 6.1, so
+            ' At 10.2 the tick length tickLength runs 4.1 past the relief circle of radius 6.1, so
             ' the ticks stay visible outside the shading.
             Dim tickLength As Double = 10.2  'offset dimension height from steel vertex
             ' endRadius is both the relief circle radius and the radius of the yellow fan. Keep the
