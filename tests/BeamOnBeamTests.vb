@@ -151,6 +151,13 @@ Public Class BeamOnBeamTests
             Assert.Equal("Saved twice", Member(g, "ConnectionTextBox").Text)
             Assert.EndsWith("    " & file, g.Text)
             Assert.Empty(a.Messages)
+            ' New after an unchanged open: no prompt, the opened file is let go and the boxes
+            ' show the new connection, so a later Save cannot overwrite the file.
+            g.ExecuteCommand("NewFile")
+            Assert.Equal("", Member(g, "CurrentFile"))
+            Assert.False(CBool(Member(g, "bModelOpened")))
+            Assert.NotEqual(55.0, g.Connection.c)
+            Assert.Equal(CStr(g.Connection.c), Ctl(g, "cTextBox").Text)
         End Using
         IO.File.Delete(file)
     End Sub

@@ -86,6 +86,10 @@ Public Class DoubleCleatTests
         Assert.Equal("lc1", CType(g.Connection.LoadCases(0), LoadCaseV).ID)
         Assert.Equal(300.0, g.Connection.Data.Beam.h)
         Run(g, "SwitchToGreek") : Assert.EndsWith("    " & file, g.Text)   ' the title keeps the file
+        g.ExecuteCommand("NewFile")                           ' unchanged, so no prompt
+        Assert.Equal("", Member(g, "CurrentFile"))            ' a later Save asks for a name
+        Assert.False(CBool(Member(g, "bModelOpened")))
+        Assert.False(g.BoltedConnectionOnBeamCheckBox.Checked)  ' the boxes show the new connection
     End Sub
 
     ' Started with a plain file path, as a file association does, in a process of its own.
