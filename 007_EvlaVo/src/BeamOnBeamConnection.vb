@@ -165,10 +165,10 @@ Public Class BeamOnBeamConnection
                 A = .Legchannel.t * .Legchannel.L / 2 - .BoltsOnSec.Rows / 2 * .Bolts.d0 * .Legchannel.t
                 RHS = .Legchannel.t * .Legchannel.L / 2
 
-                ' Holes are ignored when 0.9·gross/net ≥ fy·γM2/(fu·γM0). With the default factors
-                ' and fy/fu=0.275/0.43 the right side is 0.80, and the left is at least 0.9
-                ' whenever net ≤ gross. So holes count only when fy/fu exceeds 0.72.
-                If 0.9 * RHS / A >= .Legchannel.fy * .gamaM2 / (.Legchannel.fu * .gamaM0) Then
+                ' Holes are ignored when 0.9·net/gross ≥ fy·γM2/(fu·γM0). With the default factors
+                ' and fy/fu=0.275/0.43 the right side is 0.80, so holes count once net/gross falls
+                ' below 0.89. E.g. t=10, L=160, one 13 mm hole: 0.9·670/800=0.75, net section.
+                If 0.9 * A / RHS >= .Legchannel.fy * .gamaM2 / (.Legchannel.fu * .gamaM0) Then
                     ' t·L²/4 is the plastic modulus of a t × L rectangle.
                     MpsL = .Legchannel.t * .Legchannel.L ^ 2 / 4
                 Else
@@ -191,7 +191,7 @@ Public Class BeamOnBeamConnection
                 A = .Legchannel.t * .Legchannel.L - .BoltsOnSec.Rows * .Bolts.d0 * .Legchannel.t
                 RHS = .Legchannel.t * .Legchannel.L
 
-                If 0.9 * RHS / A >= .Legchannel.fy * .gamaM2 / (.Legchannel.fu * .gamaM0) Then
+                If 0.9 * A / RHS >= .Legchannel.fy * .gamaM2 / (.Legchannel.fu * .gamaM0) Then
                     AvS = RHS
                 Else
                     AvS = A

@@ -292,11 +292,11 @@ Public Class BeamColumnDoubleCleatConnection
                 ' EffectiveArea holds half the gross area.
                 LegChannelLength = (.LegChannel.t * .LegChannel.L / 2) - ((.BoltsOnBeam.Rows / 2) * .Bolts.d0 * .LegChannel.t)
                 EffectiveArea = ((.LegChannel.t * .LegChannel.L) / 2)
-                ' Holes are ignored when 0.9 * gross / net reaches fy*gamaM2 / (fu*gamaM0). While
-                ' the net area is positive it never exceeds the gross, so the left side is at
-                ' least 0.9, and with fy/fu at or below 0.72 the gross section is always used. For
-                ' example, fy 0.25 and fu 0.41 give 0.762.
-                If ((0.9 * EffectiveArea) / LegChannelLength) >= (.LegChannel.fy * .gamaM2) / (.LegChannel.fu * .gamaM0) Then
+                ' Holes are ignored when 0.9 * net / gross reaches fy*gamaM2 / (fu*gamaM0). For
+                ' example, fy 0.235 and fu 0.36 give 0.816, so the net section is used once net /
+                ' gross falls below about 0.907: t 10, L 250 and one 13 mm hole give 0.9 * 1120 /
+                ' 1250 = 0.806.
+                If ((0.9 * LegChannelLength) / EffectiveArea) >= (.LegChannel.fy * .gamaM2) / (.LegChannel.fu * .gamaM0) Then
                     ' t*L^2/4 is the plastic modulus of a t-by-L rectangle.
                     SectionModulus = (.LegChannel.t * .LegChannel.L ^ 2) / 4
                 Else
@@ -322,7 +322,7 @@ Public Class BeamColumnDoubleCleatConnection
                 EffectiveArea = (.LegChannel.t * .LegChannel.L)
                 ' This is the same gross-versus-net test as for moment, now on the full cleat
                 ' section with all Rows holes.
-                If ((0.9 * EffectiveArea) / LegChannelLength) >= (.LegChannel.fy * .gamaM2) / (.LegChannel.fu * .gamaM0) Then
+                If ((0.9 * LegChannelLength) / EffectiveArea) >= (.LegChannel.fy * .gamaM2) / (.LegChannel.fu * .gamaM0) Then
                     ShearArea = EffectiveArea
                 Else
                     ShearArea = LegChannelLength
