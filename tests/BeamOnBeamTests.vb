@@ -173,6 +173,15 @@ Public Class BeamOnBeamTests
     End Sub
 
     ' Load cases 50 and 200 kN, bolts grade 4.6: the main-beam bolt shear ratio is V / 129.485.
+    ' The 10 x 160 S235 cleat leg has 2 rows of 13 mm holes (one in each half); EN 1993-1-1
+    ' 6.2.5(5)/6.2.6(7) ignores them only while 0.9 * net / gross >= fy * gM2 / (fu * gM0)
+    ' = 235 * 1.25 / 360 = 0.816. Here 0.9 * (800 - 130) / 800 = 0.754, so the net section counts:
+    '  moment, less the hole of the tension half (6.2.5(4)), 80 - 60 = 20 from mid-length:
+    '   Wpl = 10 * 160^2 / 4 - 13 * 10 * 20 = 64000 - 2600 = 61400 mm3,
+    '   Mc,Rd = 61400 * 0.235 = 14429 kNmm = 14.429 kNm; LC 2 on a cleat, lever 45 + 11 / 2:
+    '   50.5 * 200 / 2 = 5050 kNmm: 0.350;
+    '  shear: Av = 1600 - 2 * 13 * 10 = 1340 mm2, Vpl,Rd = 1340 * 0.235 / sqrt(3) = 181.808 kN;
+    '   200 / 2 = 100 kN on a cleat: 0.550.
     <Fact> Sub CalculateShowsEachLoadCaseAndListsTheFailingOnes()
         Using f = NewForm(), a As New DialogAnswerer("")
             Dim q As ComboBox = Member(Member(f, "BoltsControl1"), "QualityComboBox")
@@ -189,6 +198,10 @@ Public Class BeamOnBeamTests
             Assert.Equal(Math.Round(FvMain, 3).ToString(), Ctl(f, "TextBox1").Text)
             Assert.Equal(Math.Round(200 / FvMain, 3).ToString(), Ctl(f, "TextBox2").Text)
             Assert.Equal(Color.Red, Ctl(f, "TextBox2").ForeColor)
+            Assert.Equal(14.429, CDbl(Ctl(f, "TextBox9").Text), 3)
+            Assert.Equal(0.35, CDbl(Ctl(f, "TextBox12").Text), 3)
+            Assert.Equal(181.808, CDbl(Ctl(f, "TextBox7").Text), 3)
+            Assert.Equal(0.55, CDbl(Ctl(f, "TextBox10").Text), 3)
             Assert.False(Ctl(f, "FailureLabel").Visible)
             Run(Member(f, "Button4"), "OnClick", EventArgs.Empty)
             Assert.Equal("1", Ctl(f, "SelectedLoadCaseLabel").Text)

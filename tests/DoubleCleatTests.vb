@@ -29,6 +29,14 @@ Public Class DoubleCleatTests
         Return f
     End Function
 
+    ' The 10 x 250 S235 cleat has 2 rows of 22 mm holes (one in each half); EN 1993-1-1
+    ' 6.2.5(5)/6.2.6(7) ignores them only while 0.9 * net / gross >= fy * gM2 / (fu * gM0)
+    ' = 235 * 1.25 / 360 = 0.816. Here 0.9 * (1250 - 220) / 1250 = 0.742, so the net section counts:
+    '  moment, less the hole of the tension half (6.2.5(4)), 125 - 20 = 105 from mid-length:
+    '   Wpl = 10 * 250^2 / 4 - 22 * 10 * 105 = 156250 - 23100 = 133150 mm3,
+    '   Mc,Rd = 133150 * 0.235 = 31290 kNmm = 31.290 kNm;
+    '  shear: Av = 2500 - 2 * 22 * 10 = 2060 mm2, Vpl,Rd = 2060 * 0.235 / sqrt(3) = 279.495 kN;
+    '   lc2 puts 900 / 2 = 450 kN on a cleat: 1.610.
     <Fact>
     Public Sub CalculateFillsTheResultsAndListsTheFailingCase()
         Dim f As Form1 = NewForm(New LoadCaseV("lc1", 20), New LoadCaseV("lc2", 900))
@@ -39,6 +47,9 @@ Public Class DoubleCleatTests
         ' two cleats of 2 x 2 bolts: 8 x 47.04 = 376.32 kN; lc2 uses 900 / 376.32.
         Assert.Equal(376.32, CDbl(f.TextBox6.Text), 2)
         Assert.Equal(900 / 376.32, CDbl(f.TextBox5.Text), 2)
+        Assert.Equal(31.29, CDbl(f.TextBox10.Text), 3)
+        Assert.Equal(279.495, CDbl(f.TextBox13.Text), 3)
+        Assert.Equal(1.61, CDbl(f.TextBox14.Text), 3)
         Dim boxes() As TextBox = {f.TextBox10, f.TextBox7, f.TextBox13, f.TextBox14, f.TextBox6, f.TextBox5, f.TextBox11, f.TextBox15,
                                   f.TextBox16, f.TextBox17, f.TextBox22, f.TextBox21, f.TextBox23, f.TextBox20, f.TextBox19,
                                   f.TextBox18, f.TextBox25, f.TextBox24, f.TextBox32, f.TextBox31}

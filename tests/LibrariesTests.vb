@@ -138,10 +138,13 @@ Public Class LibrariesTests
         PassThenFail(c.Outputs)
         Dim o As BeamOnBeamOutputs = c.Outputs(0)
         Assert.Equal(2 * 4 * Fv, o.ShearStrengthMain, 6)        ' two cleats, 2 x 2 bolts each
-        ' each cleat 10 x 250: Vpl = 2500 * 235 / sqrt(3) = 339.19 kN, Wpl = 10 * 250^2 / 4 -> Mpl = 36718.75 kNmm
-        Assert.Equal(2500 * 0.235 / Math.Sqrt(3), o.ShearStrengthAngle, 6)
-        Assert.Equal(50 / (2500 * 0.235 / Math.Sqrt(3)), o.ShearAngleCapacity, 6)
-        Assert.Equal(36718.75, o.MomentStrengthAngle, 6)
+        ' each cleat 10 x 250 with 2 rows of 22 mm holes: 0.9 * (2500 - 440) / 2500 = 0.742 is below
+        ' 235 * 1.25 / 360 = 0.816, so the net section counts (EN 1993-1-1 6.2.5(5), 6.2.6(7)):
+        ' Vpl = 2060 * 235 / sqrt(3) = 279.50 kN; the tension-half hole at e2' = 20 lies 125 - 20 = 105
+        ' from mid-length, Wpl = 10 * 250^2 / 4 - 22 * 10 * 105 = 133150 -> Mpl = 31290.25 kNmm
+        Assert.Equal(2060 * 0.235 / Math.Sqrt(3), o.ShearStrengthAngle, 6)
+        Assert.Equal(50 / (2060 * 0.235 / Math.Sqrt(3)), o.ShearAngleCapacity, 6)
+        Assert.Equal(31290.25, o.MomentStrengthAngle, 6)
     End Sub
 
     <Fact>

@@ -176,9 +176,10 @@ Public Class BeamOnBeamConnection
                     yKB = .BoltsOnSec.e2tonos
                     ' Subtracts each hole's d0·t area times its offset from mid-length, stepping
                     ' by p3 from e2tonos up to yKB. p3 must be positive or this loop never ends.
-                    ' With one row p3=1e10, so there is at most one pass.
+                    ' With one row p3=1e10, so there is at most one pass. E.g. L=160, t=10, d0=13,
+                    ' a hole at 60: B2=130·(80-60)=2600, so MpsL=64000-2600=61400.
                     Do While yKB < .BoltsOnSec.yKB
-                        B2 += .Bolts.d0 * .Legchannel.t * (-.Legchannel.L / 2 + yKB)
+                        B2 += .Bolts.d0 * .Legchannel.t * (.Legchannel.L / 2 - yKB)
                         yKB += p3
                     Loop
                     MpsL = .Legchannel.t * .Legchannel.L ^ 2 / 4 - B2

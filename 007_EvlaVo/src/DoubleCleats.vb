@@ -302,14 +302,15 @@ Public Class BeamColumnDoubleCleatConnection
                 Else
                     AreaMomentHoleAngle = 0
                     Dim temp As Double = .BoltsOnBeam.e2tonos
-                    ' This adds d0*t*(position - L/2) for each hole, from e2tonos upward in steps
+                    ' This adds d0*t*(L/2 - position) for each hole, from e2tonos upward in steps
                     ' of p2b, until reaching yKB. p2b must be positive, or the loop never ends
-                    ' when e2tonos is below yKB.
+                    ' when e2tonos is below yKB. For L 250, t 10, d0 13 and a hole at 60 it adds
+                    ' 130 * 65 = 8450, taken off the 156250 of the whole section.
                     Do
                         If temp >= .BoltsOnBeam.yKB Then
                             Exit Do
                         End If
-                        AreaMomentHoleAngle += (.Bolts.d0 * .LegChannel.t * (-(.LegChannel.L / 2) + temp))
+                        AreaMomentHoleAngle += (.Bolts.d0 * .LegChannel.t * ((.LegChannel.L / 2) - temp))
                         temp += p2b
                     Loop
                     SectionModulus = ((.LegChannel.t * .LegChannel.L ^ 2) / 4) - AreaMomentHoleAngle
