@@ -274,6 +274,12 @@ Public Class LibrariesTests
         Dim f As String = Path.GetTempFileName(), b As BracingConnection = Nothing
         Assert.ThrowsAny(Of Exception)(Sub() Call New BracingFileExporter().Save(f, New Diagnostics.Stopwatch()))
         Assert.ThrowsAny(Of Exception)(Sub() Call New BracingFileLoader().Open(f, b))
+        ' A saved connection holds only project types, ArrayLists and PointFs: a file that also names
+        ' another framework type (here a System.Version among the load cases) is refused unread.
+        Dim c = Bracing() : c.LoadCases.Add(New Version(1, 2))
+        Call New BracingFileExporter().Save(f, c)
+        Assert.Throws(Of Runtime.Serialization.SerializationException)(Sub() Call New BracingFileLoader().Open(f, b))
+        Assert.Null(b)
         Call New BracingFileExporter().Save(f, Bracing()) : Call New BracingFileLoader().Open(f, b)
         Assert.NotNull(b)
         File.Delete(f)

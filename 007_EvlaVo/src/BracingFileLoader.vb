@@ -11,6 +11,7 @@ Public Class BracingFileLoader
 
     Public Sub Open(ByVal fname As String, ByRef m As BracingConnection)
         BFormatter = New BinaryFormatter
+        BFormatter.Binder = New ConnectionFileBinder
         fstream = New FileStream(fname, FileMode.Open)
         Try
             m = CType(BFormatter.Deserialize(fstream), BracingConnection)
