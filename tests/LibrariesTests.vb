@@ -282,6 +282,12 @@ Public Class LibrariesTests
         Assert.Null(b)
         Call New BracingFileExporter().Save(f, Bracing()) : Call New BracingFileLoader().Open(f, b)
         Assert.NotNull(b)
+        ' Opening only reads, so a read-only file, or one held open for reading elsewhere, opens too.
+        b = Nothing
+        Using File.OpenRead(f)
+            Call New BracingFileLoader().Open(f, b)
+        End Using
+        Assert.NotNull(b)
         File.Delete(f)
     End Sub
 

@@ -12,7 +12,7 @@ Public Class BracingFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As BracingConnection)
         BFormatter = New BinaryFormatter
         BFormatter.Binder = New ConnectionFileBinder
-        fstream = New FileStream(fname, FileMode.Open)
+        fstream = New FileStream(fname, FileMode.Open, FileAccess.Read)
         Try
             m = CType(BFormatter.Deserialize(fstream), BracingConnection)
         Finally

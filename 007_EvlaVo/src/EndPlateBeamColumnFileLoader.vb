@@ -13,7 +13,7 @@ Public Class EndPlateBeamColumnFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As EndPlateBeamColumnConnection)
         BFormatter = New BinaryFormatter
         BFormatter.Binder = New ConnectionFileBinder
-        fstream = New FileStream(fname, FileMode.Open)
+        fstream = New FileStream(fname, FileMode.Open, FileAccess.Read)
         Try
             m = CType(BFormatter.Deserialize(fstream), EndPlateBeamColumnConnection)
         Finally

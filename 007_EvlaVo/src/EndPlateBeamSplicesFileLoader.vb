@@ -13,7 +13,7 @@ Public Class EndPlateBeamSplicesFileLoader
     Public Sub Open(ByVal fname As String, ByRef m As EndPlateBeamSplicesConnection)
         BFormatter = New BinaryFormatter
         BFormatter.Binder = New ConnectionFileBinder
-        fstream = New FileStream(fname, FileMode.Open)
+        fstream = New FileStream(fname, FileMode.Open, FileAccess.Read)
         Try
             m = CType(BFormatter.Deserialize(fstream), EndPlateBeamSplicesConnection)
         Finally
