@@ -11,7 +11,8 @@ Public Class BracingFileLoader
 
     Public Sub Open(ByVal fname As String, ByRef m As BracingConnection)
         BFormatter = New BinaryFormatter
-        fstream = New FileStream(fname, FileMode.Open)
+        BFormatter.Binder = New ConnectionFileBinder
+        fstream = New FileStream(fname, FileMode.Open, FileAccess.Read)
         Try
             m = CType(BFormatter.Deserialize(fstream), BracingConnection)
         Finally

@@ -12,7 +12,8 @@ Public Class ColumnBasePlateFileLoader
 
     Public Sub Open(ByVal fname As String, ByRef m As ColumnBasePlateConnection)
         BFormatter = New BinaryFormatter
-        fstream = New FileStream(fname, FileMode.Open)
+        BFormatter.Binder = New ConnectionFileBinder
+        fstream = New FileStream(fname, FileMode.Open, FileAccess.Read)
         Try
             m = CType(BFormatter.Deserialize(fstream), ColumnBasePlateConnection)
         Finally
