@@ -217,7 +217,7 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub CentringPlacesThePlateMidFootingOnBothAxes()
-        Dim f As Form1 = NewForm()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 0, 0))
         f.afTextBox.Text = "1200"
         Click(f, "afTextBox_LostFocus")
         f.bfTextBox.Text = "1600"
@@ -225,6 +225,26 @@ Public Class ColumnBaseTests
         ' ar along the plate height: (1200 - 500) / 2; br along its width: (1600 - 300) / 2.
         Assert.Equal(350, f.Connection.Data.ar)
         Assert.Equal(650, f.Connection.Data.br)
+
+        ' The calculation reads them the same way. EN 1992-1-1 6.7 spread, as the code caps it: across
+        ' the width 300 + 2 min(650, 1600 - 650 - 300) = 1600, capped at 300 + hf = 800; along the
+        ' height 500 + 2 min(350, 1200 - 350 - 500) = 1200, capped at 500 + hf = 1000. kj = sqrt(800 x
+        ' 1000 / (500 x 300)) = 2.3094 and fjd = 2/3 x 2.3094 x 20 / 1.5 = 20.528 MPa. A plate 80 thick
+        ' spreads c = 80 sqrt(235 / (3 x 20.528)) = 156 beyond the stiffeners along the flange tips, so
+        ' the whole 500 x 300 bears: N = 150000 x 20.528 = 3079.2 kN. (Read the other way round the
+        ' spread was 400 x 1000: 2177.3 kN.)
+        SetPlate(f, "thickness", "80")
+        f.CalcLbCheckBox.Checked = False
+        f.LbTextBox.Text = "300"
+        f.LbTextBox.Modified = True
+        Click(f, "LbTextBox_LostFocus")
+        f.ExecuteCommand("Calculate")
+        Assert.Equal(3079.2, CType(f.Connection.PointsToPlot(0), EvlaVo.InteractionDiagramValues).maxN, 1)
+        ' Cone, Lb 300 (3 Lb = 900, 1.5 Lb = 450), no shear: edges min(e1' + 1600 - 650 - 300, 450) = 450
+        ' and min(e2up + 350, 450) = 390, spacings 500 - 80 = 420 and 300 - 80 = 220, e12 40. 7.2 sqrt(25)
+        ' (300 x 40 / 450)^1.5 x (450 + 420 + 450)(390 + 220 + 450) / (900 x 40 / 450)^2 x 1.4 / 2.16 =
+        ' 702.47 kN. (Read the other way round both edges passed 450: 742.24 kN.)
+        Assert.Equal(702.47, CType(f.Connection.Outputs(0), EvlaVo.ColumnBasePlateOutputs).ConeStrength, 2)
     End Sub
 
     <Fact>

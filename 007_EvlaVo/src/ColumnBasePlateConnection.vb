@@ -189,11 +189,12 @@ Public Class ColumnBasePlateConnection
                 L.Ned += Math.Cos(.degreesxz / 180 * Math.PI) * Vxed - Math.Cos(.degreesxy / 180 * Math.PI) * Vyed
 
                 Dim xmh, xmv, xmax, tpmax As Double
-                ' The concrete spread uses the smaller overhang, br or af − br − height, added
-                ' on both sides and capped at five times the plate and at plate plus hf. Width
-                ' 400 with overhang 150 gives 700 unless hf is under 300.
-                xmh = Math.Min(.br, .af - .br - .BasePlate.height)
-                xmv = Math.Min(.ar, .bf - .ar - .BasePlate.width)
+                ' The concrete spread uses the smaller overhang, br or bf − br − width across the
+                ' width and ar or af − ar − height along the height, added on both sides and
+                ' capped at five times the plate and at plate plus hf. Width 400 with overhang
+                ' 150 gives 700 unless hf is under 300.
+                xmh = Math.Min(.br, .bf - .br - .BasePlate.width)
+                xmv = Math.Min(.ar, .af - .ar - .BasePlate.height)
                 xmax = .BasePlate.width + 2 * xmh
                 If xmax > 5 * .BasePlate.width Then xmax = 5 * .BasePlate.width
                 If xmax > .BasePlate.width + .hf Then xmax = .BasePlate.width + .hf
@@ -1443,8 +1444,8 @@ Public Class ColumnBasePlateConnection
                 e12 = Math.Max(Math.Max(.BasePlate.e1, .BasePlate.e1tonos), Math.Max(.BasePlate.e2up, .BasePlate.e2tonosbelow))
                 kliromeno1 = 7.2 * Math.Sqrt(fcktext) * (LBR * e12 / ArowV) ^ 1.5
                 Burow = (ArowT * e12 / ArowV) ^ 2
-                If Vyy > 0 Then dimitr = Data.BasePlate.e1 + .ar Else dimitr = Data.BasePlate.e1tonos + (.bf - .ar - .BasePlate.width)
-                If Vzz > 0 Then dimita = Data.BasePlate.e2tonosbelow + (.af - .BasePlate.height - .br) Else dimita = Data.BasePlate.e2up + .br
+                If Vyy > 0 Then dimitr = Data.BasePlate.e1 + .br Else dimitr = Data.BasePlate.e1tonos + (.bf - .br - .BasePlate.width)
+                If Vzz > 0 Then dimita = Data.BasePlate.e2tonosbelow + (.af - .BasePlate.height - .ar) Else dimita = Data.BasePlate.e2up + .ar
 
                 a1 = Math.Min(dimitr, ArowV)
                 a2 = Math.Min(dimita, ArowV)
