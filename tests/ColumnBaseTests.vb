@@ -91,6 +91,15 @@ Public Class ColumnBaseTests
         Assert.Equal("2200", f.afTextBox.Text)
         ' Centred: (2200 - 500) / 2 and (2000 - 300) / 2.
         Assert.Equal(New Double() {850, 850}, New Double() {f.Connection.Data.ar, f.Connection.Data.br})
+
+        ' 180 kN: t = 0.35 gives 1.2 x 1.0 x 0.30, (180 + 9) / 1.2 = 157.5 > 150, while t = 0.375 gives
+        ' 1.25 x 1.05 x 0.30, (180 + 9.84) / 1.3125 = 144.6 <= 150. Each size is stored as the next 100
+        ' up, never below what the solver needs (to the nearest 100 it was 1200 x 1000).
+        Dim g As Form1 = NewForm(New LoadCase_biaxial("lc1", 180, 0, 0, 0, 0))
+        g.AllowableStressTextBox.Text = "150"
+        Click(g, "AllowableStressTextBox_LostFocus")
+        Click(g, "Button5_Click_1")
+        Assert.Equal(New Double() {1300, 1100, 300}, New Double() {g.Connection.Data.af, g.Connection.Data.bf, g.Connection.Data.hf})
     End Sub
 
     <Fact>

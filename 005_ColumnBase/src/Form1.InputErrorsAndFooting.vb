@@ -573,11 +573,12 @@ Partial Public Class Form1
                         WEAB, DIST, NDYX, NDYO, NROWSTEEL, NCOLSTEEL, BEXCC, DBI, EXAC2, AC2, DMAB, DIST2, NUMANCR, _
                         BEXCC2, DBI2, EWMAX, NUMNTW, FACTOR, NOC)
 
-            ' Rounds to the nearest 100, with halves to even. 1.349 m becomes 1300 and 1.25 m
-            ' becomes 1200, so the stored size can be below the solver's.
-            .af = CInt(zeta1 * 1000 / 100) * 100
-            .bf = CInt(zeta2 * 1000 / 100) * 100
-            .hf = CInt(tfmax * 1000 / 100) * 100
+            ' Rounds up to the next 100, so the stored size is never below the solver's: 1.349 m
+            ' becomes 1400 and 1.25 m becomes 1300. The sizes are Singles, so 8.1 m arrives as
+            ' 8.1000004 m; up to 0.01 mm over a hundred counts as that hundred, and it stays 8100.
+            .af = Math.Ceiling(zeta1 * 1000 / 100 - 0.0001) * 100
+            .bf = Math.Ceiling(zeta2 * 1000 / 100 - 0.0001) * 100
+            .hf = Math.Ceiling(tfmax * 1000 / 100 - 0.0001) * 100
 
             afTextBox.Text = CStr(.af)
             bfTextBox.Text = CStr(.bf)
