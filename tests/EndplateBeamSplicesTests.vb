@@ -90,6 +90,26 @@ Public Class EndplateBeamSplicesTests
     End Sub
 
     ''' <summary>
+    ''' Table 3.4, the bolt bearing V,Rd rests on, summed over the plate's 8 bolts (no row given):
+    ''' Fb,Rd = k1 αb fu d t / γM2 a bolt, in N with fu in N/mm², the beam flange (10.7 × 360) the
+    ''' thinner ply. e2 = 50 at the sides: k1 = min(2.8 × 50 / 22 - 1.7, 2.5) = 2.5. Rows 60,
+    ''' 170.7, 369.3 and 500 from the top are 110.7 or more apart, and the last is 100 above the
+    ''' plate's lower edge, towards which positive shear bears: αb = min(110.7 / 66 - 0.25, 100 /
+    ''' 66, 800 / 360, 1) = 1. A bolt gives 2.5 × 360 × 20 × 10.7 / 1.25 = 154 080 N, the eight
+    ''' 1 232 640 N (1 848 960, twelve bolts' worth, when each row's running total was added after
+    ''' every bolt: b1 + (b1 + b2) a row).
+    ''' </summary>
+    <Fact>
+    Public Sub BoltBearingCountsEachBoltOnce()
+        Dim f As EndplateBeamSplices.Form1 = NewSplice(False)
+        Dim d = f.Connection.Data, p = d.EndPlate
+        Dim dist() As Double = GeneralMethods.FindBoltsDistances_Endplate(p, d.Beam)
+        Assert.Equal(New Double() {60, 170.7, 369.3, 500}, dist.Select(Function(x) Math.Round(x, 6)).ToArray())
+        Assert.Equal(1232640.0, 8 * 2.5 * 360 * 20 * 10.7 / 1.25, 6)
+        Assert.Equal(8 * 2.5 * 360 * 20 * 10.7 / 1.25, GeneralMethods.BearingStrengthBoltGroup(p, d.Bolts, 50, 1.25, p.thickness, d.Beam.tf, p.fu, d.Beam.fu, dist), 6)
+    End Sub
+
+    ''' <summary>
     ''' With a haunch the bolts below reach far deeper, so the splice's moment strength grows.
     ''' </summary>
     <Fact>

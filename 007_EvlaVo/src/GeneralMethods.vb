@@ -648,7 +648,7 @@ Public Class GeneralMethods
 
                 Sum1 = Sum1 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum1
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
@@ -692,7 +692,7 @@ Public Class GeneralMethods
 
                 Sum2 = Sum2 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
@@ -734,7 +734,7 @@ Public Class GeneralMethods
 
                 Sum3 = Sum3 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum3
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
