@@ -577,4 +577,23 @@ Public Class EndPlateBeamColumnTests
         Assert.Equal(ft2, o.V_Fpb_left(0), 0.000001)
     End Sub
 
+    ''' <summary>
+    ''' Table 3.4, k1 of a flush plate's bolts (no rows above the beam, so no columns there either):
+    ''' plate 150 wide, tp 10, two columns at e2 = 30 from the sides, rows 66.2 apart. Both bolts of
+    ''' a row are outer ones, k1 = min(2.8 × 30 / 22 - 1.7, 2.5) = 2.118 (the inner bolts' 1.4 × 90
+    ''' / 22 - 1.7 = 4.027, capped 2.5, belongs to none). Row 2: αb = 66.2 / 66 - 0.25 = 0.753, and
+    ''' with the plate the thinner ply, in N with fu in N/mm², 2 × 2.118 × 0.753 × 360 × 20 × 10 /
+    ''' 1.25 = 183 750.3 N (200 311.5 with the second bolt taken as an inner one).
+    ''' </summary>
+    <Fact>
+    Public Sub BoltBearingTakesEachGroupsOwnOuterColumns()
+        Dim f = NewJoint(False)
+        Dim d = f.Connection.Data, p = d.EndPlateRight
+        FlushPlate(p, 150, 30, 10, 40, 40)
+        Dim dist() As Double = GeneralMethods.FindBoltsDistances_Endplate(p, d.BeamRight)
+        Dim k1 As Double = 2.8 * 30 / 22 - 1.7, ab As Double = (278.6 - 80) / 3 / 66 - 0.25
+        Assert.Equal(183750.347, 2 * k1 * ab * 360 * 20 * 10 / 1.25, 3)
+        Assert.Equal(2 * k1 * ab * 360 * 20 * 10 / 1.25, GeneralMethods.BearingStrengthBoltGroup(p, d.BoltsRight, 50, 1.25, p.thickness, d.BeamRight.tf, p.fu, d.BeamRight.fu, dist, 2), 6)
+    End Sub
+
 End Class
