@@ -648,7 +648,7 @@ Public Class GeneralMethods
 
                 Sum1 = Sum1 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum1
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
@@ -681,7 +681,7 @@ Public Class GeneralMethods
 
                 If column = 1 Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
-                ElseIf column = plate.ColumnsUp Then
+                ElseIf column = plate.ColumnsBeside Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
@@ -692,7 +692,7 @@ Public Class GeneralMethods
 
                 Sum2 = Sum2 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum2
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
@@ -723,7 +723,7 @@ Public Class GeneralMethods
 
                 If column = 1 Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
-                ElseIf column = plate.ColumnsUp Then
+                ElseIf column = plate.ColumnsBelow Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - 2 * plate.e1) / (columns - 1)
@@ -734,7 +734,7 @@ Public Class GeneralMethods
 
                 Sum3 = Sum3 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + Sum3
+                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
             Next
 
