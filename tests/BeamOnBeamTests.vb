@@ -85,6 +85,27 @@ Public Class BeamOnBeamTests
         XCloseDisplay(d)
     End Sub
 
+    ' Starts a program of the suite (an exe beside the tests) under Mono with the given arguments.
+    Shared Function StartProgram(exe As String, arguments As String) As Process
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, exe) & """ " & arguments) With {.UseShellExecute = False}
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Return Process.Start(psi)
+    End Function
+
+    ' Waits up to 60 s for the main window whose title ends with the file, closing the licence
+    ' message on the way; its id, or Nothing when none shows.
+    Shared Function MainWindowShowing(file As String) As String
+        Dim until = DateTime.Now.AddSeconds(60)
+        Do While DateTime.Now < until
+            Threading.Thread.Sleep(500)
+            For Each w In Windows()
+                If w.Value = "Σφάλμα" Then CloseWindow(w.Key)   ' the licence message
+                If w.Value.StartsWith("RennoNix3J") AndAlso w.Value.EndsWith("    " & file) Then Return w.Key
+            Next
+        Loop
+        Return Nothing
+    End Function
+
     <Theory, InlineData("-p "), InlineData("")> Sub StartWithFileOnCommandLineOpensItAndClosingEnds(prefix As String)
         Dim dir = Path.Combine(Path.GetTempPath(), "bob dir " & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
@@ -94,9 +115,7 @@ Public Class BeamOnBeamTests
         c.Outputs = New ArrayList From {New BeamOnBeamOutputs}
         Call New BeamOnBeamFileExporter().Save(file, c)
 
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "BeamOnBeam.exe") & """ " & prefix & file) With {.UseShellExecute = False}
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim p = Process.Start(psi)
+        Dim p = StartProgram("BeamOnBeam.exe", prefix & file)
         Try
             Dim opened As String = Nothing, boxes As New List(Of String)
             Dim until = DateTime.Now.AddSeconds(90)

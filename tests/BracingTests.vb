@@ -281,19 +281,9 @@ Public Class BracingTests
     Public Sub StartWithAPlainFilePathOpensIt()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "bracing plain.brc")
         Call New BracingFileExporter().Save(file, New BracingConnection)
-        Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(Application.StartupPath, "Bracing.exe") & """ " & file) With {.UseShellExecute = False}
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim p = Process.Start(psi)
+        Dim p = BeamOnBeamTests.StartProgram("Bracing.exe", file)
         Try
-            Dim main As String = Nothing
-            Dim until = DateTime.Now.AddSeconds(60)
-            Do While main Is Nothing AndAlso DateTime.Now < until
-                Threading.Thread.Sleep(500)
-                For Each w In BeamOnBeamTests.Windows()
-                    If w.Value = "Σφάλμα" Then BeamOnBeamTests.CloseWindow(w.Key)   ' the licence message
-                    If w.Value.StartsWith("RennoNix3J") AndAlso w.Value.EndsWith("    " & file) Then main = w.Key
-                Next
-            Loop
+            Dim main As String = BeamOnBeamTests.MainWindowShowing(file)
             Assert.NotNull(main)                  ' the title shows the opened file
         Finally
             If Not p.HasExited Then p.Kill()
