@@ -342,6 +342,37 @@ Public Class EndPlateBeamColumnTests
     End Sub
 
     ''' <summary>
+    ''' A block with rows but no columns holds no bolts: the flush plates above with one row up and
+    ''' no column there keep the same bolt rows, row 1 at 2π tp² fy = 212.623 kN, 40.7 below the
+    ''' plate top, and row 2 at 2p tp² fy / m = 98.821 kN, p = 62.867 lower, both in tension
+    ''' about the centre of the lower flange (300 - 10.7/2 = 294.65 down): MRd = (212.623 ×
+    ''' 253.95 + 98.821 × 191.083) / 1000 = 72.879 kNm (0, with no row left, when the boltless row
+    ''' counted). The splice (011) hands its plate to this solver as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub RowsWithoutColumnsHoldNoBolts()
+        Dim f = NewJoint(True)
+        f.Connection.Data.Stiffener_over = False
+        For Each pl In {f.Connection.Data.EndPlateRight, f.Connection.Data.EndPlateLeft}
+            FlushPlate(pl, 260, 80, 12, 30, 60)
+            pl.RowsUp = 1
+        Next
+        f.Connection.LoadCases.Clear()
+        f.Connection.LoadCases.Add(Balanced())
+        f.Connection.Calculate()
+        Dim o As EndPlateBeamColumnOutputs = f.Connection.Outputs(0)
+        Dim m As Double = 50 - 7.1 / 2 - 0.8 * Math.Sqrt(2) * 3, p As Double = (278.6 - 30 - 60) / 3
+        Dim ft1 As Double = 2 * Math.PI * 144 * fy, ft2 As Double = 2 * p * 144 * fy / m
+        Dim mrd As Double = (ft1 * (294.65 - 40.7) + ft2 * (294.65 - 40.7 - p)) / 1000
+        Assert.Equal(72.879, mrd, 0.001)
+        Assert.Equal(2, o.V_F_final_right.Length)
+        Assert.Equal(ft1, o.V_F_final_right(0), 0.000001)
+        Assert.Equal(ft2, o.V_F_final_right(1), 0.000001)
+        Assert.Equal(mrd, o.MRd_right, 0.000001)
+        Assert.Equal(mrd, o.MRd_left, 0.000001)
+    End Sub
+
+    ''' <summary>
     ''' Rows 1 (extension) and 2 lie either side of the column stiffener at the top flange, so the
     ''' column flange gives them no group pattern, only their four right bolts, 4 × 141.12; the left
     ''' M12 bolts (Ft,Rd 48.56) must not count. Right 50, left 200: β = 2 (the cap), Vwp,Rd = 0.9 ×
@@ -392,6 +423,8 @@ Public Class EndPlateBeamColumnTests
     ''' min(2m + 0.625e + 0.5p, e1 + 0.5p) = 125.80, row 2 158.72 and 129.50. The non-circular
     ''' 255.30 governs (mode 1 293.357, mode 2 457.19), and row 2 gets (255.30 - 185.04) × 144 ×
     ''' 0.235 / 29.45 = 80.734 kN (84.985 without the column-end pattern, 76.068 with πm for πm + p).
+    ''' That share is the group's, so row 2's critical mechanism is column flange bending (the
+    ''' column web in compression, which leaves row 2 more, was shown).
     ''' </summary>
     <Fact>
     Public Sub ColumnFlangeGroupAtTheColumnTop()
@@ -412,6 +445,8 @@ Public Class EndPlateBeamColumnTests
         Assert.Equal(80.734, (nc - row1) * 144 * fy / m, 0.001)
         Assert.Equal((nc - row1) * 144 * fy / m, o.V_F_final_right(1), 0.000001)
         Assert.Equal((nc - row1) * 144 * fy / m, o.V_F_final_left(1), 0.000001)
+        Assert.Equal(CriticalMechanism.ColumnFlangeBending, o.CriticalMechanisms_right(1))
+        Assert.Equal(CriticalMechanism.ColumnFlangeBending, o.CriticalMechanisms_left(1))
     End Sub
 
     ''' <summary>

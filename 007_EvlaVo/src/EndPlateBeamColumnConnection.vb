@@ -138,9 +138,9 @@ Imports UILibrary
             ' A bolt block with zero rows or zero columns has both set to zero. The row total
             ' RowsUp + RowsBeside + RowsBelow, used throughout, then never counts a block that has
             ' no bolts.
-            If .EndPlateRight.RowsBelow = 0 Or .EndPlateRight.ColumnsBelow = 0 Then
-                .EndPlateRight.RowsBelow = 0
-                .EndPlateRight.ColumnsBelow = 0
+            If .EndPlateRight.RowsUp = 0 Or .EndPlateRight.ColumnsUp = 0 Then
+                .EndPlateRight.RowsUp = 0
+                .EndPlateRight.ColumnsUp = 0
             End If
             If .EndPlateRight.RowsBeside = 0 Or .EndPlateRight.ColumnsBeside = 0 Then
                 .EndPlateRight.RowsBeside = 0
@@ -150,9 +150,9 @@ Imports UILibrary
                 .EndPlateRight.RowsBelow = 0
                 .EndPlateRight.ColumnsBelow = 0
             End If
-            If .EndPlateLeft.RowsBelow = 0 Or .EndPlateLeft.ColumnsBelow = 0 Then
-                .EndPlateLeft.RowsBelow = 0
-                .EndPlateLeft.ColumnsBelow = 0
+            If .EndPlateLeft.RowsUp = 0 Or .EndPlateLeft.ColumnsUp = 0 Then
+                .EndPlateLeft.RowsUp = 0
+                .EndPlateLeft.ColumnsUp = 0
             End If
             If .EndPlateLeft.RowsBeside = 0 Or .EndPlateLeft.ColumnsBeside = 0 Then
                 .EndPlateLeft.RowsBeside = 0
@@ -735,8 +735,6 @@ Imports UILibrary
                     FtFinal(i - 1) = Min(FtFinal(i - 1), FtGroup(startRow - 1))
                     If FtFinal(i - 1) = FtGroup(startRow - 1) Then
                         LeffRight_Group(i - 1) = True
-                    Else
-                        LeffRight_Group(i - 1) = False
                     End If
                 Next
                 ' The first row with nothing left ends the search, and that row and all below it
@@ -1998,8 +1996,6 @@ Imports UILibrary
                     FtFinal(i - 1) = Min(FtFinal(i - 1), FtGroup(startRow - 1))
                     If FtFinal(i - 1) = FtGroup(startRow - 1) Then
                         LeffLeft_Group(i - 1) = True
-                    Else
-                        LeffLeft_Group(i - 1) = False
                     End If
                 Next
                 If FtFinal(i - 1) <= 0 Then
