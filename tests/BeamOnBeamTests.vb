@@ -181,6 +181,33 @@ Public Class BeamOnBeamTests
         IO.File.Delete(file)
     End Sub
 
+    ' An edited, never saved connection: New, Open and closing each offer to save it to a new file;
+    ' Yes, then Cancel in the file dialog, leaves it unsaved, so each stops and keeps it.
+    <Fact> Sub ACancelledSaveKeepsTheChangedConnection()
+        Dim file = TempFile(".ecp3j02")
+        Call New BeamOnBeamFileExporter().Save(file, New BeamOnBeamConnection)
+        Using f = NewForm()
+            Dim kept = f.Connection
+            kept.c = 55
+            SetField(f, "DataChanged", True)
+            Using a As New DialogAnswerer(Nothing, Member(f, "SaveFileDialog")), b As New DialogAnswerer(file, Member(f, "OpenFileDialog"))
+                a.Answer = DialogResult.Yes : b.Answer = DialogResult.Yes
+                f.ExecuteCommand("NewFile")
+                Assert.Same(kept, f.Connection)
+                f.ExecuteCommand("OpenFile")
+                Assert.Equal(55.0, f.Connection.c)
+                Dim closing As New ComponentModel.CancelEventArgs
+                SetField(f, "DrawForm", Nothing)   ' a close that went ahead would end the process there
+                Run(f, "Form1_Closing", f, closing)
+                Assert.True(closing.Cancel)
+                Assert.Equal({"Do you want to save your project to a new file?"}, a.Messages.Union(b.Messages))
+            End Using
+            Assert.True(CBool(Member(f, "DataChanged")))
+            Assert.False(CBool(Member(f, "bModelOpened")))
+        End Using
+        IO.File.Delete(file)
+    End Sub
+
     ' e2 of the bolts on the main beam below 1.2 d0 = 1.2 * 13 = 15.6 mm (EN 1993-1-8 Table 3.3, M12 in a 13 mm hole).
     <Fact> Sub AnInputErrorSlidesTheErrorPanelOpenAndItsFixClosesIt()
         Using f = NewForm()

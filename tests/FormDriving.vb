@@ -32,8 +32,9 @@ End Module
 
 ''' <summary>
 ''' Answers the modal windows a job opens, as a user does: each message box's text is kept in
-''' Messages and answered with Answer; the given file dialogs get File typed in and OK; any other
-''' modal dialog (load case choice, About) is accepted with OK and its type name kept in Shown.
+''' Messages and answered with Answer; the given file dialogs get File typed in and OK (Cancel when
+''' File is Nothing); any other modal dialog (load case choice, About) is accepted with OK and its
+''' type name kept in Shown.
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
@@ -65,6 +66,10 @@ Friend Class DialogAnswerer
         For Each dlg As FileDialog In dialogs
             Dim df As Form = CType(GetType(FileDialog).GetField("form", Flags).GetValue(dlg), Form)
             If df Is Nothing OrElse Not df.Visible Then Continue For
+            If file Is Nothing Then
+                GetType(FileDialog).GetMethod("OnClickCancelButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                Continue For
+            End If
             CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
             GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
         Next

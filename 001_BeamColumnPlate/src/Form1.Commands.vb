@@ -71,6 +71,7 @@ Partial Public Class Form1
                     Select Case MessageBox.Show(If(LanguageIsGreek, "Να αποθηκευτούν οι αλλαγές που έγιναν;", "Do you want to save the changes you made to your project?"), If(LanguageIsGreek, "Αποθήκευση", "Save"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case DialogResult.Yes
                             ExecuteCommand("SaveFile")
+                            If DataChanged Then Exit Sub
                         Case DialogResult.Cancel
                             Exit Sub
                     End Select
@@ -449,6 +450,7 @@ Partial Public Class Form1
             Select Case MessageBox.Show(If(LanguageIsGreek, "Να αποθηκευτούν οι αλλαγές που έγιναν;", "Do you want to save the changes you made to your project?"), If(LanguageIsGreek, "Αποθήκευση", "Save"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 Case DialogResult.Yes
                     ExecuteCommand("SaveFile")
+                    e.Cancel = DataChanged
                 Case DialogResult.Cancel
                     e.Cancel = True
             End Select

@@ -51,7 +51,8 @@ Partial Public Class Form1
 
         Select Case cmd
             Case "NewFile"
-                ' cancelled becomes True only on Cancel. No and Yes both go on to replace the connection.
+                ' cancelled becomes True on Cancel, or on Yes when the save leaves the data unsaved (its
+                ' file dialog cancelled). No and a saved Yes go on to replace the connection.
                 Dim cancelled As Boolean = False
                 If bModelOpened = True Then
                     If DataChanged = True Then
@@ -73,6 +74,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                cancelled = DataChanged
                             Case DialogResult.No
                             Case DialogResult.Cancel
                                 cancelled = True
@@ -133,6 +135,7 @@ Partial Public Class Form1
                             Select Case MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                                 Case DialogResult.Yes
                                     ExecuteCommand("SaveFileAs")
+                                    cancelled = DataChanged
                                 Case DialogResult.No
 
                                 Case DialogResult.Cancel
@@ -145,6 +148,7 @@ Partial Public Class Form1
                             Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                                 Case DialogResult.Yes
                                     ExecuteCommand("SaveFileAs")
+                                    cancelled = DataChanged
                                 Case DialogResult.No
 
                                 Case DialogResult.Cancel

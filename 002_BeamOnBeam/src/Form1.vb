@@ -818,6 +818,7 @@ Partial Public Class Form1
 
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
 
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
@@ -841,6 +842,7 @@ Partial Public Class Form1
 
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
 
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True

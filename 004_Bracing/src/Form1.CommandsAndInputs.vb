@@ -40,6 +40,7 @@ Partial Public Class Form1
                         Select Case (MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question))
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bStop = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bStop = True
                         End Select
@@ -78,6 +79,7 @@ Partial Public Class Form1
                         Select Case (MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question))
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bStop = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bStop = True
                         End Select
@@ -96,6 +98,7 @@ Partial Public Class Form1
                         Select Case (MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question))
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bStop = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bStop = True
                         End Select

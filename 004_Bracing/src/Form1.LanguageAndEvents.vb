@@ -798,6 +798,7 @@ Partial Public Class Form1
                 tempR = MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 If tempR = Windows.Forms.DialogResult.Yes Then
                     ExecuteCommand("SaveFileAs")
+                    e.Cancel = DataChanged
                 ElseIf tempR = Windows.Forms.DialogResult.Cancel Then
                     e.Cancel = True
 
@@ -818,6 +819,7 @@ Partial Public Class Form1
                 tempR = MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 If tempR = Windows.Forms.DialogResult.Yes Then
                     ExecuteCommand("SaveFileAs")
+                    e.Cancel = DataChanged
                 ElseIf tempR = Windows.Forms.DialogResult.Cancel Then
                     e.Cancel = True
 

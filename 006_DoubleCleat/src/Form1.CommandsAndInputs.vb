@@ -33,6 +33,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bCancel = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bCancel = True
                         End Select
@@ -76,6 +77,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bCancel = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bCancel = True
                         End Select
@@ -94,6 +96,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bCancel = DataChanged
                             Case Windows.Forms.DialogResult.Cancel
                                 bCancel = True
                         End Select

@@ -681,8 +681,9 @@ Partial Public Class Form1
         GroupBox1.Focus()
         Dim result As System.Windows.Forms.DialogResult
         If LanguageIsGreek Then
-            ' Yes saves and lets the close continue, No closes without saving, and Cancel keeps
-            ' the form open. A model never saved to a file gets SaveFileAs instead of SaveFile.
+            ' Yes saves and lets the close continue (a cancelled file dialog keeps the form open),
+            ' No closes without saving, and Cancel keeps the form open. A model never saved to a
+            ' file gets SaveFileAs instead of SaveFile.
             If bModelOpened And DataChanged Then
                 result = MessageBox.Show("Να αποθηκευτούν οι αλλαγές που έγιναν;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 Select Case result
@@ -697,6 +698,7 @@ Partial Public Class Form1
                 Select Case result
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select
@@ -716,6 +718,7 @@ Partial Public Class Form1
                 Select Case result
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select

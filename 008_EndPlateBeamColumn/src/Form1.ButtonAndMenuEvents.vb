@@ -365,6 +365,7 @@ Partial Public Class Form1
                 Select Case MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case DialogResult.Cancel
                         e.Cancel = True
                 End Select
@@ -382,6 +383,7 @@ Partial Public Class Form1
                 Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case DialogResult.Cancel
                         e.Cancel = True
                 End Select

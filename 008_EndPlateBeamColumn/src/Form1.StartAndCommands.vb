@@ -199,6 +199,7 @@ Partial Public Class Form1
                     Select Case MessageBox.Show(IIf(LanguageIsGreek, "Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Do you want to save your project to a new file?"), IIf(LanguageIsGreek, "Αποθήκευση", "Save"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case Is = Windows.Forms.DialogResult.Yes
                             ExecuteCommand("SaveFileAs")
+                            bCancelled = DataChanged
                         Case Is = Windows.Forms.DialogResult.Cancel
                             bCancelled = True
                     End Select

@@ -18,8 +18,8 @@ Partial Public Class Form1
         Select Case cmd
             Case Is = "NewFile"
 
-                ' Only Cancel aborts the new project. Answering No goes on and discards the
-                ' unsaved changes.
+                ' Cancel, or Yes with its file dialog cancelled, aborts the new project. Answering No
+                ' goes on and discards the unsaved changes.
                 Dim bCancelled As Boolean = False
                 'save
                 If bModelOpened Then
@@ -38,6 +38,7 @@ Partial Public Class Form1
                         Select Case result
                             Case Is = Windows.Forms.DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bCancelled = DataChanged
                             Case Is = Windows.Forms.DialogResult.Cancel
                                 bCancelled = True
                         End Select
@@ -59,8 +60,8 @@ Partial Public Class Form1
                 End If
 
             ' The Greek and English branches follow the same logic: a project that came from a
-            ' file gets a Save prompt, and one never saved gets a Save As prompt. Only Cancel
-            ' stops the open.
+            ' file gets a Save prompt, and one never saved gets a Save As prompt. Cancel, or Yes
+            ' with its file dialog cancelled, stops the open.
             Case Is = "OpenFile"
                 Dim bCancelled As Boolean = False
                 If LanguageIsGreek Then
@@ -81,6 +82,7 @@ Partial Public Class Form1
                             Select Case result
                                 Case Is = Windows.Forms.DialogResult.Yes
                                     ExecuteCommand("SaveFileAs")
+                                    bCancelled = DataChanged
                                 Case Is = Windows.Forms.DialogResult.Cancel
                                     bCancelled = True
                             End Select
@@ -104,6 +106,7 @@ Partial Public Class Form1
                             Select Case result
                                 Case Is = Windows.Forms.DialogResult.Yes
                                     ExecuteCommand("SaveFileAs")
+                                    bCancelled = DataChanged
                                 Case Is = Windows.Forms.DialogResult.Cancel
                                     bCancelled = True
                             End Select

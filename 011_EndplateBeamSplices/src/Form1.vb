@@ -814,6 +814,7 @@ Partial Public Class Form1
                 Select Case MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select
@@ -832,6 +833,7 @@ Partial Public Class Form1
                 Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case Windows.Forms.DialogResult.Yes
                         ExecuteCommand("SaveFileAs")
+                        e.Cancel = DataChanged
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select

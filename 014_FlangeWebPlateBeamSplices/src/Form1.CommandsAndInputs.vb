@@ -53,6 +53,7 @@ Partial Public Class Form1
                     Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case DialogResult.Yes
                             ExecuteCommand("SaveFileAs")
+                            bcancel = DataChanged
                         Case DialogResult.Cancel
                             bcancel = True
                     End Select
@@ -100,6 +101,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Θέλετε να σώσετε τη σύνδεση σε ένα νέο αρχείο;", "Αποθήκευση", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bcancel = DataChanged
                             Case DialogResult.Cancel
                                 bcancel = True
                         End Select
@@ -120,6 +122,7 @@ Partial Public Class Form1
                         Select Case MessageBox.Show("Do you want to save your project to a new file?", "Save", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             Case DialogResult.Yes
                                 ExecuteCommand("SaveFileAs")
+                                bcancel = DataChanged
                             Case DialogResult.Cancel
                                 bcancel = True
                         End Select

@@ -821,6 +821,7 @@ Partial Public Class Form1
                                             MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case DialogResult.Yes
                             ExecuteCommand("SaveFileAs")
+                            e.Cancel = DataChanged
                         Case DialogResult.No
                         Case DialogResult.Cancel
                             e.Cancel = True
@@ -845,6 +846,7 @@ Partial Public Class Form1
                                             MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case DialogResult.Yes
                             ExecuteCommand("SaveFileAs")
+                            e.Cancel = DataChanged
                         Case DialogResult.No
                         Case DialogResult.Cancel
                             e.Cancel = True
