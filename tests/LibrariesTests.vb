@@ -435,6 +435,24 @@ Public Class LibraryRulesTests
     End Sub
 
     <Fact>
+    Public Sub BaseplateBoltBearingTakesEachGroupsOwnOuterColumns()
+        ' Table 3.4, one row of two M20 8.8 bolts (d0 = 22) beside or below, none above: both are
+        ' outer ones, k1 = min(2.8 * 30 / 22 - 1.7, 2.5) = 2.118 (e1 = e1tonos = 30); the row is the
+        ' end row, alfb = 40 / 66 = 0.606. 2 * 2.118 * 0.606 * 360 * 20 * 10 / 1.25 = 147 887.6 N
+        ' (161 216.5 with the second bolt taken as an inner one, k1 = 2.5).
+        Dim k1 As Double = 2.8 * 30 / 22 - 1.7, ab As Double = 40 / 66
+        Assert.Equal(147887.603, 2 * k1 * ab * 360 * 20 * 10 / 1.25, 3)
+        For Each below In {False, True}
+            Dim p As New BaseplateBoltsvalues
+            p.width = 200 : p.e1 = 30 : p.e1tonos = 30 : p.e2tonosbelow = 40
+            p.RowsUp = 0 : p.ColumnsUp = 0
+            p.RowsBeside = If(below, 0, 1) : p.ColumnsBeside = If(below, 0, 2)
+            p.RowsBelow = If(below, 1, 0) : p.ColumnsBelow = If(below, 2, 0)
+            Assert.Equal(2 * k1 * ab * 360 * 20 * 10 / 1.25, GeneralMethods.BearingStrengthBoltGroup(p, New Boltvalues, 50, 1.25, 10, 20, 360, 360, New Double() {0}), 6)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BearingAreaUnderBasePlate()
         ' HEB300 walls, c = 0, plate 500 x 500 centred: whole I = 2*300*19 + 262*11 = 14282 mm2
         Dim all As New Biaxial.SectionCalculation(0, -1000, 0, 1, 300, 300, 19, 11, False, False, 20, 0, 1, 1000, 500, 500, 250, 250, 0.02, 100, 100)

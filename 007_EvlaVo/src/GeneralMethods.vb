@@ -829,7 +829,7 @@ Public Class GeneralMethods
 
                 If column = 1 Then
                     k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
-                ElseIf column = plate.ColumnsUp Then
+                ElseIf column = plate.ColumnsBeside Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
@@ -857,7 +857,7 @@ Public Class GeneralMethods
 
                 If column = 1 Then
                     k1 = Math.Min(2.8 * plate.e1tonos / bolt.d0 - 1.7, 2.5)
-                ElseIf column = plate.ColumnsUp Then
+                ElseIf column = plate.ColumnsBelow Then
                     k1 = Math.Min(2.8 * plate.e1 / bolt.d0 - 1.7, 2.5)
                 Else
                     Dim kat_bolts As Double = (plate.width - plate.e1 - plate.e1tonos) / (columns - 1)
