@@ -155,6 +155,56 @@ Public Class ColumnBaseTests
     End Sub
 
     <Fact>
+    Public Sub AnchorsBesideTheFlangesWithoutZStiffenersCarryNoTension()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 100, 0), New LoadCase_biaxial("lc2", 300, 0, 0, -100, 0))
+        ' A 400 wide plate, 50 on each side of the 300 flange: the anchors above and below, at 200 - 40
+        ' = 160 from the axis, lie beside the flange, and without z-z stiffeners carry no tension and add
+        ' no stiffness, the row above as the row below. The base stays symmetric (e2below = e2'up = 60),
+        ' so, as in MirroredMomentsGiveMirroredRotations, the reversed moment reverses the rotation.
+        SetPlate(f, "width", "400")
+        SetPlate(f, "b_over", "50")
+        SetPlate(f, "e2below", "60")
+        f.UseOfStiffeners_zzCheckBox.Checked = False
+        f.ExecuteCommand("Calculate")
+        Dim o() As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs.Cast(Of EvlaVo.ColumnBasePlateOutputs).ToArray()
+        Assert.Equal(-1, o(1).Rotation_yy / o(0).Rotation_yy, 2)
+    End Sub
+
+    <Fact>
+    Public Sub AnchorageChecksTakeTheirOwnCaseBoltForces()
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 100, 0), New LoadCase_biaxial("lc2", 5000, 0, 0, 0, 0))
+        ' lc1 puts anchors in tension. lc2, 5000 kN of plain compression, is beyond the base's bearing,
+        ' at most the whole 500 x 300 plate at fjd = 20.528 MPa (kj = 2.3094 on this 1000 x 1000 x 500
+        ' C20/25 footing, as CentringPlacesThePlateMidFootingOnBothAxes works it): 3079.2 kN. No step of
+        ' the sweep brackets it, and no anchor is in tension: sum Ft = 0, so cone and splitting N / NRk
+        ' are 0 (lc1's forces gave 0.114 and 0.355).
+        f.ExecuteCommand("Calculate")
+        Dim o() As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs.Cast(Of EvlaVo.ColumnBasePlateOutputs).ToArray()
+        Assert.True(o(0).ConeCapacity > 0)
+        Assert.Equal(0.0, o(1).ConeCapacity)
+        Assert.Equal(0.0, o(1).SplittingCapacity)
+    End Sub
+
+    <Fact>
+    Public Sub StiffenerWeldsTakeTheirOwnShareOfTheShear()
+        ' EN 1993-1-8 4.5.3.2: sqrt(3 tau^2) against fu / (sqrt(3) bw gM2) = 0.36 / (1.732 x 0.8 x 1.25)
+        ' = 0.20785 kN/mm2, so the ratio is 3 tau x 0.8 x 1.25 / 0.36 = 8.3333 tau. Shear only.
+        ' Vz 100 is shared by weld area between the web welds, 2 (300 - 2 x 46) x 4 = 1664, and the y-y
+        ' stiffener welds on the plate, 4 x 4 x 500 = 8000: tau = 100 x 8000 / 9664 / 8000 = 0.010348,
+        ' ratio 0.086231 (the web welds' share gave 0.017936).
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 0, 0, 100, 0, 0), New LoadCase_biaxial("lc2", 0, 100, 0, 0, 0))
+        ' Vy 100 between the flange welds, 2 x 300 x 4 = 2400, and, on a 400 wide plate, the z-z
+        ' stiffener welds on the plate, 4 x 4 x (400 - 300) = 1600: tau = 100 x 1600 / 4000 / 1600 =
+        ' 0.025, ratio 0.208333 (the flange welds' share gave 0.3125).
+        SetPlate(f, "width", "400")
+        SetPlate(f, "b_over", "50")
+        f.ExecuteCommand("Calculate")
+        Dim o() As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs.Cast(Of EvlaVo.ColumnBasePlateOutputs).ToArray()
+        Assert.Equal(0.086231, o(0).WeldsBetweenPlateAndStiffenersy_Capacity, 6)
+        Assert.Equal(0.208333, o(1).WeldsBetweenPlateAndStiffenersz_Capacity, 6)
+    End Sub
+
+    <Fact>
     Public Sub SaveAndOpenKeepTheDesign()
         Dim f As Form1 = NewForm(New LoadCase_biaxial("lc7", 250, 1, 2, 3, 4))
         f.Connection.Data.af = 1700

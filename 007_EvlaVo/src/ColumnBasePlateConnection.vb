@@ -170,6 +170,7 @@ Public Class ColumnBasePlateConnection
                     Out.NeglectBendingAroundZ = True
                 End If
                 eNx = 0 : eNy = 0
+                MaxTensionForceOfOneBolt = 0 : TotalTensionForceOfBolts = 0
                 Dim lamda As Double
                 Dim Vxed As Double
                 Dim Vyed As Double
@@ -1014,10 +1015,12 @@ Public Class ColumnBasePlateConnection
     End Function
     ''' <summary>
     ''' Tension resistance of one bolt from its T-stub; k15 and k16 receive the plate and bolt
-    ''' stiffness coefficients. A bolt not in tension returns 0 without touching them.
+    ''' stiffness coefficients. A bolt not in tension returns 0 without touching them; a bolt
+    ''' beside the flanges that carries no tension returns 0 with both at 0.
     ''' </summary>
     Private Function GetBoltTensionStrength(ByVal bolt As Bolt, ByRef k15 As Double, ByRef k16 As Double) As Double
         If bolt.UnderTension = False Then Return 0
+        k15 = 0 : k16 = 0
         Dim FRt, _m As Double
         With Data
             Dim NoOfBolts As Integer
@@ -1097,6 +1100,7 @@ Public Class ColumnBasePlateConnection
                     last_1 = True
                 End If
                 tstub = TStub_bolt(last_1, last_2, outter_first_row, False, True, False, False, stiffened_web_bolts, FRt, _m)
+            Else : Return 0
             End If
             Dim leff1, elongationLength, Bp As Double
             leff1 = 8 * .Bolts.d
@@ -1158,8 +1162,8 @@ Public Class ColumnBasePlateConnection
 
 
     ''' <summary>
-    ''' Written by Calculate at each sweep step that brackets Ned, and passed to CheckAnchorage
-    ''' for that load case.
+    ''' Cleared at the start of each load case, written by Calculate at each sweep step that
+    ''' brackets Ned, and passed to CheckAnchorage for that load case.
     ''' </summary>
     Dim MaxTensionForceOfOneBolt, TotalTensionForceOfBolts As Double
 
@@ -1797,7 +1801,7 @@ Public Class ColumnBasePlateConnection
                 B_M_pw1 = Math.Abs(MomentForWeldNyStiffeners / Slepidazz) + Math.Abs(MomentForWeldNzStiffeneryyPart / Ilepidaforvedy) + _
                        Math.Abs(NForWeldNStiffeners / Aweld1StiffeneryyPart)
 
-                B_Nw1 = VForWeldNz / Aweld1StiffeneryyPart
+                B_Nw1 = VForWeldNyStiffeners / Aweld1StiffeneryyPart
                 B_Vw1 = 0
                 Dim wstiff1 As Double = Math.Sqrt(B_M_pw1 ^ 2 + 3 * (B_Nw1 ^ 2 + B_Vw1 ^ 2))
                 Out.WeldsBetweenPlateAndStiffenersy_Capacity = Math.Abs(wstiff1 / Out.Welds_Strength)
@@ -1806,7 +1810,7 @@ Public Class ColumnBasePlateConnection
                 B_M_pw1 = Math.Abs(MomentForWeldNzStiffeners / Szigoma) + Math.Abs(MomentForWeldNzStiffenerzzPart / Szigomazz) + _
                         Math.Abs(NForWeldNStiffenerzz / Aweld1StiffenerzzPart)
                 B_Nw1 = 0
-                B_Vw1 = VForWeldNy / Aweld1StiffenerzzPart
+                B_Vw1 = VForWeldNzStiffeners / Aweld1StiffenerzzPart
                 Dim wstiff1 As Double = Math.Sqrt(B_M_pw1 ^ 2 + 3 * (B_Nw1 ^ 2 + B_Vw1 ^ 2))
                 Out.WeldsBetweenPlateAndStiffenersz_Capacity = Math.Abs(wstiff1 / Out.Welds_Strength)
             End If
