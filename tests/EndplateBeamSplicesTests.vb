@@ -127,7 +127,7 @@ Public Class EndplateBeamSplicesTests
     ''' <summary>
     ''' Save As writes the project file (asking for it also with an output folder set, as the project
     ''' has no file yet); Open in a new window fills the inputs again, the stiffener grade included
-    ''' (S355 shown for fy 355), and both put the file in the title.
+    ''' (S355 shown for fy 355), and both put the file in the title. New then lets the file go.
     ''' </summary>
     <Fact>
     Public Sub SaveAsThenOpenRestoresInputs()
@@ -151,6 +151,12 @@ Public Class EndplateBeamSplicesTests
         Assert.Equal("7.5", Member(g, "degreesTextBox").Text)
         Assert.Equal("S355", Member(g, "fy_stiff_beamComboBox").Text)
         Assert.Equal(1, g.Connection.LoadCases.Count)
+        Using a As New DialogAnswerer("")
+            a.Answer = DialogResult.No                        ' a save prompt, if shown, keeps the file as it is
+            g.ExecuteCommand("NewFile")
+        End Using
+        Assert.Equal("", Member(g, "CurrentFile"))            ' a later Save asks for a name
+        Assert.False(CBool(Member(g, "bModelOpened")))
     End Sub
 
     ''' <summary>
@@ -222,8 +228,8 @@ Public Class EndplateBeamSplicesTests
     End Sub
 
     ''' <summary>
-    ''' Horizontal pitch limits 2.4 d0 = 52.8 and min(14 t, 200) = 200. One column above or below
-    ''' has no pitch and must raise no pitch error; two columns on a 300 plate with e1 40 give
+    ''' Horizontal pitch limits 2.4 d0 = 52.8 and min(14 t, 200) = 200. One column (or none) above or
+    ''' below has no pitch and must raise no pitch error; two columns on a 300 plate with e1 40 give
     ''' (300 − 80) / 1 = 220 > 200.
     ''' </summary>
     <Fact>
@@ -232,6 +238,10 @@ Public Class EndplateBeamSplicesTests
         Dim errs As InputErrors = Member(f, "InputErrors1")
         f.Connection.Data.EndPlate.ColumnsUp = 1
         f.Connection.Data.EndPlate.ColumnsBelow = 1
+        Run(f, "GetInputErrors")
+        Assert.DoesNotContain(errs.Lines.Cast(Of String), Function(s) s.Contains("normal to force direction"))
+        f.Connection.Data.EndPlate.ColumnsUp = 0              ' nor do groups with no column
+        f.Connection.Data.EndPlate.ColumnsBelow = 0
         Run(f, "GetInputErrors")
         Assert.DoesNotContain(errs.Lines.Cast(Of String), Function(s) s.Contains("normal to force direction"))
 

@@ -140,6 +140,7 @@ Public Class FlangeWebPlateBeamSplicesTests
     ''' <summary>
     ''' Save As writes the project file (asking for it also with an output folder set, as the project
     ''' has no file yet); Open in a new window fills the inputs again and puts the file in the title.
+    ''' New then lets the file go.
     ''' </summary>
     <Fact>
     Public Sub SaveAsThenOpenRestoresInputs()
@@ -163,6 +164,12 @@ Public Class FlangeWebPlateBeamSplicesTests
         Assert.Equal("12", Member(g, "gapTextBox").Text)
         Assert.True(CType(Member(g, "LeftWeldsCheckBox"), CheckBox).Checked)
         Assert.Equal(1, g.Connection.LoadCases.Count)
+        Using a As New DialogAnswerer("")
+            a.Answer = DialogResult.No                        ' a save prompt, if shown, keeps the file as it is
+            g.ExecuteCommand("NewFile")
+        End Using
+        Assert.Equal("", Member(g, "CurrentFile"))            ' a later Save asks for a name
+        Assert.False(CBool(Member(g, "bModelOpened")))
     End Sub
 
     ''' <summary>
