@@ -648,9 +648,9 @@ Public Class GeneralMethods
 
                 Sum1 = Sum1 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
-
             Next
+
+            Sum = Sum + Sum1
 
             ' bolt_row defaults to 0, which never matches a row number, so by default all groups
             ' are summed.
@@ -692,9 +692,9 @@ Public Class GeneralMethods
 
                 Sum2 = Sum2 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
-
             Next
+
+            Sum = Sum + Sum2
 
             If row = bolt_row Then Return Sum2
 
@@ -734,9 +734,9 @@ Public Class GeneralMethods
 
                 Sum3 = Sum3 + k1 * alfb_capped * fu * bolt.d * t / gamaM2
 
-                Sum = Sum + k1 * alfb_capped * fu * bolt.d * t / gamaM2
-
             Next
+
+            Sum = Sum + Sum3
 
             If row = bolt_row Then Return Sum3
 
