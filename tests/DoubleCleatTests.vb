@@ -190,12 +190,6 @@ Public Class DoubleCleatTests
         End Using
         Assert.True(closing.Cancel)
         ' Yes, then Cancel in the file dialog, leaves it unsaved: it stays open too.
-        closing = New System.ComponentModel.CancelEventArgs
-        SetField(f, "DrawForm", Nothing)   ' a close that went ahead would end the process there
-        Using a As New DialogAnswerer(Nothing, Member(f, "SaveFileDialog"))
-            a.Answer = DialogResult.Yes
-            Run(f, "Form1_Closing", f, closing)
-        End Using
-        Assert.True(closing.Cancel)
+        Assert.True(ClosingWithItsSaveCancelledIsStopped(f))
     End Sub
 End Class

@@ -193,13 +193,7 @@ Public Class EndplateBeamSplicesTests
         End Using
         Assert.True(e.Cancel)
         ' Yes, then Cancel in the file dialog, leaves it unsaved: it stays open too.
-        e = New System.ComponentModel.CancelEventArgs
-        SetField(f, "DrawForm", Nothing)   ' a close that went ahead would end the process there
-        Using a As New DialogAnswerer(Nothing, Member(f, "SaveFileDialog"))
-            a.Answer = DialogResult.Yes
-            Run(f, "Form1_Closing", f, e)
-        End Using
-        Assert.True(e.Cancel)
+        Assert.True(ClosingWithItsSaveCancelledIsStopped(f))
     End Sub
 
     <Fact>

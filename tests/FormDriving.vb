@@ -28,6 +28,20 @@ Friend Module FormDriving
     Friend Sub ClickOn(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", Flags).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' Closes a form whose data changed, answering Yes to saving and then cancelling the file dialog;
+    ''' whether the close was stopped.
+    ''' </summary>
+    Friend Function ClosingWithItsSaveCancelledIsStopped(ByVal f As Form) As Boolean
+        Dim e As New System.ComponentModel.CancelEventArgs
+        SetField(f, "DrawForm", Nothing)   ' a close that went ahead would end the process there
+        Using a As New DialogAnswerer(Nothing, Member(f, "SaveFileDialog"))
+            a.Answer = DialogResult.Yes
+            Run(f, "Form1_Closing", f, e)
+        End Using
+        Return e.Cancel
+    End Function
 End Module
 
 ''' <summary>
