@@ -153,6 +153,8 @@ Public Class BracingTests
         Assert.Equal("36", f.TextBox11.Text)
         Assert.Equal("1.308", f.TextBox10.Text)
         Assert.Equal(Color.Red, f.TextBox10.ForeColor)
+        ' Its normal stress against 0.9 fu / gamma_M2 = 0.9 * 0.36 / 1.25 = 0.2592 kN/mm2 (not 0.288)
+        Assert.Equal("25.92", f.TextBox12.Text)
         ClickOn(f.Button4)
         Assert.Equal("lc2", f.SelectedLoadCaseLabel.Text)
         Assert.Equal("0.872", f.TextBox10.Text)

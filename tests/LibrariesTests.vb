@@ -429,6 +429,8 @@ Public Class LibraryRulesTests
         Dim s1, c1, s2, c2 As Double
         GeneralMethods.CheckFillet(0.235, 0.36, 0.1, 0.1, 0.05, 1.25, s1, c1, s2, c2)
         Assert.Equal(0.36, s1, 9) : Assert.Equal(Math.Sqrt(0.0475) / 0.36, c1, 9)
+        ' sigma_perp 0.1 against 0.9 fu / gM2 = 0.9 * 0.36 / 1.25 = 0.2592 (not fu / gM2 = 0.288)
+        Assert.Equal(0.2592, s2, 9) : Assert.Equal(0.1 / 0.2592, c2, 9)
         ' 3.10.2: fu Ant / gM2 + fy Anv / (sqrt3 gM0), eccentric half the tension term
         Assert.Equal(0.36 * 500 / 1.25 + 0.235 * 1000 / Math.Sqrt(3), GeneralMethods.DivulsionStrength(True, 500, 1000, 0.235, 0.36, 1, 1.25), 9)
         Assert.Equal(0.5 * 0.36 * 500 / 1.25 + 0.235 * 1000 / Math.Sqrt(3), GeneralMethods.DivulsionStrength(False, 500, 1000, 0.235, 0.36, 1, 1.25), 9)

@@ -1156,7 +1156,7 @@ Public Class GeneralMethods
         capacity1 = Math.Abs(sigmaIsoDyn / strength1)
 
         ' check member stress
-        strength2 = fu / gamaM2
+        strength2 = 0.9 * fu / gamaM2
         capacity2 = Math.Abs(sigma1 / strength2)
 
     End Sub
