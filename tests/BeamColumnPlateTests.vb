@@ -135,6 +135,8 @@ Public Class BeamColumnPlateTests
             Dim o As EvlaVo.BeamColumnPlateOutputs = CType(form.Connection.Outputs(0), EvlaVo.BeamColumnPlateOutputs)
             Assert.Equal(271.688, o.BearingStrength, 2)
             Assert.Contains("Bearing capacity: 0.368", Find(Of TextBox)(form, "OutputsTextBox").Lines)
+            ' Weld normal stress, 4.5.3.2(6): 0.9 fu / gamma_M2 = 0.9 x 0.36 / 1.25 = 0.259 (not 0.288)
+            Assert.Contains("Weld direct strength: 0.259", Find(Of TextBox)(form, "OutputsTextBox").Lines)
         End Using
     End Sub
 

@@ -130,9 +130,9 @@ Public Class BeamColumnPlateConnection
                 WeldStress = Math.Sqrt((TensionStrss / 2) ^ 2 + 3 * (fs + TensionStrss * Math.Sqrt(2) / 2) ^ 2)
                 Combo.WeldShearCapacity = Math.Abs(WeldStress / Combo.WeldShearStrength)
                 'tension capacity
-                Combo.WeldDirectStrength = Math.Min(.Column.fu, .Plate.fu) / (.gamaM2)
-                ' The direct check uses the bending stress alone against fu/gamaM2 of the weaker
-                ' part.
+                Combo.WeldDirectStrength = 0.9 * Math.Min(.Column.fu, .Plate.fu) / (.gamaM2)
+                ' The direct check uses the bending stress alone against 0.9 fu/gamaM2 of the
+                ' weaker part.
                 Combo.WeldDirectCapacity = Math.Abs(TensionStrss / (Combo.WeldDirectStrength))
 
                 'FOR PLATE - BLOCK SHEAR FAILURE 
