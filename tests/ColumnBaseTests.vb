@@ -123,7 +123,7 @@ Public Class ColumnBaseTests
 
     <Fact>
     Public Sub ShearAlongYBearsOnEveryAnchor()
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, -100, 0, 0, 0))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, -100, 0, 0, 0), New LoadCase_biaxial("lc2", 300, -100, -10, 0, 0))
         SetPlate(f, "e2below", "5")
         SetPlate(f, "e2tonosbeside", "5")
         f.ExecuteCommand("Calculate")
@@ -136,6 +136,9 @@ Public Class ColumnBaseTests
         ' k1 = 2.8 x 29/22 - 1.7 = 1.9909: 405.19. Sum 1931.59 kN; ratio 100 / 1931.59.
         Assert.Equal(1931.59, o.BearingStrength_yy, 2)
         Assert.Equal(0.051771, o.Bearing_yyCapacity, 6)
+        ' lc2: pry-out takes the larger |V|, Vy's 100 (not Vz's 10), over its strength.
+        o = f.Connection.Outputs(1)
+        Assert.Equal(100 / o.PryoutStrength, o.PryoutCapacity, 6)
     End Sub
 
     <Fact>

@@ -1527,7 +1527,7 @@ Public Class ColumnBasePlateConnection
             V_Rk_cK = kliroeno1 / gMlt
             Dim vmax As Double
             ' Only the larger shear component is checked against pry-out.
-            vmax = Math.Max(Vyy, Vzz)
+            vmax = Math.Max(Math.Abs(Vyy), Math.Abs(Vzz))
 
 
             Out.PryoutStrength = V_Rk_cK / 1000
