@@ -136,9 +136,13 @@ Public Class ColumnBaseTests
         ' k1 = 2.8 x 29/22 - 1.7 = 1.9909: 405.19. Sum 1931.59 kN; ratio 100 / 1931.59.
         Assert.Equal(1931.59, o.BearingStrength_yy, 2)
         Assert.Equal(0.051771, o.Bearing_yyCapacity, 6)
-        ' lc2: pry-out takes the larger |V|, Vy's 100 (not Vz's 10), over its strength.
+        ' lc2: pry-out takes the larger |V|, Vy's 100 (not Vz's 10), over its strength. Edge under Vy,
+        ' c1 = e2up + ar = 290, c2 = e1' + 1000 - 350 - 300 = 390, h = 1.5 c1 = 435 (hf 500), Lb 1378.75 (the
+        ' bolt's fyb As over pi d fbd): 0.45 sqrt(20) (1378.75 / 20)^0.2 sqrt(25) 290^1.5 x (435 + 420 + 390)
+        ' 435 / (4.5 x 290^2) x (0.7 + 0.3 x 390 / 435) = 160.67 kN (psi 0.9 and h 1.5 x 390 gave 168.35).
         o = f.Connection.Outputs(1)
         Assert.Equal(100 / o.PryoutStrength, o.PryoutCapacity, 6)
+        Assert.Equal(160.67, o.EdgeStrengthVyy, 2)
     End Sub
 
     <Fact>

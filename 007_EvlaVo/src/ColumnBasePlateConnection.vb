@@ -1584,13 +1584,13 @@ Public Class ColumnBasePlateConnection
             beta12 = a22
             beta22 = Math.Min(a11, 3 * dimita)
 
-            a1U = Math.Min((.hf), 1.5 * a2)
+            a1U = Math.Min((.hf), 1.5 * a1)
             m12EdgeStrength = 0.45 * Math.Sqrt(.Bolts.d) * (LBR / .Bolts.d) ^ 0.2 * Math.Sqrt(fcktext) * (Math.Max(e12 / 1.5, a1U / 1.5)) ^ 1.5
             M1eedge = 4.5 * (Math.Max(e12 / 1.5, a1U / 1.5)) ^ 2
 
             A1eedge = (1.5 * (Math.Max(e12 / 1.5, a1U / 1.5)) + beta22 + a2) * a1U
 
-            beta = Math.Min(0.7 + 0.3 * dimita / (1.5 * a1), 1)
+            beta = Math.Min(0.7 + 0.3 * dimitr / (1.5 * a1), 1)
             betat = Math.Max(Math.Pow(1.5 * a1 / a1U, 1 / 3), 1)
             a_c_cr_c = 1
             beta_ec = 1
