@@ -192,7 +192,8 @@ Public Class ColumnBaseTests
         ' Vz 100 is shared by weld area between the web welds, 2 (300 - 2 x 46) x 4 = 1664, and the y-y
         ' stiffener welds on the plate, 4 x 4 x 500 = 8000: tau = 100 x 8000 / 9664 / 8000 = 0.010348,
         ' ratio 0.086231 (the web welds' share gave 0.017936).
-        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 0, 0, 100, 0, 0), New LoadCase_biaxial("lc2", 0, 100, 0, 0, 0))
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 0, 0, 100, 0, 0), New LoadCase_biaxial("lc2", 0, 100, 0, 0, 0),
+                                 New LoadCase_biaxial("lc3", 0, 0, 0, 0, 50))
         ' Vy 100 between the flange welds, 2 x 300 x 4 = 2400, and, on a 400 wide plate, the z-z
         ' stiffener welds on the plate, 4 x 4 x (400 - 300) = 1600: tau = 100 x 1600 / 4000 / 1600 =
         ' 0.025, ratio 0.208333 (the flange welds' share gave 0.3125).
@@ -202,6 +203,12 @@ Public Class ColumnBaseTests
         Dim o() As EvlaVo.ColumnBasePlateOutputs = f.Connection.Outputs.Cast(Of EvlaVo.ColumnBasePlateOutputs).ToArray()
         Assert.Equal(0.086231, o(0).WeldsBetweenPlateAndStiffenersy_Capacity, 6)
         Assert.Equal(0.208333, o(1).WeldsBetweenPlateAndStiffenersz_Capacity, 6)
+        ' Mz alone: both welds of the z-z stiffeners take their share of it, Mz x 37.33e6 / I with the
+        ' stiffeners' 2 (4 x 4 x 50^3 / 3 + 4 x 4 x 50 x 150^2) = 37.33e6 mm4, so their ratio is that of
+        ' the moduli: on the plate 37.33e6 / (150 + 50) = 186667, to the column (2 x 100 x 4 welds with
+        ' 300 x 4, axis k = 50) (8 (50^3 + 50^3) / 3 + 1200 x 50^2) / 50 = 73333, so 2.5455 (the y-y
+        ' stiffeners' share, 4 x 4 x 500 x 150^2 = 180e6, gave 12.27).
+        Assert.Equal(2.5455, o(2).WeldsBetweenStiffenerzzAndColumnCapacity / o(2).WeldsBetweenPlateAndStiffenersz_Capacity, 4)
     End Sub
 
     <Fact>

@@ -1884,7 +1884,7 @@ Public Class ColumnBasePlateConnection
 
                 Spartyikrm = iolistrepetikhS1 / (.hst - alitesc_k)
 
-                MpartyikS = MomentForWeldNzStiffeneryyPart
+                MpartyikS = MomentForWeldNzStiffenerzzPart
                 Dim mpotas_weld11 As Double
                 mpotas_weld11 = MpartyikS / Spartyikrm
                 Dim V1 As Double
