@@ -171,6 +171,19 @@ Public Class ColumnBaseTests
     End Sub
 
     <Fact>
+    Public Sub ARowOfOneAnchorPlacesItAtE1FromTheEdge()
+        ' One anchor above and one below, each, as the drawing places it, e1 = 40 from the edge of the
+        ' 300 wide plate: y = 150 - 40 = 110 (the spacing of a row of one was 220 / 0, and 0 x infinity
+        ' gave no y).
+        Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 100, 0))
+        SetPlate(f, "ColumnsUp", "1")
+        SetPlate(f, "ColumnsBelow", "1")
+        f.ExecuteCommand("Calculate")
+        Dim b() As EvlaVo.Bolt = CType(Member(f.Connection, "Bolts"), ArrayList).Cast(Of EvlaVo.Bolt).ToArray()
+        Assert.Equal(New Double() {110, 110}, New Double() {b(0).y, b(b.Length - 1).y})
+    End Sub
+
+    <Fact>
     Public Sub AnchorageChecksTakeTheirOwnCaseBoltForces()
         Dim f As Form1 = NewForm(New LoadCase_biaxial("lc1", 300, 0, 0, 100, 0), New LoadCase_biaxial("lc2", 5000, 0, 0, 0, 0))
         ' lc1 puts anchors in tension. lc2, 5000 kN of plain compression, is beyond the base's bearing,

@@ -287,7 +287,8 @@ Public Class ColumnBasePlateConnection
                     Dim distance As Double ' distance between bolts
                     Dim Rowdistance As Double
 
-                    distance = (.BasePlate.width - .BasePlate.e1 - .BasePlate.e1tonos) / (.BasePlate.ColumnsUp - 1)
+                    ' A row of one bolt gets a finite spacing, so its bolt sits at e1 from the edge.
+                    distance = (.BasePlate.width - .BasePlate.e1 - .BasePlate.e1tonos) / Math.Max(.BasePlate.ColumnsUp - 1, 1)
                     For i As Integer = 1 To .BasePlate.ColumnsUp
                         Dim x As Double
                         Dim y As Double
@@ -325,7 +326,7 @@ Public Class ColumnBasePlateConnection
                         bolt.Web = True
                         Bolts.Add(bolt)
                     Next
-                    distance = (.BasePlate.width - .BasePlate.e1 - .BasePlate.e1tonos) / (.BasePlate.ColumnsBelow - 1)
+                    distance = (.BasePlate.width - .BasePlate.e1 - .BasePlate.e1tonos) / Math.Max(.BasePlate.ColumnsBelow - 1, 1)
                     For i As Integer = 1 To .BasePlate.ColumnsBelow
                         Dim x As Double
                         Dim y As Double
