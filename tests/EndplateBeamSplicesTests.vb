@@ -151,12 +151,7 @@ Public Class EndplateBeamSplicesTests
         Assert.Equal("7.5", Member(g, "degreesTextBox").Text)
         Assert.Equal("S355", Member(g, "fy_stiff_beamComboBox").Text)
         Assert.Equal(1, g.Connection.LoadCases.Count)
-        Using a As New DialogAnswerer("")
-            a.Answer = DialogResult.No                        ' a save prompt, if shown, keeps the file as it is
-            g.ExecuteCommand("NewFile")
-        End Using
-        Assert.Equal("", Member(g, "CurrentFile"))            ' a later Save asks for a name
-        Assert.False(CBool(Member(g, "bModelOpened")))
+        NewLetsTheOpenedFileGo(g)
     End Sub
 
     ''' <summary>

@@ -164,12 +164,7 @@ Public Class FlangeWebPlateBeamSplicesTests
         Assert.Equal("12", Member(g, "gapTextBox").Text)
         Assert.True(CType(Member(g, "LeftWeldsCheckBox"), CheckBox).Checked)
         Assert.Equal(1, g.Connection.LoadCases.Count)
-        Using a As New DialogAnswerer("")
-            a.Answer = DialogResult.No                        ' a save prompt, if shown, keeps the file as it is
-            g.ExecuteCommand("NewFile")
-        End Using
-        Assert.Equal("", Member(g, "CurrentFile"))            ' a later Save asks for a name
-        Assert.False(CBool(Member(g, "bModelOpened")))
+        NewLetsTheOpenedFileGo(g)
     End Sub
 
     ''' <summary>

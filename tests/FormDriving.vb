@@ -42,6 +42,19 @@ Friend Module FormDriving
         End Using
         Return e.Cancel
     End Function
+
+    ''' <summary>
+    ''' New on a program that has a file open, answering No to a save prompt if one is shown: the
+    ''' program lets the file go, so a later Save asks for a name.
+    ''' </summary>
+    Friend Sub NewLetsTheOpenedFileGo(ByVal f As Form)
+        Using a As New DialogAnswerer("")
+            a.Answer = DialogResult.No
+            Run(f, "ExecuteCommand", "NewFile")
+        End Using
+        Assert.Equal("", Member(f, "CurrentFile"))
+        Assert.False(CBool(Member(f, "bModelOpened")))
+    End Sub
 End Module
 
 ''' <summary>
